@@ -1,0 +1,45 @@
+Imports ADwin.Driver
+
+Friend NotInheritable Class AoutC2Adwin
+    ''' <summary>
+    ''' Writes values.Length consecutive Data_5 entries starting at index. It returns False without
+    ''' touching the device unless the state is Verbunden. An ADwinSystemException sets the state to
+    ''' Gestoert, so every later call returns False until the state is set back to Verbunden. Other
+    ''' exceptions propagate to the caller.
+    ''' </summary>
+    Friend Shared Function SendDataToADwin(ByVal index As Integer, ByVal values() As Integer, _
+                                       ByVal adwin As ADwinSystem, ByRef verbindungszustand As Parameter.VerbindungsZustaende) As Boolean
+
+        If verbindungszustand <> Parameter.VerbindungsZustaende.Verbunden Then
+            Return False
+        End If
+
+        Try
+            adwin.Datas(5).SetAsInteger(index, values.Length, values)
+        Catch ex As ADwinSystemException
+            verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
+            Return False
+        End Try
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The caller must allocate values. Its length sets how many entries are read into it.
+    ''' </summary>
+    Friend Shared Function GetDataFromADwin(ByVal index As Integer, ByRef values() As Integer, _
+                                      ByVal adwin As ADwinSystem, ByRef verbindungszustand As Parameter.VerbindungsZustaende) As Boolean
+
+        If verbindungszustand <> Parameter.VerbindungsZustaende.Verbunden Then
+            Return False
+        End If
+
+        Try
+            adwin.Datas(5).GetAsInteger(index, values.Length, values)
+        Catch ex As ADwinSystemException
+            verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
+            Return False
+        End Try
+        Return True
+    End Function
+
+End Class

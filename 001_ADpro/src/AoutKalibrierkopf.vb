@@ -1,0 +1,25 @@
+Partial Public Class AoutKalibrierkopf
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
+        Dim mycolor As Color = Color.Black
+        Dim g As Graphics = e.Graphics
+        ' These x positions match the column lines of AoutKalibrierkanal. The line at y 21
+        ' separates the header from the rows.
+        g.DrawLine(New Pen(mycolor), 27, 0, 27, 21)
+        g.DrawLine(New Pen(mycolor), 84, 0, 84, 21)
+        g.DrawLine(New Pen(mycolor), 181, 0, 181, 21)
+        g.DrawLine(New Pen(mycolor), 0, 21, 286, 21)
+    End Sub
+
+End Class

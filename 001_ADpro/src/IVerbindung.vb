@@ -1,0 +1,7 @@
+''' <summary>
+''' IIOLevelView inherits this event along with IToolBaseView.
+''' </summary>
+Public Interface IVerbindung
+    ' Definition von Events
+    Event VerbindungGestoert(Sender As Object, e As EventArgs)
+End Interface

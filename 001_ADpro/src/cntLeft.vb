@@ -1,0 +1,6 @@
+''' <summary>
+''' Static counter and PWM captions, all set in InitializeComponent.
+''' </summary>
+Public Class CntLeft
+
+End Class
