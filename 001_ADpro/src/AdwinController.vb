@@ -18,5 +18,7 @@ Friend Class AdwinController
     End Sub
 
     Public Sub StopMelvaDex(ByVal slot As Integer) Implements IAdwinController.StopMelvaDex
+        ' One MelvaDex serves the whole system, whichever slot asks.
+        myAdwinSystem.Datas(Parameter.Data.MelvaDex).SetAsInteger(Parameter.MelvaDex.Stoppen, 1, New Integer() {1})
     End Sub
 End Class

@@ -1,7 +1,6 @@
 Imports ADpro.Parameter.Modultypen
 Imports ADpro.Parameter.VerbindungsZustaende
 
-Imports ADWINCONTROLLib
 
 ''' <summary>
 '''   Kanalansteuerung
@@ -22,7 +21,7 @@ Partial Public Class AinKalibrierung2
   ''' <param name="Modulcode"></param>
   ''' <param name="Adwin">reference to ADwin object variable</param>
   ''' <param name="Verbindungszustand">AdproControl connection state</param>
-  Public Sub New(ByVal AnzahlKanaele As Integer, ByVal Moduladresse As Integer, ByVal Steckplatz As Integer, ByVal Modultext As String, ByVal Modulcode As Integer, ByVal Modultyp As Parameter.Modultypen, ByRef Adwin As ADwinClass, ByRef Verbindungszustand As Parameter.VerbindungsZustaende)
+  Public Sub New(ByVal AnzahlKanaele As Integer, ByVal Moduladresse As Integer, ByVal Steckplatz As Integer, ByVal Modultext As String, ByVal Modulcode As Integer, ByVal Modultyp As Parameter.Modultypen, ByRef Adwin As ADwin.Driver.ADwinSystem, ByRef Verbindungszustand As Parameter.VerbindungsZustaende)
     MyBase.New(Moduladresse, Steckplatz, Modultext, Modulcode, Modultyp, Adwin)
 
     ' This call is required by the Windows Form Designer.
@@ -331,8 +330,6 @@ Partial Public Class AinKalibrierung2
   Private Sub SetStateMachineOnAdwin()
     Try
       If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-        ' Cleared so that ErrorHandler blames the ADwin link only if this call set Last_Error.
-        myAdwin.Last_Error = 0
         Dim StartIndex As Integer
         Dim I_Arraytemp_long(9) As Integer
 
@@ -351,7 +348,7 @@ Partial Public Class AinKalibrierung2
         ' Each slot owns a block of 128 values; slot 2 starts at 2 * 128 + 67 = 323. Timer1_Tick
         ' reads from the same index.
         StartIndex = mySteckplatz * 128 + 67
-        myAdwin.SetData_Long(5, I_Arraytemp_long(0), StartIndex, I_Arraytemp_long.Length)
+        myAdwin.Datas(5).SetAsInteger(StartIndex, I_Arraytemp_long.Length, I_Arraytemp_long)
 
       End If
 
@@ -405,21 +402,18 @@ Partial Public Class AinKalibrierung2
 
     Fehlermeldung = "The following error occured:" & Chr(13) & Chr(13)
 
-    ' A nonzero Last_Error marks the failure as an ADwin error and switches the window to
+    ' An ADwinSystemException marks the failure as an ADwin error and switches the window to
     ' Gestoert.
-    If Me.myAdwin.Last_Error <> 0 Then
+    If TypeOf ex Is ADwin.Driver.ADwinSystemException Then
       '   ADwin-Systemfehler aufgetreten
 
       Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
 
-      Fehlermeldung = Fehlermeldung & Me.myAdwin.Get_Last_Error_Text(Me.myAdwin.Last_Error) & Chr(13) & Chr(13)
+      Fehlermeldung = Fehlermeldung & ex.Message & Chr(13) & Chr(13)
 
       Fehlermeldung = Fehlermeldung & " - Check whether ADwin-Pro system power is on." & Chr(13)
       Fehlermeldung = Fehlermeldung & " - Check the connection to the ADwin-Pro system." & Chr(13)
       Fehlermeldung = Fehlermeldung & " - Scan ADwin-Pro system again."
-
-      ' Reset so the next ADwin call starts from zero.
-      myAdwin.Last_Error = 0
 
     Else
       '  Sonstiger Fehler
@@ -632,17 +626,13 @@ Partial Public Class AinKalibrierung2
       Case 83
         Try
           If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-            myAdwin.Last_Error = 0
 
             Dim I_Arraytemp_long2 As Integer()
             ' State 85 rebuilds the same address list, so both transfers use the same length.
             I_Arraytemp_long2 = Me.GetAddressArray()
 
             ' Sends the address list into Data_23, starting at index 1.
-            myAdwin.SetData_Long(23, _
-                    I_Arraytemp_long2(0), _
-                    1, _
-                    I_Arraytemp_long2.Length)
+            myAdwin.Datas(23).SetAsInteger(1, I_Arraytemp_long2.Length, I_Arraytemp_long2)
 
             Me.myState = 84
 
@@ -664,16 +654,12 @@ Partial Public Class AinKalibrierung2
         '   Speichere EEPROM Daten auf Disk
         Try
           If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-            myAdwin.Last_Error = 0
 
             Dim I_Arraytemp_long2 As Integer()
             I_Arraytemp_long2 = Me.GetAddressArray()
 
             ' Overwrites the rebuilt list with the values now held in Data_23, keeping its length.
-            myAdwin.GetData_Long(23, _
-                    I_Arraytemp_long2(0), _
-                    1, _
-                    I_Arraytemp_long2.Length)
+            I_Arraytemp_long2 = myAdwin.Datas(23).GetAsInteger(1, I_Arraytemp_long2.Length)
 
             ' The serial number is stored as "-".
             Dim EEPROM As New ModulEEPROM(Me.myModultyp, Me.myModulcode, "-", I_Arraytemp_long2)
@@ -805,7 +791,6 @@ Partial Public Class AinKalibrierung2
 
     Try
       If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-        myAdwin.Last_Error = 0
 
         Dim StartIndex As Integer
         Dim I_Arraytemp_long(3) As Integer
@@ -813,7 +798,7 @@ Partial Public Class AinKalibrierung2
         StartIndex = mySteckplatz * 128 + 67
         ' Reads 4 values from the same block that SetStateMachineOnAdwin writes; element 1 is the
         ' controller's state.
-        myAdwin.GetData_Long(5, I_Arraytemp_long(0), StartIndex, I_Arraytemp_long.Length)
+        I_Arraytemp_long = myAdwin.Datas(5).GetAsInteger(StartIndex, I_Arraytemp_long.Length)
 
         Select Case I_Arraytemp_long(1)
           ' A higher controller state is the only way past the waiting states 3, 6, 9, 81, 84 and
@@ -830,7 +815,7 @@ Partial Public Class AinKalibrierung2
             Dim I_Arraytemp_long2() As Integer
             ReDim I_Arraytemp_long2(0)
             I_Arraytemp_long2(0) = Me.myState
-            myAdwin.SetData_Long(5, I_Arraytemp_long2(0), StartIndex + 1, I_Arraytemp_long2.Length)
+            myAdwin.Datas(5).SetAsInteger(StartIndex + 1, I_Arraytemp_long2.Length, I_Arraytemp_long2)
             Me.Timer1.Enabled = True
 
           Case Else

@@ -3,14 +3,14 @@ Imports ADwin.Driver
 Friend NotInheritable Class AoutC2Adwin
     ''' <summary>
     ''' Writes values.Length consecutive Data_5 entries starting at index. It returns False without
-    ''' touching the device unless the state is Verbunden. An ADwinSystemException sets the state to
-    ''' Gestoert, so every later call returns False until the state is set back to Verbunden. Other
+    ''' touching the device unless the state is OK. An ADwinSystemException sets the state to
+    ''' Gestoert, so every later call returns False until the state is set back to OK. Other
     ''' exceptions propagate to the caller.
     ''' </summary>
     Friend Shared Function SendDataToADwin(ByVal index As Integer, ByVal values() As Integer, _
                                        ByVal adwin As ADwinSystem, ByRef verbindungszustand As Parameter.VerbindungsZustaende) As Boolean
 
-        If verbindungszustand <> Parameter.VerbindungsZustaende.Verbunden Then
+        If verbindungszustand <> Parameter.VerbindungsZustaende.OK Then
             Return False
         End If
 
@@ -29,7 +29,7 @@ Friend NotInheritable Class AoutC2Adwin
     Friend Shared Function GetDataFromADwin(ByVal index As Integer, ByRef values() As Integer, _
                                       ByVal adwin As ADwinSystem, ByRef verbindungszustand As Parameter.VerbindungsZustaende) As Boolean
 
-        If verbindungszustand <> Parameter.VerbindungsZustaende.Verbunden Then
+        If verbindungszustand <> Parameter.VerbindungsZustaende.OK Then
             Return False
         End If
 

@@ -285,9 +285,9 @@ Public Class AoutKanal
 
 #Region "Implementierung Interface IVerbindung"
     Private myVerbindungszustand As Parameter.VerbindungsZustaende
-    Public Event VerbindungGestoert As IVerbindung.VerbindungGestoertEventHandler
+    Public Event VerbindungGestoert As IVerbindung.VerbindungGestoertEventHandler Implements IVerbindung.VerbindungGestoert
 
-    Public Property Verbindungszustand() As Parameter.VerbindungsZustaende
+    Public Property Verbindungszustand() As Parameter.VerbindungsZustaende Implements IVerbindung.Verbindungszustand
         Get
             Return myVerbindungszustand
         End Get

@@ -5,7 +5,7 @@ Public Class DIO8_D12
 
     Private pVerbindungszustand As Parameter.VerbindungsZustaende
 
-    Friend Property Verbindungszustand() As Parameter.VerbindungsZustaende
+    Friend Property Verbindungszustand() As Parameter.VerbindungsZustaende Implements IVerbindung.Verbindungszustand
         Get
             Return pVerbindungszustand
         End Get
@@ -40,7 +40,7 @@ Public Class DIO8_D12
 
     Public Event ModulAusgewaehlt(ByVal Sender As Object, ByVal e As System.EventArgs)
     Public Event SubFormClosing(ByVal sender As Object)
-    Public Event VerbindungGestoert As IVerbindung.VerbindungGestoertEventHandler
+    Public Event VerbindungGestoert As IVerbindung.VerbindungGestoertEventHandler Implements IVerbindung.VerbindungGestoert
 
 #Region " Initialisierung und Beendigung"
     Public Sub New(ByVal modul As IBasismodulDaten)

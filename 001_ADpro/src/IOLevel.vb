@@ -2,6 +2,11 @@ Public Class IOLevel
     Inherits BasisFenster1
     Implements IVerbindung
     Public Event StartMelvaDexEvent(ByVal sender As Object, ByVal e As System.EventArgs)
+
+    Public Sub New(ByVal Moduladresse As Integer, ByVal Steckplatz As Integer, ByVal Modultext As String, ByVal Modulcode As Integer, ByVal Modultyp As Parameter.Modultypen, ByRef Adwin As ADwin.Driver.ADwinSystem)
+        MyBase.New(Moduladresse, Steckplatz, Modultext, Modulcode, Modultyp, Adwin)
+        InitializeComponent()
+    End Sub
     Private myVerbindungszustand As Parameter.VerbindungsZustaende
     Public Event VerbindungGestoert As IVerbindung.VerbindungGestoertEventHandler Implements IVerbindung.VerbindungGestoert
     Public Property Verbindungszustand() As Parameter.VerbindungsZustaende Implements IVerbindung.Verbindungszustand

@@ -4,4 +4,5 @@
 Public Interface IVerbindung
     ' Definition von Events
     Event VerbindungGestoert(Sender As Object, e As EventArgs)
+    Property Verbindungszustand() As Parameter.VerbindungsZustaende
 End Interface

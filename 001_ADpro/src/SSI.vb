@@ -10,7 +10,7 @@ Public Class SSI
     Public Event VerbindungGestoert As IVerbindung.VerbindungGestoertEventHandler Implements IVerbindung.VerbindungGestoert
 
     Public Sub New(ByVal Moduladresse As Integer, ByVal Steckplatz As Integer, ByVal Modultext As String, ByVal Modulcode As Integer, _
-                   ByVal Modultyp As Parameter.Modultypen, ByRef Adwin As Valdavio.AdwinClass, ByRef Verbindungszustand As Parameter.VerbindungsZustaende)
+                   ByVal Modultyp As Parameter.Modultypen, ByRef Adwin As ADwin.Driver.ADwinSystem, ByRef Verbindungszustand As Parameter.VerbindungsZustaende)
         MyBase.New(Moduladresse, Steckplatz, Modultext, Modulcode, Modultyp, Adwin)
 
         'Dieser Aufruf ist für den Windows Form-Designer erforderlich.
@@ -136,13 +136,13 @@ Public Class SSI
             If Verbindungszustand = ADpro.Parameter.VerbindungsZustaende.OK Then
                 ' The address depends on the slot: slot 1 gives 165. The write is skipped unless
                 ' the connection is OK, and the setter repeats it when the state returns to OK.
-                myAdwin.SetDataLong(SsiConfig, 5, mySteckplatz * 128 + 37)
+                myAdwin.Datas(5).SetAsInteger(mySteckplatz * 128 + 37, SsiConfig.Length, SsiConfig)
             End If
 
             ' The base clock is 10000 kHz, so divider 200 shows 50 kHz and divider 255 shows 39
             ' kHz.
             LabelClock.Text = String.Format(" = {0} kHz", CInt(10000 / CInt(ComboBoxClock.SelectedItem)))
-        Catch ex As Valdavio.AdwinException
+        Catch ex As ADwin.Driver.ADwinSystemException
             Verbindungszustand = ADpro.Parameter.VerbindungsZustaende.Gestoert
             ShowErrorMessage("CO4-D - Adwin Error", ex.Message)
         Catch ex As Exception
@@ -227,7 +227,7 @@ Public Class SSI
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 Dim SSIPosition(1) As Integer
                 ' Two consecutive values are read, one per channel. Slot 1 reads from 241.
-                SSIPosition = myAdwin.GetDataLong(5, mySteckplatz * 128 + 113, SSIPosition.Length)
+                SSIPosition = myAdwin.Datas(5).GetAsInteger(mySteckplatz * 128 + 113, SSIPosition.Length)
 
                 LabelSsiValue1.Tag = SSIPosition(0)
                 LabelSsiValue1.Text = String.Format("{0}", LabelSsiValue1.Tag)
@@ -237,7 +237,7 @@ Public Class SSI
                 UpdateValues()
             End If
             Timer1.Enabled = True
-        Catch ex As Valdavio.AdwinException
+        Catch ex As ADwin.Driver.ADwinSystemException
             Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
             ShowErrorMessage("CO4-D - Adwin Error", ex.Message)
         Catch ex As Exception
@@ -246,6 +246,7 @@ Public Class SSI
     End Sub
 
     Protected Overrides Sub OnActivated(ByVal e As System.EventArgs)
+        Me.BasisFenster1_Activated(Me, e)
         Timer1.Enabled = Not myStartUp And Verbindungszustand = Parameter.VerbindungsZustaende.OK
     End Sub
 
@@ -254,7 +255,10 @@ Public Class SSI
         ' Closing only hides the window, so the same instance and its settings are reused.
         e.Cancel = True
         Me.Hide()
+        RaiseEvent SubFormClosing(Me)
     End Sub
+
+    Public Event SubFormClosing(ByVal sender As Object)
 
 #End Region
 

@@ -28,7 +28,7 @@ Partial Class ScanForm
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents butscan As System.Windows.Forms.Button
     Friend WithEvents LabelHex As System.Windows.Forms.Label
-    Friend WithEvents DeviceNoBox1 As ADwin.ADtools.DeviceComboBox
+    Friend WithEvents DeviceNoBox1 As Valdavio.DeviceNoBox
     Friend WithEvents butCancel As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> _
@@ -49,7 +49,7 @@ Partial Class ScanForm
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.butCancel = New System.Windows.Forms.Button
         Me.butscan = New System.Windows.Forms.Button
-        Me.DeviceNoBox1 = New ADwin.ADtools.DeviceComboBox
+        Me.DeviceNoBox1 = New Valdavio.DeviceNoBox
         Me.gbxBtlFilePath.SuspendLayout()
         Me.gbxCpuModul.SuspendLayout()
         Me.gbxOptions.SuspendLayout()

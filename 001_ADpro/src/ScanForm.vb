@@ -33,7 +33,13 @@ Public Class ScanForm
         butOpen.Enabled = Not chbBtlFilePath.Checked
         chbAppStart.Checked = My.Settings.UseAsDefault
         ' A false result blocks the auto-scan in Scan_VisibleChanged.
-        deviceNoOk = DeviceNoBox1.SetDeviceNumber(My.Settings.DeviceNumber)
+        Try
+            DeviceNoBox1.UpdateDevices()
+            DeviceNoBox1.DeviceNo = My.Settings.DeviceNumber
+            deviceNoOk = True
+        Catch ex As Valdavio.DeviceNumberUnknownException
+            deviceNoOk = False
+        End Try
         If Not deviceNoOk Then MessageBox.Show( _
             String.Format("The Device No. {0} no longer exists.", My.Settings.DeviceNumber) _
             & vbCr & vbCr & "Please selected a new one and " & vbCr & "set the processor type properly.", _
@@ -41,7 +47,7 @@ Public Class ScanForm
     End Sub
     Private Sub saveSettings()
         My.Settings.Prozessor = CType(cbxProzessor.SelectedValue, ProcessorType)
-        My.Settings.DeviceNumber = DeviceNoBox1.DeviceNumber
+        My.Settings.DeviceNumber = DeviceNoBox1.DeviceNo
         My.Settings.UseDefaultBtlFilePath = chbBtlFilePath.Checked
         My.Settings.BtlFilePath = tbxBtlFilePath.Text
         My.Settings.UseAsDefault = chbAppStart.Checked
@@ -89,7 +95,7 @@ Public Class ScanForm
         Dim sb As New System.Text.StringBuilder(1000)
         sb.Append("You are going to scan the ADwin-Pro system with the")
         ' The number is shown in hexadecimal, e.g. 336 gives "150hex".
-        sb.AppendFormat(" Device No. {0}hex. ", Hex(DeviceNoBox1.DeviceNumber))
+        sb.AppendFormat(" Device No. {0}hex. ", Hex(DeviceNoBox1.DeviceNo))
         sb.Append("All running processes will be stopped and the modules")
         sb.Append(" will be set to initial status. Consider the consequences")
         sb.Append(" on the process connected to your ADwin-Pro system")
@@ -110,7 +116,7 @@ Public Class ScanForm
 
         Me.Enabled = False
         Try
-            scanner.Scan(DeviceNoBox1.DeviceNumber, _
+            scanner.Scan(DeviceNoBox1.DeviceNo, _
                 CType(cbxProzessor.SelectedItem, ProcessorFiles), tbxBtlFilePath.Text, 5000L)
             Select Case scanner.ScanErgebnis
                 Case Parameter.ScanErgebnis.Success

@@ -36,7 +36,7 @@ Public Class ThermoKanal
             ' Formatting uses the unit in effect at this moment, so set Einheit first. A later
             ' Einheit change leaves the shown text as it is.
             Select Case myEinheit
-                Case ThermoelementEinheiten.mV, ThermoelementEinheiten.uV, ThermoelementEinheiten.Carrier
+                Case ThermoelementEinheiten.Millivolt, ThermoelementEinheiten.GradCelsius, ThermoelementEinheiten.GradFahrenheit
                     ' One decimal in the current culture, e.g. 23.46 shows as 23.5.
                     LabelWert.Text = String.Format("{0:0.0}", value)
                 Case Else

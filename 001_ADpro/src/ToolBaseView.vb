@@ -77,9 +77,9 @@ Public Class ToolBaseView
     Public Sub SetConnectionState(ByVal connectionState As Parameter.VerbindungsZustaende) _
         Implements IToolBaseView.SetConnectionState
         Select Case connectionState
-            Case Parameter.VerbindungsZustaende.Verbunden
+            Case Parameter.VerbindungsZustaende.OK
                 ClearStatus()
-            ' Every state other than Verbunden shows the warning.
+            ' Every state other than OK shows the warning.
             Case Else
                 SetStatus("Connection discontinued", My.Resources.AusrufezeichenKlein)
         End Select

@@ -48,7 +48,9 @@ Partial Public Class basisModul
     Private myModulkanalanzahl As Int32
     Private myStorage As Storage
     Private myCnt1632 As Cnt1632
-    Private mySSI3 As SSI3
+    Private mySSI3 As SSI
+    Private myAinCalibration2 As AinKalibrierung2
+    Private myIOLevelView As IOLevelView
     Private myCO4 As CO4
     Private myAout116 As Aout116
     Private _cnt As CNT
@@ -1665,7 +1667,7 @@ ByVal e As EventArgs)
         ' this relies on the RemoveHandler done when that window was opened.
         If sender Is myAoutCalibration Then
             AddHandler DoubleClick, AddressOf ShowAnalogOutputs
-        ElseIf sender Is myAinCalibration Then
+        ElseIf sender Is myAinCalibration OrElse sender Is myAinCalibration2 Then
             AddHandler DoubleClick, AddressOf ShowAnalogInputs
         End If
 
@@ -1828,7 +1830,7 @@ ByVal e As EventArgs)
             If IsNothing(mySSI3) OrElse mySSI3.IsDisposed Then
                 ' Same rule as the counter window: a channel count of 0 opens nothing.
                 If Not Me.Modulkanalanzahl = 0 Then
-                    mySSI3 = New SSI3
+                    mySSI3 = New SSI(myModuladresse, Slot, myModulBezeichner, myModulcode, myModultyp, myAdwinSystem, myVerbindungszustand)
                     mySSI3.Owner = Me.ParentForm
                     mySSI3.Tag = Me
                     myFormList.Add(mySSI3)
@@ -1890,7 +1892,8 @@ ByVal e As EventArgs)
                 End If
             End If
 
-            If Not (IsNothing(_can) Or _can.IsDisposed) Then
+            If Not (IsNothing(_can) OrElse _can.IsDisposed) Then
+                If Not _can.Visible Then _windowCount += 1 'windowcount bei erstmaligem öffnen erhöhen
                 _can.Show()
                 _can.BringToFront()
             End If
@@ -2178,6 +2181,143 @@ ByVal e As EventArgs)
         End If
     End Sub
 
+    Private Sub ShowCO4(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IsNothing(myCO4) OrElse myCO4.IsDisposed Then
+            myCO4 = New CO4(myModuladresse, Slot, myModulBezeichner, myModulcode, myModultyp, myAdwinSystem, myVerbindungszustand)
+            myCO4.Owner = Me.ParentForm
+            ClearFormList(myCO4.GetType)
+            myFormList.Add(myCO4)
+            AddHandler myCO4.ModulAusgewaehlt, AddressOf basisModul_Click
+            AddHandler myCO4.VerbindungGestoert, AddressOf VerbindungGestoertHandler 'Eventhandler zufügen
+        End If
+        myCO4.Show()
+        myCO4.BringToFront()
+    End Sub
+
+    Private Sub ShowCnt1632(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IsNothing(myCnt1632) OrElse myCnt1632.IsDisposed Then
+            myCnt1632 = New Cnt1632(myModuladresse, Slot, myModulBezeichner, myModulcode, myModultyp, myModulkanalanzahl, myAdwinSystem, myVerbindungszustand)
+            myCnt1632.Owner = Me.ParentForm
+            ClearFormList(myCnt1632.GetType)
+            myFormList.Add(myCnt1632)
+            AddHandler myCnt1632.ModulAusgewaehlt, AddressOf basisModul_Click
+            AddHandler myCnt1632.VerbindungGestoert, AddressOf VerbindungGestoertHandler 'Eventhandler zufügen
+        End If
+        myCnt1632.Show()
+        myCnt1632.BringToFront()
+    End Sub
+
+    ''' <summary>
+    ''' All RS modules share the RS parameters and FIFOs, so a window opens only with the one RS
+    ''' token of the main window; RSxxxClosed gives it back.
+    ''' </summary>
+    Private Sub ShowRSxxx(ByVal sender As Object, ByVal e As System.EventArgs)
+        If AskForMelvaDexStop() = True Then
+            If IsNothing(myRSxxx) OrElse myRSxxx.IsDisposed Then
+                If Not myRsToken Then myRsToken = myRsTokenProvider.GetRsToken()
+                If Not myRsToken Then
+                    MessageBox.Show("Only one RS module window can be opened at the same time.", "RS Info", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Return
+                End If
+                myRSxxx = New RSxxx(myModuladresse, Slot, myModulBezeichner, myModulcode, myModultyp, myAdwinSystem, myVerbindungszustand)
+                myRSxxx.Owner = Me.ParentForm
+                ClearFormList(myRSxxx.GetType)
+                myFormList.Add(myRSxxx)
+                AddHandler myRSxxx.ModulAusgewaehlt, AddressOf basisModul_Click
+                AddHandler myRSxxx.VerbindungGestoert, AddressOf VerbindungGestoertHandler 'Eventhandler zufügen
+                AddHandler myRSxxx.Closed, AddressOf RSxxxClosed
+            End If
+            If Not myRSxxx.Visible Then _windowCount += 1 'windowcount bei erstmaligem öffnen erhöhen
+            myRSxxx.Show()
+            myRSxxx.BringToFront()
+        End If
+    End Sub
+
+    Private Sub ShowAnalogInputs(ByVal sender As Object, ByVal e As System.EventArgs)
+        If AskForMelvaDexStop() = True Then
+            If IsNothing(myAin) OrElse myAin.IsDisposed Then
+                ' Unresolved codes have no channels; they open nothing until a variant is chosen.
+                If Me.Modulkanalanzahl = 0 Then Return
+                myAin = New Ain(myModulkanalanzahl, myModuladresse, Slot, myModulBezeichner, myModulcode, myAdwinSystem)
+                myAin.Owner = Me.ParentForm
+                ClearFormList(myAin.GetType)
+                myFormList.Add(myAin)
+                AddHandler myAin.ModulAusgewaehlt, AddressOf basisModul_Click
+                AddHandler myAin.VerbindungGestoert, AddressOf VerbindungGestoertHandler 'Eventhandler zufügen
+                AddHandler myAin.SubFormClosing, AddressOf SubFormClosing_Handler
+            End If
+            If Not myAin.Visible Then _windowCount += 1 'windowcount bei erstmaligem öffnen erhöhen
+            myAin.Show()
+            myAin.BringToFront()
+        End If
+    End Sub
+
+    Private Sub AinCalibration2a(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IsNothing(myAinCalibration2) OrElse myAinCalibration2.IsDisposed Then
+            If MessageBox.Show("The ADwin-Pro modules are accurately calibrated by the manufacturer." + vbLf + _
+            "Improper calibration will cause incorrect input values." + vbLf + _
+            "It is strongly recommended not to change the calibration values!" + vbLf + _
+            "All other module windows will be closed." + vbLf + vbLf + _
+            "        Do you really want to enter the calibration window?", "Calibration Warning", _
+            MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.Yes Then Return
+            If Not IsNothing(myAin) AndAlso Not myAin.IsDisposed Then myAin.Close()
+            If AskForMelvaDexStop() = False Then Return
+            _windowCount += 1 'windowcount bei erstmaligem öffnen erhöhen
+            myAinCalibration2 = New AinKalibrierung2(myModulkanalanzahl, myModuladresse, Slot, myModulBezeichner, myModulcode, myModultyp, myAdwinSystem, myVerbindungszustand)
+            myAinCalibration2.Owner = Me.ParentForm
+            ClearFormList(myAinCalibration2.GetType)
+            myFormList.Add(myAinCalibration2)
+            AddHandler myAinCalibration2.ModulAusgewaehlt, AddressOf basisModul_Click
+            AddHandler myAinCalibration2.VerbindungGestoert, AddressOf VerbindungGestoertHandler 'Eventhandler zufügen
+            AddHandler myAinCalibration2.Closed, AddressOf EnableAllMenueItmes
+            AddHandler myAinCalibration2.Closed, Sub(s, a) SubFormClosing_Handler(s)
+            RemoveHandler DoubleClick, AddressOf ShowAnalogInputs
+            ContextMenu.MenuItems.Item(0).Enabled = False
+        End If
+        myAinCalibration2.Show()
+        myAinCalibration2.BringToFront()
+    End Sub
+
+    Private Sub AoutC2_Show(ByVal sender As Object, ByVal e As System.EventArgs)
+        If MessageBox.Show("The ADwin-Pro modules are accurately calibrated by the manufacturer." + vbLf + _
+        "Improper calibration will cause incorrect output values." + vbLf + _
+        "It is strongly recommended not to change the calibration values!" + vbLf + _
+        "All other module windows will be closed." + vbLf + vbLf + _
+        "        Do you really want to enter the calibration window?", "Calibration Warning", _
+        MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
+
+            If Not IsNothing(myAout) AndAlso Not myAout.IsDisposed Then
+                myAout.Close()
+            End If
+
+            If AskForMelvaDexStop() = True Then
+                _windowCount += 1 'windowcount bei erstmaligem öffnen erhöhen
+
+                Dim myAoutC2 As New AoutC2(Me)
+                myAoutC2.Owner = Me.ParentForm
+                myAoutC2.Tag = Me
+
+                AddHandler myAoutC2.ModulAusgewaehlt, AddressOf basisModul_Click
+                AddHandler myAoutC2.Closed, AddressOf EnableAllMenueItmes
+                AddHandler myAoutC2.SubFormClosing, AddressOf SubFormClosing_Handler
+                AddHandler myAoutC2.VerbindungGestoert, AddressOf VerbindungGestoertHandler 'Eventhandler zufügen
+
+                myAoutC2.ShowDialog()
+                myAoutC2.Dispose()
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A variant chosen for an unclear module code: the scan results get the new code, and the
+    ''' main window builds the tile anew.
+    ''' </summary>
+    Private Sub SetModultyp(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Variante As cMyMenueItem = CType(sender, cMyMenueItem)
+        myScan.ChangeModuleCode(Slot, Variante.Modulcode)
+        RaiseEvent ModulcodeGeandert(Me, New ModulCodeChangedEventArgs(Slot))
+    End Sub
+
 #End Region ' Show Modulespecific
 
 #End Region ' Menu Item Hadler
@@ -2393,7 +2533,7 @@ ByVal e As EventArgs)
     ''' <summary>
     ''' The internal slot index. Headlines display it as Modulsteckplatz + 1.
     ''' </summary>
-    Friend ReadOnly Property Modulsteckplatz() As Int32
+    Friend ReadOnly Property Modulsteckplatz() As Int32 Implements IBasismodulDaten.Modulsteckplatz
         Get
             Return Slot
         End Get
@@ -2439,7 +2579,7 @@ ByVal e As EventArgs)
         End Set
     End Property
 #Region "Wird in myForm gesetzt"
-    Friend ReadOnly Property Adwin() As ADwinSystem
+    Friend ReadOnly Property Adwin() As ADwinSystem Implements IBasismodulDaten.Adwin
         Get
             Return myAdwinSystem
         End Get
