@@ -28,6 +28,7 @@ Partial Class About
     Friend WithEvents LabelProcessArchitecture As System.Windows.Forms.Label
     Friend WithEvents LabelFramework As System.Windows.Forms.Label
     Friend WithEvents labWebsite As System.Windows.Forms.LinkLabel
+    Friend WithEvents butOk As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -92,6 +93,12 @@ Partial Class About
         '
         'panMiddle
         '
+        Me.butOk = New System.Windows.Forms.Button
+        Me.butOk.Location = New System.Drawing.Point(320, 140)
+        Me.butOk.Name = "butOk"
+        Me.butOk.Size = New System.Drawing.Size(75, 23)
+        Me.butOk.Text = "OK"
+        Me.panMiddle.Controls.Add(Me.butOk)
         Me.panMiddle.Controls.Add(Me.LabelFramework)
         Me.panMiddle.Controls.Add(Me.LabelProcessArchitecture)
         Me.panMiddle.Controls.Add(Me.LabelCLRVersion)
@@ -168,6 +175,7 @@ Partial Class About
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.MinimizeBox = False
+        Me.AcceptButton = Me.butOk
         Me.Name = "About"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "About"

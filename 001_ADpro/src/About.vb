@@ -61,7 +61,7 @@ Public Class About
             If(IntPtr.Size = 8, "64-bit", "32-bit")
     End Sub
 
-    Private Sub butOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOk.Click
         Close()
     End Sub
 
