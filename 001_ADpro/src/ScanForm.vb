@@ -25,9 +25,9 @@ Public Class ScanForm
         End If
         cbxProzessor.SelectedValue = My.Settings.Prozessor
         ' If this changes Checked, CheckedChanged fills in the default directory, so the saved
-        ' path must be assigned afterwards.
+        ' path must be assigned afterwards; with "Use default" the default directory is used.
         chbBtlFilePath.Checked = My.Settings.UseDefaultBtlFilePath
-        tbxBtlFilePath.Text = My.Settings.BtlFilePath
+        tbxBtlFilePath.Text = If(chbBtlFilePath.Checked, ADwinSystem.GetBtlDirectory, My.Settings.BtlFilePath)
         ' Set here too, because CheckedChanged does not fire when Checked keeps its value.
         tbxBtlFilePath.Enabled = Not chbBtlFilePath.Checked
         butOpen.Enabled = Not chbBtlFilePath.Checked

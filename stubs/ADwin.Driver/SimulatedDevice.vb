@@ -108,7 +108,7 @@ Namespace Global.ADwin.Driver
 
         Friend Shared ReadOnly Property AssemblyFolder As String
             Get
-                Return Path.GetDirectoryName(GetType(SimulatedDevice).Assembly.Location)
+                Return AppDomain.CurrentDomain.BaseDirectory
             End Get
         End Property
 
