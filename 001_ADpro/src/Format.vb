@@ -35,10 +35,13 @@ Public Class Format
                 ' Each branch puts a prefix in front of the unit the caller passed in, so "V"
                 ' becomes "kV"; a magnitude of 10^15 or more gets "?".
                 ReturnUnit = "n" & ReturnUnit
+                Value *= 10 ^ 9
             ElseIf Math.Abs(Value) < 10 ^ -3 Then
                 ReturnUnit = "µ" & ReturnUnit
+                Value *= 10 ^ 6
             ElseIf Math.Abs(Value) < 10 ^ 0 Then
                 ReturnUnit = "m" & ReturnUnit
+                Value *= 10 ^ 3
             ElseIf Math.Abs(Value) < 10 ^ 3 Then
                 ' Nominale Zahl
             ElseIf Math.Abs(Value) < 10 ^ 6 Then
