@@ -189,9 +189,9 @@ Public Class DeviceNumberClass
     End Function
 
     ''' <summary>
-    ''' Builds eight dash-separated hex pairs: element 1 fills bytes 0 to 3, element 0 fills bytes 4
-    ''' to 7, and the loop prints from byte 7 down. Example: element 0 = &amp;H0000A1B2, element 1 =
-    ''' &amp;HC3D4E5F6 gives "00-00-A1-B2-C3-D4-E5-F6".
+    ''' Builds six dash-separated hex pairs: element 1 fills bytes 0 to 3, element 0 fills bytes 4
+    ''' to 7, and the loop prints from byte 5 down. Example: element 0 = &amp;H0000A1B2, element 1 =
+    ''' &amp;HC3D4E5F6 gives "A1-B2-C3-D4-E5-F6".
     ''' </summary>
     Private Function getMac(ByVal valueArray() As Integer) As String
         Dim i As Integer
@@ -205,7 +205,7 @@ Public Class DeviceNumberClass
             BitConverter.GetBytes(valueArray(1)).CopyTo(byteArray, 0)
             BitConverter.GetBytes(valueArray(0)).CopyTo(byteArray, 4)
 
-            For i = 7 To 0 Step -1
+            For i = 5 To 0 Step -1
                 tmpstr = Hex(Convert.ToInt32(byteArray(i))).ToUpper
                 ' Hex drops leading zeros, so a byte of 5 is padded to "05" to keep every group
                 ' two digits.

@@ -279,6 +279,8 @@ Public Class DeviceNumber
             deviceNumbers.Sort()
 
             bm.ResumeBinding()
+            ' Mono's ResumeBinding does not reload the combo box from the list; Refresh does.
+            DirectCast(bm, CurrencyManager).Refresh()
 
             cobDevices.SelectedValue = actualValue
             ' A number that is no longer listed leaves SelectedValue as Nothing; fall back to

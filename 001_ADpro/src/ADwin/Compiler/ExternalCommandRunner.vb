@@ -63,6 +63,8 @@ Public Class ExternalCommandRunner
             RunCommand = -1
         Else
             'command executed succesfully,return Stdout and Errorlevel
+            ' The timed wait returns before the asynchronous reads are done; this one waits for them.
+            CommandProcess.WaitForExit()
             Stdout = stdOutBuilder.ToString
             StdErr = stdErrBuilder.ToString
             RunCommand = CommandProcess.ExitCode
