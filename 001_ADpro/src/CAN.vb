@@ -1,8 +1,192 @@
 ''' <summary>
-''' SKELETON - to be written.
+''' Window of a CAN module: one tab per channel with its 15 message objects (CanChannel rows). The
+''' Configure button of a tab opens the channel's CANKonfiguration; its Open Interface writes the
+''' configuration, the Send button of a transmit row sends that row's bytes, and a 300 ms timer
+''' shows what the receive rows got.
+''' The window and the device process share the module's block in Data_5 (Modulsteckplatz * 128 +
+''' the offsets of Parameter.CAN):
+'''   Kanal1Zustand, Kanal2Zustand  CAN_ZUSTAENDE of the channel. The PC writes it last, after the
+'''                                 words below: Initialisierung, Senden or InterfaceDeaktiviert;
+'''                                 the device answers Empfangen once it has done the job.
+'''   AktuellerKanal                the channel the Initialisierung and Transmit words are for
+'''   Initialisierung (16 words)    baud rate in Hz, then the identifiers of objects 1 to 15, with
+'''                                 &amp;H20000000 added to a 29 bit identifier
+'''   Kanal1/2MessageObjKonfig      bit n - 1: object n is enabled, bit n + 15: object n transmits
+'''   Transmit (4 words)            object number, DLC, bytes 0 to 3, bytes 4 to 7
+'''   Kanal1/2Receive (34 words)    bytes 0 to 7 of objects 1 to 15, then the DLCs of objects 1 to
+'''                                 15 (0 = nothing received yet)
+''' Bytes are packed four to a word, lowest byte first. The device takes the identifier of a sent
+''' frame from its object's configuration and clears the channel's receive words on
+''' Initialisierung.
 ''' </summary>
 Public Class CAN
     Inherits Basisformular
 
     Public Event SubFormClosing(ByVal sender As Object)
+
+    Private Modul As IBasismodulDaten
+    Private ReadOnly Konfigurationen As New List(Of CANKonfiguration)
+    Private ReadOnly Zeilen As New List(Of List(Of CanChannel))
+    Private ReadOnly Zustandsanzeigen As New List(Of Label)
+    Private WithEvents AdwinTimer As New Timer With {.Interval = 300}
+    Private Shared ReadOnly ZustandsTexte() As String = {"Interface closed", "Initialising", "Interface open", "Sending"}
+
+    Private Sub CAN_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Modul = CType(Me.Tag, IBasismodulDaten)
+        ' CAN 1LS, CAN 2LS and the PRO2 CAN 2 LS are low speed modules.
+        Dim Geschwindigkeit = CANKonfiguration.CanSpeedTypes.HS
+        If {18, 19, 3635}.Contains(Modul.Modulcode) Then Geschwindigkeit = CANKonfiguration.CanSpeedTypes.LS
+        Dim Kanaele As New TabControl With {.Dock = DockStyle.Fill}
+        For k = 1 To Modul.Modulkanalanzahl
+            Dim Konf As New CANKonfiguration(k, Geschwindigkeit) With {.Owner = Me}
+            AddHandler Konf.CanOpenInterface, AddressOf OpenInterface
+            AddHandler Konf.CanCloseInterface, AddressOf CloseInterface
+            AddHandler Konf.FocusModul, AddressOf Basisformular_Activated
+            Konfigurationen.Add(Konf)
+
+            Dim Seite As New TabPage("Channel " & k)
+            Dim Knopf As New Button With {.Text = "Configure...", .Tag = k, .Location = New Point(4, 4), .Width = 90}
+            AddHandler Knopf.Click, AddressOf Konfigurieren
+            Dim Anzeige As New Label With {.Location = New Point(100, 9), .AutoSize = True, .Text = ZustandsTexte(0)}
+            Seite.Controls.AddRange({Knopf, Anzeige})
+            Zustandsanzeigen.Add(Anzeige)
+            Zeilen.Add(New List(Of CanChannel))
+            For n = 1 To CanConfigChannel.MessageObjectsPerChannel
+                Dim Zeile As New CanChannel(k, n) With {.Location = New Point(4, 8 + n * 25), .Enabled = False}
+                AddHandler Zeile.SendMessageObjectEvent, AddressOf Senden
+                Seite.Controls.Add(Zeile)
+                Zeilen(k - 1).Add(Zeile)
+            Next
+            Kanaele.TabPages.Add(Seite)
+        Next
+        PanelValues.Controls.Add(Kanaele)
+        PanelValues.Height = 16 * 25 + 40
+        GroupBoxInstructions.Controls.Add(New Label With {.Dock = DockStyle.Fill, .Text =
+            "Configure... sets the baud rate and message objects of a channel and opens its interface. " &
+            "Send transmits the bytes of a transmit object; receive objects show the bytes they get."})
+        Me.ShowConfiguration = False
+        ShowConfigurationToolStripMenuItem.Visible = False
+        Me.ShowInstructions = True
+        Me.ClientSize = New Size(470, Me.ClientSize.Height)
+        Me.CenterToParent()
+    End Sub
+
+    Private Sub Konfigurieren(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Konf = Konfigurationen(CInt(CType(sender, Button).Tag) - 1)
+        Konf.Show()
+        Konf.BringToFront()
+    End Sub
+
+    Private Sub OpenInterface(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Konf = CType(sender, CANKonfiguration), k = Konf.Kanalnummer
+        Dim Init(CanConfigChannel.MessageObjectsPerChannel) As Integer, Maske As Integer
+        Init(0) = CInt(Konf.Baudrate)
+        For Each m In Konf.MessageObjects
+            Dim n = m.MessageObjectNummer, Zeile = Zeilen(k - 1)(n - 1)
+            Init(n) = m.MessageObjectIdentifier Or If(m.MessageObjectIdentifierSize = CanConfigChannel.MessagObjectIdentifierSizes.n29Bit, &H20000000, 0)
+            Zeile.Enabled = m.MessageObjectEnabled
+            Zeile.Direction = m.MessageObjectDirection
+            Zeile.Identifier = If(m.MessageObjectEnabled, Hex(m.MessageObjectIdentifier), "-")
+            If m.MessageObjectEnabled Then Maske = Maske Or 1 << (n - 1) Or If(Zeile.Direction = CanConfigChannel.MessageObjectDirections.Transmit, 1 << (n + 15), 0)
+        Next
+        AdwinZugriff(Sub()
+                         Schreiben(Parameter.CAN.AktuellerKanal, {k})
+                         Schreiben(Parameter.CAN.Initialisierung, Init)
+                         Schreiben(Parameter.CAN.Kanal1MessageObjKonfig + k - 1, {Maske})
+                         Schreiben(Parameter.CAN.Kanal1Zustand + k - 1, {CInt(Parameter.CAN_ZUSTAENDE.Initialisierung)})
+                     End Sub)
+        Konf.Zustand = Parameter.CAN_ZUSTAENDE.Initialisierung
+    End Sub
+
+    Private Sub CloseInterface(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Konf = CType(sender, CANKonfiguration)
+        AdwinZugriff(Sub() Schreiben(Parameter.CAN.Kanal1Zustand + Konf.Kanalnummer - 1, {CInt(Parameter.CAN_ZUSTAENDE.InterfaceDeaktiviert)}))
+        Konf.Zustand = Parameter.CAN_ZUSTAENDE.InterfaceDeaktiviert
+        For Each Zeile In Zeilen(Konf.Kanalnummer - 1)
+            Zeile.Enabled = False
+        Next
+    End Sub
+
+    Private Sub Senden(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Zeile = CType(sender, CanChannel), Daten(1) As Integer
+        Buffer.BlockCopy(Zeile.Bytes, 0, Daten, 0, 8)
+        AdwinZugriff(Sub()
+                         Schreiben(Parameter.CAN.AktuellerKanal, {Zeile.CanChannelNumber})
+                         Schreiben(Parameter.CAN.Transmit, {Zeile.MessageObjectNumber, Zeile.Dlc, Daten(0), Daten(1)})
+                         Schreiben(Parameter.CAN.Kanal1Zustand + Zeile.CanChannelNumber - 1, {CInt(Parameter.CAN_ZUSTAENDE.Senden)})
+                     End Sub)
+    End Sub
+
+    Private Sub AdwinTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdwinTimer.Tick
+        AdwinZugriff(Sub()
+                         Dim Block = Modul.Adwin.Datas(5).GetAsInteger(Modul.Modulsteckplatz * 128 + 1, Parameter.CAN.Kanal2Receive + 33)
+                         For k = 1 To Zeilen.Count
+                             Zustandsanzeigen(k - 1).Text = ZustandsTexte(Block(k - 1))
+                             Dim Empfang(135) As Byte
+                             Buffer.BlockCopy(Block, (If(k = 1, Parameter.CAN.Kanal1Receive, Parameter.CAN.Kanal2Receive) - 1) * 4, Empfang, 0, 136)
+                             For Each Zeile In Zeilen(k - 1)
+                                 Dim Dlc = Empfang(119 + Zeile.MessageObjectNumber)
+                                 If Zeile.Enabled AndAlso Zeile.Direction = CanConfigChannel.MessageObjectDirections.Receive AndAlso Dlc > 0 Then
+                                     Dim Bytes(Dlc - 1) As Byte
+                                     Array.Copy(Empfang, (Zeile.MessageObjectNumber - 1) * 8, Bytes, 0, Dlc)
+                                     Zeile.Bytes = Bytes
+                                 End If
+                             Next
+                         Next
+                     End Sub)
+    End Sub
+
+    Private Sub Schreiben(ByVal Stelle As Integer, ByVal Werte() As Integer)
+        Modul.Adwin.Datas(5).SetAsInteger(Modul.Modulsteckplatz * 128 + Stelle, Werte.Length, Werte)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the access only while the connection is OK; a failing access marks the connection as
+    ''' lost, which the status bar and the tile show.
+    ''' </summary>
+    Private Sub AdwinZugriff(ByVal Zugriff As Action)
+        If Verbindungszustand <> Parameter.VerbindungsZustaende.OK Then Return
+        Try
+            Zugriff()
+        Catch ex As ADwin.Driver.ADwinSystemException
+            Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
+        End Try
+    End Sub
+
+    Protected Overrides Sub VerbindungszustandGeaendert()
+        TimerSchalten(Me, EventArgs.Empty)
+        PanelValues.Enabled = Verbindungszustand <> Parameter.VerbindungsZustaende.Gestoert
+    End Sub
+
+    Private Sub TimerSchalten(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        AdwinTimer.Enabled = Visible AndAlso Verbindungszustand = Parameter.VerbindungsZustaende.OK
+    End Sub
+
+    ''' <summary>
+    ''' Mono validates every child as a window closes, Windows only the active control; the rows'
+    ''' "--" boxes would throw there.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate()
+    End Function
+
+    Private Sub CAN_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        AdwinTimer.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Open interfaces are closed. A user close only hides the window, so it can be shown again;
+    ''' SubFormClosing is raised for every close reason.
+    ''' </summary>
+    Private Sub CAN_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        For Each Konf In Konfigurationen
+            If Konf.Zustand <> Parameter.CAN_ZUSTAENDE.InterfaceDeaktiviert Then Konf.CloseInterface()
+            Konf.Hide()
+        Next
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
+        RaiseEvent SubFormClosing(Me)
+    End Sub
 End Class

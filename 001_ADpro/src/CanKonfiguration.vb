@@ -38,6 +38,14 @@ Public Class CANKonfiguration
     End Sub
 
 
+    ''' <summary>
+    ''' Mono validates every child as a window closes, Windows only the active control; the
+    ''' identifiers of message objects on pages not yet shown would be refused there.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate()
+    End Function
+
     Private Sub InitForm()
         ' The list and the tabs are built once. Later calls keep the user's earlier choices.
         If _firstCall Then

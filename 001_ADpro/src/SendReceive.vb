@@ -152,15 +152,11 @@ Public Class SendReceive
                             myAdwin.Fifos(Fifonumber).SetAsInteger(Send)
 
                             SendBoxHistory.Data.AddRange(SendBox.Data.All)
+                            If mySendCarriageReturn Then
+                                SendBoxHistory.Data.Add(Convert.ToByte(13))
+                            End If
                             If mySendLineFeeds Then
                                 SendBoxHistory.Data.Add(Convert.ToByte(10))
-                                If mySendCarriageReturn Then
-                                    SendBoxHistory.Data.Add(Convert.ToByte(13))
-                                End If
-                            Else
-                                If mySendCarriageReturn Then
-                                    SendBoxHistory.Data.Add(Convert.ToByte(13))
-                                End If
                             End If
                         Else
                             'Fifo voll 

@@ -13,7 +13,7 @@ Namespace Global.ADwin.Driver
 
         Private Function Behaviours() As Action(Of Write)()
             Return {AddressOf ScanProcess, AddressOf PotiProcess, AddressOf RsProcess, AddressOf RsLoopback,
-                    AddressOf MelvaDexFlags, AddressOf ProcessCheck, AddressOf EchoOutputs}
+                    AddressOf MelvaDexFlags, AddressOf ProcessCheck, AddressOf EchoOutputs, AddressOf CanProcess}
         End Function
 
         ''' <summary>The one dispatch point: called after every write of the PC.</summary>
@@ -30,6 +30,7 @@ Namespace Global.ADwin.Driver
 
         Private Sub ClearState()
             Array.Clear(RsOpen, 0, RsOpen.Length)
+            CanObjekte.Clear()
         End Sub
 
         ''' <summary>Par_1 = 1: scan the rack into Data_1..4/25/26 and the inputs; Par_1 = 3: new addresses from Data_7.</summary>
