@@ -36,7 +36,7 @@ Public Class CAN
         ' CAN 1LS, CAN 2LS and the PRO2 CAN 2 LS are low speed modules.
         Dim Geschwindigkeit = CANKonfiguration.CanSpeedTypes.HS
         If {18, 19, 3635}.Contains(Modul.Modulcode) Then Geschwindigkeit = CANKonfiguration.CanSpeedTypes.LS
-        Dim Kanaele As New TabControl With {.Dock = DockStyle.Fill}
+        Dim Kanaele As New TabControl With {.Location = New Point(7, 0), .Size = New Size(450, 16 * 25 + 40)}
         For k = 1 To Modul.Modulkanalanzahl
             Dim Konf As New CANKonfiguration(k, Geschwindigkeit) With {.Owner = Me}
             AddHandler Konf.CanOpenInterface, AddressOf OpenInterface
@@ -60,14 +60,16 @@ Public Class CAN
             Kanaele.TabPages.Add(Seite)
         Next
         PanelValues.Controls.Add(Kanaele)
-        PanelValues.Height = 16 * 25 + 40
+        PanelValues.AutoSize = True
         GroupBoxInstructions.Controls.Add(New Label With {.Dock = DockStyle.Fill, .Text =
-            "Configure... sets the baud rate and message objects of a channel and opens its interface. " &
-            "Send transmits the bytes of a transmit object; receive objects show the bytes they get."})
+            "Configure... sets a channel's baud rate and message objects and opens it. " &
+            "Send transmits a transmit object's bytes; receive objects show what arrives."})
         Me.ShowConfiguration = False
         ShowConfigurationToolStripMenuItem.Visible = False
         Me.ShowInstructions = True
-        Me.ClientSize = New Size(470, Me.ClientSize.Height)
+        ' Mono shrinks an auto-sized form of docked panels to no width.
+        Me.AutoSize = False
+        Me.ClientSize = New Size(PanelValues.Padding.Horizontal + Kanaele.Width, MenuStrip1.Height + PanelValues.Height + PanelInstructions.Height + PanelAbstandhalterUnten.Height + StatusStrip1.Height)
         Me.CenterToParent()
     End Sub
 

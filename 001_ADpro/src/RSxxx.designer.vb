@@ -71,8 +71,6 @@ Partial Class RSxxx
         'RSxxx
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.AutoSize = True
-        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.ClientSize = New System.Drawing.Size(387, 579)
         Me.MinimumSize = New System.Drawing.Size(403, 435)
         Me.Name = "RSxxx"
