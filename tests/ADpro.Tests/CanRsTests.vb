@@ -45,19 +45,17 @@ Public Class CanRsTests
 
     <Fact>
     Public Sub RsKonfigurationSchreibtDieKanalworte()
-        Using h = Rack.Von(1)
-            Using d As New RSxxxKonfiguration(13, 12, 3, RSxxxKonfiguration.Schnittstellen.RS232, New ADwinSystem(1), Parameter.VerbindungsZustaende.OK, Parameter.ModulGeneration.Pro1)
-                d.Show()
-                d.ComboBoxTransferRate.SelectedValue = 1200
-                d.ComboBoxParity.SelectedValue = 2
-                d.ComboBoxDataBits.SelectedValue = 7
-                d.ComboBoxStopBits.SelectedValue = 1
-                d.ComboBoxHandshake.SelectedValue = 2
-                d.ButtonOpen.PerformClick()
-                Assert.Equal({2, 13, 3, 1200, 2, 7, 1, 2, 1}, New ADwinSystem(1).Datas(12).GetAsInteger(1, 9))
-                d.ButtonClose.PerformClick()
-                Assert.Equal({3, 13, 3, 1200, 2, 7, 1, 2, 1}, New ADwinSystem(1).Datas(12).GetAsInteger(1, 9))
-            End Using
+        Using d As New RSxxxKonfiguration(13, 12, 3, RSxxxKonfiguration.Schnittstellen.RS232, New ADwinSystem(1), Parameter.VerbindungsZustaende.OK, Parameter.ModulGeneration.Pro1)
+            d.Show()
+            d.ComboBoxTransferRate.SelectedValue = 1200
+            d.ComboBoxParity.SelectedValue = 2
+            d.ComboBoxDataBits.SelectedValue = 7
+            d.ComboBoxStopBits.SelectedValue = 1
+            d.ComboBoxHandshake.SelectedValue = 2
+            d.ButtonOpen.PerformClick()
+            Assert.Equal({2, 13, 3, 1200, 2, 7, 1, 2, 1}, New ADwinSystem(1).Datas(12).GetAsInteger(1, 9))
+            d.ButtonClose.PerformClick()
+            Assert.Equal({3, 13, 3, 1200, 2, 7, 1, 2, 1}, New ADwinSystem(1).Datas(12).GetAsInteger(1, 9))
         End Using
     End Sub
 
