@@ -834,10 +834,9 @@ Partial Public Class AinKalibrierung2
   End Sub
 
   Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
-    ' Stopped before disposing so no tick runs against disposed controls.
+    ' Stopped so no tick runs while the window closes. BasisFenster1's Closing handler is not
+    ' called: it would only hide the window, and Closed (EnableAllMenueItmes) would never come.
     Me.Timer1.Enabled = False
-
-    Me.Dispose()
 
   End Sub
 

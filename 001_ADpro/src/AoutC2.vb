@@ -239,7 +239,7 @@ Public Class AoutC2
 
     Private Shared Function ChannelValid(ByVal cb As ComboBox, ByVal ep As ErrorProvider, ByVal bs As BindingSource) As Boolean
         Dim BS_Step As AoutC2Step = DirectCast(bs.Current, AoutC2Step)
-        If Not IsNothing(cb.SelectedValue) And cb.SelectedValue.GetType Is GetType(Integer) Then
+        If Not IsNothing(cb.SelectedValue) AndAlso cb.SelectedValue.GetType Is GetType(Integer) Then
             BS_Step.Channel = CInt(cb.SelectedValue)
             Return True
         Else

@@ -104,13 +104,13 @@ Partial Public Class AoutKalibrierkanal
                     KanalArray(0) = myModuladresse
                 End If
 
-                ' Keep this order: both data arrays are written before Par 2 is set to 5.
-                Me.myAdwin.Datas.Item(9).SetAsInteger(KanalArray)
+                ' Keep this order: both data arrays are written before Par 1 is set to 5.
+                Me.myAdwin.Datas.Item(8).SetAsInteger(KanalArray)
                 'Wert an ADwin setzen
                 Dim iArray() As Integer = {CInt(myNum.Value)}
-                Me.myAdwin.Datas.Item(10).SetAsInteger(iArray)
+                Me.myAdwin.Datas.Item(9).SetAsInteger(iArray)
 
-                Me.myAdwin.Pars(2).Value = 5
+                Me.myAdwin.Pars(1).Value = 5
                 Select Case myNum.Name
                     Case "Gain"
                         ' oldGain/oldOffset only follow values that were actually sent.

@@ -219,7 +219,7 @@ Public Class Thermo
 
         Try
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-                Dim DimToIndex As Integer = myAnzahlKanaele - 1
+                Dim DimToIndex As Integer = myAnzahlKanaele
                 ' Datas(11) holds 16 values per slot, starting at 1. Example: slot 2 reads from
                 ' index 33.
                 Dim Index As Integer = mySteckplatz * 16 + 1
@@ -529,7 +529,7 @@ Public Class Thermo
                     Case Parameter.VerbindungsZustaende.OK
                         ' After reconnecting, the sample rate, sensor type and unit are written
                         ' again, because every write was skipped while the connection was not OK.
-                        SetAbtastrate(myKennzahl)
+                        If myModulcode <> 6656 Then SetAbtastrate(myKennzahl)
 
                         ' The handlers ignore sender and e, so Nothing is enough here.
                         ComboBoxSensorTyp_SelectedIndexChanged(Nothing, Nothing)

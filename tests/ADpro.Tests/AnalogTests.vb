@@ -1,0 +1,337 @@
+Imports ADpro
+Imports System.ComponentModel.Design
+Imports System.IO
+
+''' <summary>
+''' The analog, calibration and thermo windows as the tiles open them, on the sample racks
+''' (device 1: Pro I, device 2: PRO II). The calibration windows start with a warning MessageBox,
+''' so they are made here as basisModul makes them.
+''' </summary>
+Public Class AnalogTests
+
+    ''' <summary>Lets the windows' timers run until the condition holds (at most 5 s).</summary>
+    Private Shared Function Warten(ByVal Bedingung As Func(Of Boolean)) As Boolean
+        Dim Ende As Date = Now.AddSeconds(5)
+        While Not Bedingung() AndAlso Now < Ende
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Return Bedingung()
+    End Function
+
+    Private Shared Function D5(ByVal Geraet As Integer, ByVal Index As Integer) As Integer
+        Return New ADwin.Driver.ADwinSystem(Geraet).Datas(5).GetAsInteger(Index, 1)(0)
+    End Function
+
+    ''' <summary>A pot as the device's pot task reads it: Data 8 = {address, type, 1, pot}, Par 1 = 5, Data 10.</summary>
+    Private Shared Function Poti(ByVal Geraet As Integer, ByVal Adresse As Integer, ByVal Typ As Integer, ByVal Nummer As Integer) As Integer
+        Dim Adwin As New ADwin.Driver.ADwinSystem(Geraet)
+        Adwin.Datas(8).SetAsInteger({Adresse, Typ, 1, Nummer})
+        Adwin.Pars(1).Value = 5
+        Return Adwin.Datas(10).GetAsInteger(1, 1)(0)
+    End Function
+
+    ''' <summary>Has the next modal window do its part, as the user would (file and settings dialogs).</summary>
+    Private Shared Sub ImDialog(ByVal Aktion As Action(Of Form))
+        Dim Uhr As New Timer With {.Interval = 200}
+        AddHandler Uhr.Tick, Sub()
+                                 Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                                 If Dialog Is Nothing Then Return
+                                 Uhr.Dispose()
+                                 Aktion(Dialog)
+                             End Sub
+        Uhr.Start()
+    End Sub
+
+    ''' <summary>
+    ''' What the window manager does when the user clicks into a window: raise Activated (Xvfb has
+    ''' no window manager to give the focus).
+    ''' </summary>
+    Private Shared Sub Aktivieren(ByVal w As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Enters a value in a calibration step and goes on, as Enter in the value box does.</summary>
+    Private Shared Sub Weiter(ByVal w As ContainerControl, ByVal Wert As String, ByVal Rechts As Button)
+        If Wert IsNot Nothing Then
+            w.Controls.Find("ValueTextBox", True)(0).Text = Wert
+            w.ValidateChildren()
+        End If
+        Rechts.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub AinZeigtEingaengeLiveMitBereichUndGain()
+        Using h = Rack.Von(1)
+            h.Menue(6, "Show Inputs...")
+            Dim w As Ain = h.OwnedForms.OfType(Of Ain)().Single()
+            Dim Kanaele As List(Of AinKanal) = w.Controls.OfType(Of AinKanal)().ToList()
+            Assert.Equal(8, Kanaele.Count)
+            ' Data 5 from slot 7 * 128 + 81 on: 32768 ... 65535 (stubs/ADwinSystem.txt)
+            Assert.True(Warten(Function() Kanaele(7).Digits = 65535))
+            Assert.Equal(32768.0, Kanaele(0).Digits)
+            Assert.Equal(65535, Kanaele(7).balWert.Wert)
+            w.mitBipolar5V.PerformClick()
+            Assert.Equal("+5V", Kanaele(0).labOg.Text)
+            Kanaele(1).cbxPgaGain.SelectedIndex = 3
+            Assert.Equal(3, D5(1, 6 * 128 + 32 + 2))
+            w.ShowBars.PerformClick()
+            Assert.False(Kanaele(0).panBalken.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AinStromBereichTeiltDurchDenPgaGain()
+        Using h = Rack.Von(1)
+            h.Menue(6, "Show Inputs...")
+            Dim w As Ain = h.OwnedForms.OfType(Of Ain)().Single()
+            Dim Kanal As AinKanal = w.Controls.OfType(Of AinKanal)().First()
+            Kanal.cbxPgaGain.SelectedIndex = 1
+            w.mitBipolar20mA.PerformClick()
+            Assert.Equal("+10mA", Kanal.labOg.Text)
+            Assert.Equal("Current [mA]", w.Controls.OfType(Of AinLinks)().Single().labUnit.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AinZeigtVerbindungsverlust()
+        Dim Datei As String = Path.GetTempFileName()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ADwinSystem.txt"), Datei, True)
+        ADwin.Driver.ADwinSystem.SystemFile = Datei
+        Try
+            Using h = Rack.Von(1)
+                h.Menue(6, "Show Inputs...")
+                Dim w As Ain = h.OwnedForms.OfType(Of Ain)().Single()
+                File.AppendAllText(Datei, vbLf & "device 1 USB" & vbLf & "down" & vbLf)
+                Assert.True(Warten(Function() w.StatusBar.Visible))
+                Assert.Equal(Parameter.VerbindungsZustaende.Gestoert, h.Tile(6).Verbindungszustand)
+            End Using
+        Finally
+            ADwin.Driver.ADwinSystem.SystemFile = Nothing
+            File.Delete(Datei)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AinKaliStelltPotisUndMachtSieRueckgaengig()
+        Using h = Rack.Von(1)
+            Dim t As basisModul = h.Tile(6)
+            ' basisModul.AinCalibration: code 8 (one multiplexed ADC) has one channel.
+            Using w As New AinKali(1, t.Moduladresse, t.Slot, t.Modulbezeichner, t.Modulcode, t.Adwin)
+                w.Show()
+                Dim Kanal As AinKalibrierkanal = w.gbxKanaele.Controls.OfType(Of AinKalibrierkanal)().Single()
+                Dim Vorher As Integer = Poti(1, 7, Parameter.Modultypen.ADC, 2)
+                Assert.Equal(Vorher, CInt(Kanal.Offset.Value))
+                Kanal.Offset.Value = Vorher + 10
+                Assert.Equal(Vorher + 10, Poti(1, 7, Parameter.Modultypen.ADC, 2))
+                w.butUndo.PerformClick()
+                Assert.Equal(Vorher, Poti(1, 7, Parameter.Modultypen.ADC, 2))
+                ' Input 32768 is 0 V at ±10 V; one LSB of the 12-bit ADC is 20 V / 4096.
+                Assert.True(Warten(Function() Kanal.labMesswert.Text = String.Format("{0:0.0000} V", 0.0)))
+                Assert.Equal(String.Format("{0:0.0} µV", 4882.8), Kanal.labLsb.Text)
+                Kanal.cbxRange.SelectedIndex = 1
+                Kanal.cbxPgaGain.SelectedIndex = 1
+                Assert.Equal(String.Format("{0:0.0000} V", 2.5), Kanal.labMesswert.Text)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AinKalibrierung2KalibriertKanalUndExportiertEeprom()
+        Using h = Rack.Von(2)
+            Dim t As basisModul = h.Tile(7)
+            Dim w As New AinKalibrierung2(t.Modulkanalanzahl, t.Moduladresse, t.Slot, t.Modulbezeichner, t.Modulcode, t.Modultyp, t.Adwin, t.Verbindungszustand)
+            w.Show()
+            w.ButtonOK.PerformClick()
+            ' OK at 0 V, +9.375 V and -9.375 V; the device answers each step (D5 +68: 3->4, 6->7, 9->10).
+            For Each Schritt As String In {"Step 3:", "Step 4:", "Info:"}
+                w.ButtonOK.PerformClick()
+                Assert.True(Warten(Function() w.LabelSchritt.Text = Schritt))
+            Next
+            Assert.Equal("Calibration successful", w.LabelStatus.Text)
+            w.ButtonAbbrechen.PerformClick()
+            Dim Datei As String = Path.Combine(Path.GetTempPath(), "AnalogTests.eep")
+            File.Delete(Datei)
+            w.SaveFileDialogExport.FileName = Datei
+            ImDialog(Sub(d) d.AcceptButton.PerformClick())
+            w.MenuItemExport.PerformClick()
+            Assert.True(Warten(Function() w.LabelAnweisung.Text = "EEPROM successfully saved to file."))
+            Dim Export = CType(Serialisierung.xml_deserialize(GetType(AinKalibrierung2.ModulEEPROM), Datei), AinKalibrierung2.ModulEEPROM)
+            ' 4 channels of 25 address/value pairs and -1, -1; channel 1's offset (its input) at 4096.
+            Assert.Equal(4 * 50 + 2, Export.EEPROM.Length)
+            Assert.Equal({4096, 131072}, Export.EEPROM.Take(2))
+            w.Close()
+            File.Delete(Datei)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AoutSetztAusgaengeMitSchiebereglerVoltUndDigits()
+        Using h = Rack.Von(1)
+            h.Menue(8, "Set Outputs...")
+            Dim Kanal As AoutKanal = h.OwnedForms.OfType(Of Aout)().Single().Controls.OfType(Of AoutKanal)().First()
+            Kanal.mySlider.Wert = 5
+            Assert.Equal(49152, D5(1, 8 * 128 + 1))
+            Kanal.tbxDigits.Text = "16384"
+            Kanal.ValidateChildren()
+            Assert.Equal(16384, D5(1, 8 * 128 + 1))
+            Assert.Equal(String.Format("{0:0.0}", -5.0), Kanal.TbxVoltage.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AoutKalibStelltPotisMitTestdigitsUndUndo()
+        Using h = Rack.Von(1)
+            Dim t As basisModul = h.Tile(8)
+            Using w As New AoutKalib(8, t.Moduladresse, t.Slot, t.Modulbezeichner, t.Modulcode, t.Adwin, t.Modultyp)
+                w.Show()
+                w.rbuHigh.Checked = True
+                Assert.Equal(64080, D5(1, 8 * 128 + 8))
+                Dim Kanal As AoutKalibrierkanal = w.gbxKanaele.Controls.OfType(Of AoutKalibrierkanal)().First()
+                Dim Vorher As Integer = Poti(1, 9, t.Modultyp, 1)
+                Kanal.Gain.Value = Vorher + 20
+                Assert.Equal(Vorher + 20, Poti(1, 9, t.Modultyp, 1))
+                w.butUndo.PerformClick()
+                Assert.Equal(Vorher, Poti(1, 9, t.Modultyp, 1))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AoutC2KalibriertOffsetUndGain()
+        Using h = Rack.Von(2)
+            Dim Basis As Integer = 9 * 128
+            Using w As New AoutC2(h.Tile(9))
+                w.Show()
+                ' Start, channel 1; the device outputs 0 V (state 2 -> 3), offset from +0.01 V;
+                ' it outputs +9.375 V, then -9.375 V; the gain comes from 9.3 V and -9.3 V.
+                For Each Wert As String In {Nothing, Nothing, "0.01", "9.3", "-9.3"}
+                    Weiter(w, Wert, w.RightButton)
+                    Assert.True(Warten(Function() CType(w.BS.Current, AoutC2Step).ValueEnabled OrElse w.HeaderLabel.Text = "Finish" OrElse
+                                           CType(w.BS.Current, AoutC2Step).ChannelEnabled))
+                Next
+                Assert.Equal("Finish", w.HeaderLabel.Text)
+                Assert.Equal(1, D5(2, Basis + 78))
+                Assert.Equal(-33, D5(2, Basis + 69))
+                Assert.Equal(CInt(9.375 / 9.3 * 32768), D5(2, Basis + 68))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Aout116SetztAnalogUndDigitalUndZeigtEingaenge()
+        Using h = Rack.Von(2)
+            ' The MelvaDex of this rack runs; its stop prompt is a MessageBox.
+            h.Tile(11).MelvaDexStarted = False
+            h.Menue(11, "Show and set IOs...")
+            Dim w As Aout116 = h.OwnedForms.OfType(Of Aout116)().Single()
+            Aktivieren(w)
+            w.AoutKanal1.Digits = 40000
+            Assert.Equal(40000, D5(2, 11 * 128 + 2))
+            w.DigitalOutputs.Wert = 5
+            w.DigitalOutputs.doWertSichGeaendert()
+            Assert.Equal(5 << 16, D5(2, 11 * 128 + 1))
+            Assert.True(Warten(Function() w.DigitalInputs.Wert = 43690))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Aout116KalibrierungBerechnetGainUndOffset()
+        Using h = Rack.Von(2)
+            Dim Basis As Integer = 11 * 128
+            Using w As New Aout116Kalibrierung(h.Tile(11))
+                w.Show()
+                ' The device outputs 0.5, 1.5, -0.5, -1.5 and 0 V (states 1, 3, 5, 7, 9 -> +1), the
+                ' readings are entered after each.
+                For Each Wert As String In {Nothing, "0.5", "1.48", "-0.5", "-1.5", "0.002"}
+                    Weiter(w, Wert, w.RightButton)
+                    Assert.True(Warten(Function() CType(w.BS.Current, Aout116CStep).ValueEnabled OrElse w.HeaderLabel.Text = "Finish"))
+                Next
+                Assert.Equal("Finish", w.HeaderLabel.Text)
+                ' 61440 / (1.48 - 0.5) and 61440 / (-0.5 - -1.5); offset -0.002 V * 15600.
+                Assert.Equal({62694, 61440}, New ADwin.Driver.ADwinSystem(2).Datas(5).GetAsInteger(Basis + 71, 2))
+                Assert.Equal(-31, D5(2, Basis + 73))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThermoZeigtAlleAchtKanaeleMitTypUndEinheit()
+        Using h = Rack.Von(2)
+            h.Menue(8, "Show inputs...")
+            Dim w As Thermo = h.OwnedForms.OfType(Of Thermo)().Single()
+            Dim Kanaele As List(Of ThermoKanal) = w.PanelMiddle.Controls.OfType(Of ThermoKanal)().ToList()
+            w.PanelMiddle.Controls.OfType(Of ThermoEnabled)().Last().CheckBoxAktiv.Checked = True
+            Assert.Equal(1 << 7, D5(2, 8 * 128 + 33))
+            Assert.True(Warten(Function() Kanaele(7).LabelWert.Text = String.Format("{0:0.0}", 24.0)))
+            w.ComboBoxSensorTyp.SelectedIndex = 2
+            Assert.Equal(Parameter.ThermofuehlerTypen.PT1000, CType(D5(2, 8 * 128 + 35), Parameter.ThermofuehlerTypen))
+            w.ComboBoxEinheit.SelectedIndex = 1
+            Assert.Equal(Parameter.ThermoelementEinheiten.GradFahrenheit, CType(D5(2, 8 * 128 + 66), Parameter.ThermoelementEinheiten))
+            w.ComboBoxSensing.SelectedIndex = 1
+            Assert.Equal(1, D5(2, 8 * 128 + 34))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Thermo2ZeigtTemperaturenAusDemAinKanal()
+        Using h = Rack.Von(1)
+            h.Menue(10, "Show inputs...")
+            Dim w As Thermo2 = h.OwnedForms.OfType(Of Thermo2)().Single()
+            Assert.True(w.Visible)
+            Aktivieren(w)
+            Dim Kanaele As List(Of ThermoKanal) = w.PanelMiddle.Controls.OfType(Of ThermoKanal)().ToList()
+            Assert.True(Warten(Function() Kanaele(3).LabelWert.Text = String.Format("{0:0.0}", 300.0)))
+            ' The AIN 8/12 in slot 7 is the only AIN module with channels.
+            Assert.True(Warten(Function() w.ComboBoxAinModul.Items.Count = 1))
+            Assert.Equal(7, D5(1, 10 * 128 + 68))
+            w.ComboBoxAinKanal.SelectedItem = 3
+            Assert.Equal(3, D5(1, 10 * 128 + 69))
+            w.ComboBoxEinheit.SelectedIndex = 1
+            Assert.Equal(2, D5(1, 10 * 128 + 66))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Thermo2NummeriertDieKanaeleEines16KanalAins()
+        Using h = Rack.Von(1)
+            h.Menue(10, "Show inputs...")
+            Dim w As Thermo2 = h.OwnedForms.OfType(Of Thermo2)().Single()
+            Dim AinModule(15) As Integer
+            AinModule(3) = 16
+            w.SetAinModules(AinModule)
+            Assert.Equal({1, 2, 3, 4, 5, 6, 7, 8, 17, 18, 19, 20, 21, 22, 23, 24}, w.ComboBoxAinKanal.Items.Cast(Of Integer)())
+            Assert.Equal(4, D5(1, 10 * 128 + 68))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The designer's part: a design surface makes the slider with its designer, whose verb opens
+    ''' the settings dialog; a colour panel there opens FormFarbe.
+    ''' </summary>
+    <Fact>
+    Public Sub SchiebereglerEinstellungenErreichenDenRegler()
+        Using Oberflaeche As New DesignSurface(GetType(Form))
+            Dim Host = CType(Oberflaeche.GetService(GetType(IDesignerHost)), IDesignerHost)
+            Dim Regler = CType(Host.CreateComponent(GetType(Schieberegler)), Schieberegler)
+            Dim Geaendert As Boolean = False
+            AddHandler CType(Host.GetService(GetType(IComponentChangeService)), IComponentChangeService).ComponentChanged, Sub(s, e) Geaendert = True
+            ImDialog(Sub(d)
+                         Dim Einstellungen = CType(d, cSchiebereglerEinstellungen)
+                         Einstellungen.CBUmgekehrt.Checked = Not Regler.Umgekehrt
+                         ImDialog(Sub(f)
+                                      CType(f, FormFarbe).LB.SelectedItem = "Highlight"
+                                      CType(f, FormFarbe).BOK.PerformClick()
+                                  End Sub)
+                         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Einstellungen.PSFarbe, {EventArgs.Empty})
+                         Einstellungen.Close()
+                     End Sub)
+            Dim Umgekehrt As Boolean = Regler.Umgekehrt
+            Host.GetDesigner(Regler).Verbs(0).Invoke()
+            Assert.NotEqual(Umgekehrt, Regler.Umgekehrt)
+            Assert.Equal(SystemColors.Highlight, Regler.Schieber.Farbe)
+            Assert.True(Geaendert)
+        End Using
+    End Sub
+
+End Class
