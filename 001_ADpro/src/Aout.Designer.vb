@@ -123,7 +123,7 @@ Partial Class Aout
         Me.CausesValidation = False
         Me.ClientSize = New System.Drawing.Size(234, 294)
         Me.Controls.Add(Me.gbxInstructions)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.Menu = Me.myMenu
         Me.MinimizeBox = False

@@ -239,7 +239,7 @@ Partial Class Aout116
         Me.ClientSize = New System.Drawing.Size(439, 197)
         Me.Controls.Add(Me.TableLayoutPanel1)
         Me.Controls.Add(Me.StatusBar)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Menu = Me.myMenu
         Me.Name = "Aout116"
         Me.Text = "Aout116"

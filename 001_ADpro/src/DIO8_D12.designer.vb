@@ -206,7 +206,7 @@ Partial Class DIO8_D12
         Me.ClientSize = New System.Drawing.Size(266, 373)
         Me.Controls.Add(Me.TableLayoutPanel1)
         Me.Controls.Add(Me.StatusBar)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Menu = Me.MainMenu
         Me.Name = "DIO8_D12"
         Me.Text = "DIO8_D12"
