@@ -118,7 +118,7 @@ Partial Class Ain
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(234, 294)
         Me.Controls.Add(Me.StatusBar)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.Menu = Me.myMenu
         Me.MinimizeBox = False
