@@ -86,6 +86,7 @@ Public Class Basisformular
 
     Public Event VerbindungGestoert As IVerbindung.VerbindungGestoertEventHandler Implements IVerbindung.VerbindungGestoert
     Public Event ModulAusgewaehlt As ModulAusgewaehltEventHandler
+    Public Event SubFormClosing(ByVal sender As Object)
 #End Region
 
 #Region "Konstruktor"
@@ -176,6 +177,13 @@ Public Class Basisformular
         End If
 
         Me._Start = False
+    End Sub
+
+    ''' <summary>
+    ''' The window really closes (it is not hidden), and the tile is told so for the MelvaDex.
+    ''' </summary>
+    Private Sub Basisformular_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        RaiseEvent SubFormClosing(Me)
     End Sub
 
     Private Sub CloseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click

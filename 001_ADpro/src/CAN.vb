@@ -4,5 +4,4 @@
 Public Class CAN
     Inherits Basisformular
 
-    Public Event SubFormClosing(ByVal sender As Object)
 End Class

@@ -11,7 +11,7 @@ Public Interface IIOLevelView
     ''' This shadows IToolBaseView.SetConnectionState, so an implementer must cover both, for
     ''' example one method naming both in Implements.
     ''' </summary>
-    Sub SetConnectionState(ByVal connectionState As Parameter.VerbindungsZustaende)
+    Shadows Sub SetConnectionState(ByVal connectionState As Parameter.VerbindungsZustaende)
 
     Event ConnectionStatePassThrough(ByVal connectionState As Parameter.VerbindungsZustaende)
 

@@ -13,7 +13,8 @@ Namespace Global.ADwin.Driver
 
         Private Function Behaviours() As Action(Of Write)()
             Return {AddressOf ScanProcess, AddressOf PotiProcess, AddressOf RsProcess, AddressOf RsLoopback,
-                    AddressOf MelvaDexFlags, AddressOf ProcessCheck, AddressOf EchoOutputs}
+                    AddressOf MelvaDexFlags, AddressOf ProcessCheck, AddressOf EchoOutputs,
+                    AddressOf IoLevel, AddressOf ClearCounters}
         End Function
 
         ''' <summary>The one dispatch point: called after every write of the PC.</summary>

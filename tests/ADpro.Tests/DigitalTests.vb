@@ -1,0 +1,346 @@
+Imports ADpro
+Imports ADwin.Driver
+
+''' <summary>
+''' The digital, counter, SSI, IO-level, storage and CPU windows as the tiles open them
+''' (Rack.Von + Menue) on the sample system; the rules they rest on. Slots here are 0-based.
+''' </summary>
+Public Class DigitalTests
+
+    Private Shared Sub Warten(ByVal ms As Integer)
+        Dim Uhr = Diagnostics.Stopwatch.StartNew()
+        While Uhr.ElapsedMilliseconds < ms
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    Private Shared Function Fenster(Of T As Form)(ByVal h As Rack) As T
+        Return h.OwnedForms.OfType(Of T)().Single()
+    End Function
+
+    ''' <summary>All controls of type T inside c, in the order they were added.</summary>
+    Private Shared Function Alle(Of T As Control)(ByVal c As Control) As List(Of T)
+        Dim Liste = c.Controls.OfType(Of T)().ToList()
+        For Each Kind As Control In c.Controls
+            Liste.AddRange(Alle(Of T)(Kind))
+        Next
+        Return Liste
+    End Function
+
+    ''' <summary>Data_5 word of a slot (0-based) of a device.</summary>
+    Private Shared Function Wort(ByVal Geraet As Integer, ByVal Slot As Integer, ByVal Offset As Integer) As Integer
+        Return New ADwinSystem(Geraet).Datas(5).GetAsInteger(Slot * 128 + Offset, 1)(0)
+    End Function
+
+    Private Shared Sub Setzen(ByVal Geraet As Integer, ByVal Slot As Integer, ByVal Offset As Integer, ByVal Wert As Integer)
+        Call New ADwinSystem(Geraet).Datas(5).SetAsInteger(Slot * 128 + Offset, 1, {Wert})
+    End Sub
+
+    ''' <summary>A left mouse click at x, y on a control, as the user gives it.</summary>
+    Private Shared Sub Klick(ByVal c As Control, ByVal x As Integer, ByVal y As Integer)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+            .Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The DIO-32's DIL control: channel k of 32 (border 10, 15 px per channel, 10 px per group gap).</summary>
+    Private Shared Function KanalX(ByVal k As Integer) As Integer
+        Return 15 + 15 * (31 - k) + 10 * ((31 - k) \ 8)
+    End Function
+
+#Region "Jobs"
+    <Fact>
+    Public Sub Dio32ZeigtEingaengeUndSetztAusgaengeUndRichtung()
+        Using h = Rack.Von(1)
+            h.Menue(1, "Show and set IO...")
+            Dim Dil = Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
+            Klick(Dil, KanalX(7), 15)                   ' channels 7..0 to output
+            Assert.Equal(&HFF, Wort(1, 1, 33))
+            Klick(Dil, KanalX(0), 60)                   ' output 0 on
+            Assert.Equal(1, Wort(1, 1, 1))
+            Setzen(1, 1, 81, &H101)                     ' input 8 on
+            Warten(500)
+            Assert.Equal(&H101L, Dil.Wert)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Dio8D12ZeigtEingaengeUndSetztRichtung()
+        Using h = Rack.Von(2)
+            h.Tile(4).MelvaDexStarted = False
+            h.Menue(4, "Show and set IO...")
+            Dim f = Fenster(Of DIO8_D12)(h)
+            Setzen(2, 4, 81, &H5030ABC)
+            Warten(500)
+            Assert.Equal(&HABCL, f.DiffDil.Wert)
+            Assert.Equal(3L, f.Ttl16Dil.Wert)
+            Assert.Equal(5L, f.Ttl24Dil.Wert)
+            Klick(f.Ttl16Dil, 5, 8)                     ' TTL 16..19 to output
+            Assert.Equal(4, Wort(2, 4, 33))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IoLevelZeigtUndSetztDieBloecke()
+        Using h = Rack.Von(2)
+            h.Tile(3).MelvaDexStarted = False
+            h.Menue(3, "Set IO level...")
+            Dim Bloecke = Fenster(Of IOLevelView)(h).Blocks.Cast(Of IOLevelBlockView)().ToArray()
+            Assert.Equal({"132 (2,5V)", "36 (1,8V)", "191 (3,3V)", "0 (1,6V)"}, Bloecke.Select(Function(b) b.ActualValueLabel.Text))
+            Bloecke(2).SetValueComboBox.SelectedIndex = 4
+            Bloecke(2).SetButton.PerformClick()
+            Assert.Equal((3 << 8) Or 255, Wort(2, 3, 35))
+            Assert.Equal("255 (4,7V)", Bloecke(2).ActualValueLabel.Text)
+            Assert.Equal("36 (1,8V)", Bloecke(1).ActualValueLabel.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CntZeigtUndLoeschtZaehler()
+        Using h = Rack.Von(2)
+            h.Tile(2).MelvaDexStarted = False
+            h.Menue(2, "Show Counters...")
+            Warten(500)
+            Dim Kanal1 = Alle(Of CntChannel)(Fenster(Of CNT)(h)).First()
+            Assert.Equal("1000", Kanal1.LabelCounter.Text)
+            Assert.Equal(&H200, Wort(2, 2, 33))        ' every channel's configuration is sent on open
+            Assert.Equal(&H200, Wort(2, 2, 36))
+            Kanal1.ButtonClear.PerformClick()
+            Assert.Equal(1, Wort(2, 2, 38))
+            Warten(500)
+            Assert.Equal("0", Kanal1.LabelCounter.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Cnt1632ZeigtUndLoeschtZaehler()
+        Using h = Rack.Von(1)
+            h.Menue(4, "Show inputs...")
+            Warten(500)
+            Dim Kanal2 = Alle(Of Countkanal)(Fenster(Of Cnt1632)(h)).Single(Function(k) k.Kanalnummer = 2)
+            Assert.Equal(200, Kanal2.Ticks)
+            Kanal2.ButtonClear.PerformClick()
+            Assert.Equal(1, Wort(1, 4, 50))
+            Warten(500)
+            Assert.Equal(0, Kanal2.Ticks)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Co4ZeigtZaehlerUndPwmUndLoescht()
+        Using h = Rack.Von(1)
+            h.Menue(3, "Show Counters...")
+            Warten(300)
+            Dim Kanaele = Alle(Of CO4channel)(Fenster(Of CO4)(h)).OrderBy(Function(k) k.Kanalnummer).ToArray()
+            Assert.Equal("1000", Kanaele(0).myCO4counter.LabelCounter.Text)
+            Kanaele(0).ComboBoxMode.SelectedIndex = 2       ' PWM analysis
+            Assert.Equal(2, Wort(1, 3, 33))
+            Assert.Equal("1.000 kHz", Kanaele(0).myCO4pwm.LabelFrequency.Text)
+            Assert.Equal("25.0 %", Kanaele(0).myCO4pwm.LabelDutyCycle.Text)
+            Kanaele(2).myCO4counter.ButtonClear.PerformClick()
+            Assert.Equal(4, Wort(1, 3, 34))
+            Warten(300)
+            Assert.Equal("0", Kanaele(2).myCO4counter.LabelCounter.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SsiSchreibtKonfigurationUndZeigtWerte()
+        Using h = Rack.Von(1)
+            h.Menue(3, "Show SSI...")
+            Warten(300)
+            Dim f = Fenster(Of SSI)(h)
+            Assert.Equal(1 + 64 + 4096 * 200 + &H4000000, Wort(1, 3, 37))
+            Assert.Equal("4660", f.LabelSsiValue1.Text)
+            Assert.Equal("-1", f.LabelSsiValue2.Text)
+            Assert.Equal(" = 50 kHz", f.LabelClock.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StorageInfoZeigtUndSchliesst()
+        Using h = Rack.Von(1)
+            Dim Gesehen As String = Nothing
+            Dim Uhr As New Timer With {.Interval = 200}
+            AddHandler Uhr.Tick, Sub()
+                                     Dim d = Application.OpenForms.OfType(Of Storage)().FirstOrDefault(Function(s) s.Visible)
+                                     If d Is Nothing Then Return
+                                     Uhr.Stop()
+                                     Gesehen = String.Join("|", d.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                                     d.Controls.OfType(Of Button)().Single().PerformClick()
+                                 End Sub
+            Uhr.Start()
+            h.Menue(2, "Info...")
+            Assert.Contains("removable mass storage", Gesehen)
+            Assert.DoesNotContain(Application.OpenForms.OfType(Of Storage)(), Function(d) d.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CpuInfoZeigtTypUndSteckplatz()
+        Using h = Rack.Von(1)
+            h.Menue(0, "Show Info...")
+            Dim Text = Alle(Of Label)(Fenster(Of Cpu)(h)).Single().Text
+            Assert.Contains("CPU type: T11 (code 6)", Text)
+            Assert.Contains("Slot: 1", Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnklarerModulcodeWirdAufgeloest()
+        Using h = Rack.Von(1)
+            Dim Alt = h.Tile(5)
+            Assert.True(Alt.ModulUnklar)
+            h.Menue(5, "CNT-8/32")
+            Assert.NotSame(Alt, h.Tile(5))
+            Assert.Equal(109, h.Tile(5).Modulcode)
+            Assert.Equal("CNT" & vbLf & "8/32", h.Tile(5).Modulbezeichner)
+            Assert.False(h.Tile(5).ModulUnklar)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerbindungsverlustInJedemFensterDesProIRacks()
+        Using h = Rack.Von(1)
+            h.Menue(0, "Show Info...")
+            h.Menue(1, "Show and set IO...")
+            h.Menue(3, "Show Counters...")
+            h.Menue(3, "Show SSI...")
+            h.Menue(4, "Show inputs...")
+            ' As a window that fails to read reports it: the main window takes every tile down.
+            h.Tile(3).Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
+            Application.DoEvents()
+            Const Text As String = "Connection discontinued"
+            Assert.Equal(Parameter.VerbindungsZustaende.Gestoert, h.Tile(1).Verbindungszustand)
+            Assert.Equal(Text, Fenster(Of Dio32)(h).ToolStripStatusLabel1.Text)
+            For Each f In New BasisFenster1() {Fenster(Of Cpu)(h), Fenster(Of CO4)(h), Fenster(Of SSI)(h), Fenster(Of Cnt1632)(h)}
+                Assert.Equal(Text, f.StatusBarPanel.Text)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerbindungsverlustInJedemFensterDesProIIRacks()
+        Using h = Rack.Von(2)
+            For Each Slot In {2, 3, 4}
+                h.Tile(Slot).MelvaDexStarted = False
+            Next
+            h.Menue(2, "Show Counters...")
+            h.Menue(3, "Set IO level...")
+            h.Menue(4, "Show and set IO...")
+            h.Tile(2).Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
+            Application.DoEvents()
+            Assert.Equal("Connection discontinued", Fenster(Of CNT)(h).ToolStripStatusLabel1.Text)
+            Assert.Equal("Connection discontinued", Fenster(Of IOLevelView)(h).StatusLabel.Text)
+            Assert.False(Fenster(Of IOLevelView)(h).Blocks.Cast(Of IOLevelBlockView)().Any(Function(b) b.SetButton.Enabled))
+            Assert.Equal("Connection discontinued", Fenster(Of DIO8_D12)(h).StatusBarPanel.Text)
+        End Using
+    End Sub
+#End Region
+
+#Region "Rules"
+    <Fact>
+    Public Sub Dio32PacktKanal31InsVorzeichenbit()
+        Using h = Rack.Von(1)
+            h.Menue(1, "Show and set IO...")
+            Dim Dil = Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
+            Klick(Dil, KanalX(31), 15)                  ' channels 31..24 to output
+            Assert.Equal(&HFF000000, Wort(1, 1, 33))
+            Klick(Dil, KanalX(31), 60)
+            Assert.Equal(Integer.MinValue, Wort(1, 1, 1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Dio32LiestKeineEingaengeInAusgangskanaele()
+        Using h = Rack.Von(1)
+            h.Menue(1, "Show and set IO...")
+            Dim Dil = Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
+            Klick(Dil, KanalX(15), 15)                  ' channels 15..8 to output, all off
+            Setzen(1, 1, 81, &HFFFF)
+            Warten(500)
+            Assert.Equal(&HFFL, Dil.Wert)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Dio32MeldetVerbindungsverlustBeimLesen()
+        Dim Original = ADwinSystem.SystemFile
+        Dim Kopie = IO.Path.GetTempFileName()
+        IO.File.Copy(Original, Kopie, True)
+        ADwinSystem.SystemFile = Kopie
+        Try
+            Using h = Rack.Von(1)
+                h.Menue(1, "Show and set IO...")
+                IO.File.WriteAllText(Kopie, IO.File.ReadAllText(Kopie).Replace("device 1 USB 4711", "device 1 USB 4711" & vbLf & "down"))
+                IO.File.SetLastWriteTimeUtc(Kopie, DateTime.UtcNow.AddMinutes(1))
+                Warten(700)
+                Assert.Equal("Connection discontinued", Fenster(Of Dio32)(h).ToolStripStatusLabel1.Text)
+                Assert.Equal(Parameter.VerbindungsZustaende.Gestoert, h.Tile(5).Verbindungszustand)
+            End Using
+        Finally
+            ADwinSystem.SystemFile = Original
+            IO.File.Delete(Kopie)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CntRechnetFrequenzUndTastverhaeltnis()
+        Using h = Rack.Von(2)
+            h.Tile(2).MelvaDexStarted = False
+            h.Menue(2, "Show Counters...")
+            Warten(500)
+            Dim Kanaele = Alle(Of CntChannel)(Fenster(Of CNT)(h))
+            Assert.Equal("5.000 kHz", Kanaele(3).LabelFrequency.Text)    ' 40 MHz / 8000
+            Assert.Equal("75.0 %", Kanaele(3).LabelDutyCycle.Text)      ' 6000 / 8000
+            Assert.Equal("0.0 %", Kanaele(1).LabelDutyCycle.Text)       ' no period measured
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CntKonfigurationswortEinesKanals()
+        Using h = Rack.Von(2)
+            h.Tile(2).MelvaDexStarted = False
+            h.Menue(2, "Show Counters...")
+            Dim k = Alle(Of CntConfigChannel)(Fenster(Of CNT)(h))(1)
+            k.ComboBoxCounterMode.SelectedIndex = 1      ' AB: 1
+            k.ComboBoxClearMode.SelectedIndex = 1        ' A & B & CLR: 2
+            k.CheckBoxBDirInputInvert.Checked = True     ' 8
+            k.ComboBoxClrLatchInput.SelectedIndex = 2    ' Latch: 48
+            k.ComboBoxPwmInput.SelectedIndex = 2         ' CLR/LATCH: 256
+            k.ComboBoxPwmReferenceEdge.SelectedIndex = 1 ' Negative: 64
+            Assert.Equal(1 + 2 + 8 + 48 + 256 + 64 + &H200, Wort(2, 2, 34))
+            Assert.Equal(&H200, Wort(2, 2, 33))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Co4KonfigurationswoerterAllerKanaele()
+        Using h = Rack.Von(1)
+            h.Menue(3, "Show Counters...")
+            Warten(300)
+            Dim Kanaele = Alle(Of CO4channel)(Fenster(Of CO4)(h)).OrderBy(Function(k) k.Kanalnummer).ToArray()
+            Kanaele(1).ComboBoxMode.SelectedIndex = 1                     ' channel 2 CLK/DIR
+            Kanaele(3).ComboBoxMode.SelectedIndex = 2                     ' channel 4 PWM
+            Kanaele(0).myCO4counter.ComboBoxClrLatch.SelectedIndex = 1    ' channel 1 clear
+            Kanaele(2).myCO4counter.ComboBoxClrLatch.SelectedIndex = 2    ' channel 3 latch
+            Assert.Equal({1 * 4 + 2 * 64, 0, 1, 4}, New ADwinSystem(1).Datas(5).GetAsInteger(3 * 128 + 33, 4))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SsiKonfigurationswortMitAllenFeldern()
+        Using h = Rack.Von(1)
+            h.Menue(3, "Show SSI...")
+            Dim f = Fenster(Of SSI)(h)
+            f.ComboBoxBits1.SelectedIndex = 12           ' 13 bits
+            f.ComboBoxBits2.SelectedIndex = 31           ' 32 bits
+            f.ComboBoxClock.SelectedIndex = 90           ' 10 MHz / 100
+            f.ComboBoxDecoder2.SelectedIndex = 1         ' Gray
+            Assert.Equal(13 + 64 * 32 + 4096 * 100 + 8 * 1024 * 1024 + &H4000000, Wort(1, 3, 37))
+            Assert.Equal(" = 100 kHz", f.LabelClock.Text)
+        End Using
+    End Sub
+#End Region
+End Class
