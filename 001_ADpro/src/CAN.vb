@@ -22,8 +22,6 @@
 Public Class CAN
     Inherits Basisformular
 
-    Public Event SubFormClosing(ByVal sender As Object)
-
     Private Modul As IBasismodulDaten
     Private ReadOnly Konfigurationen As New List(Of CANKonfiguration)
     Private ReadOnly Zeilen As New List(Of List(Of CanChannel))
@@ -178,7 +176,7 @@ Public Class CAN
 
     ''' <summary>
     ''' Open interfaces are closed. A user close only hides the window, so it can be shown again;
-    ''' SubFormClosing is raised for every close reason.
+    ''' Basisformular raises SubFormClosing for every close reason.
     ''' </summary>
     Private Sub CAN_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         For Each Konf In Konfigurationen
@@ -189,6 +187,5 @@ Public Class CAN
             e.Cancel = True
             Me.Hide()
         End If
-        RaiseEvent SubFormClosing(Me)
     End Sub
 End Class
