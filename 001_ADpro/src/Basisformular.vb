@@ -180,7 +180,8 @@ Public Class Basisformular
     End Sub
 
     ''' <summary>
-    ''' The window really closes (it is not hidden), and the tile is told so for the MelvaDex.
+    ''' Raised on every close, also where a window only hides itself, so the tile can count its
+    ''' open test windows for the MelvaDex.
     ''' </summary>
     Private Sub Basisformular_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         RaiseEvent SubFormClosing(Me)
