@@ -10,15 +10,6 @@ Imports System.IO
 Public Class AnalogTests
 
     ''' <summary>Lets the windows' timers run until the condition holds (at most 5 s).</summary>
-    Private Shared Function Warten(ByVal Bedingung As Func(Of Boolean)) As Boolean
-        Dim Ende As Date = Now.AddSeconds(5)
-        While Not Bedingung() AndAlso Now < Ende
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-        Return Bedingung()
-    End Function
-
     Private Shared Function D5(ByVal Geraet As Integer, ByVal Index As Integer) As Integer
         Return New ADwin.Driver.ADwinSystem(Geraet).Datas(5).GetAsInteger(Index, 1)(0)
     End Function
@@ -68,7 +59,7 @@ Public Class AnalogTests
             Dim Kanaele As List(Of AinKanal) = w.Controls.OfType(Of AinKanal)().ToList()
             Assert.Equal(8, Kanaele.Count)
             ' Data 5 from slot 7 * 128 + 81 on: 32768 ... 65535 (stubs/ADwinSystem.txt)
-            Assert.True(Warten(Function() Kanaele(7).Digits = 65535))
+            Assert.True(Rack.Warten(Function() Kanaele(7).Digits = 65535))
             Assert.Equal(32768.0, Kanaele(0).Digits)
             Assert.Equal(65535, Kanaele(7).balWert.Wert)
             w.mitBipolar5V.PerformClick()
@@ -95,21 +86,13 @@ Public Class AnalogTests
 
     <Fact>
     Public Sub AinZeigtVerbindungsverlust()
-        Dim Datei As String = Path.GetTempFileName()
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ADwinSystem.txt"), Datei, True)
-        ADwin.Driver.ADwinSystem.SystemFile = Datei
-        Try
-            Using h = Rack.Von(1)
-                h.Menue(6, "Show Inputs...")
-                Dim w As Ain = h.OwnedForms.OfType(Of Ain)().Single()
-                File.AppendAllText(Datei, vbLf & "device 1 USB" & vbLf & "down" & vbLf)
-                Assert.True(Warten(Function() w.StatusBar.Visible))
-                Assert.Equal(Parameter.VerbindungsZustaende.Gestoert, h.Tile(6).Verbindungszustand)
-            End Using
-        Finally
-            ADwin.Driver.ADwinSystem.SystemFile = Nothing
-            File.Delete(Datei)
-        End Try
+        Using Kopie As New Systemkopie, h = Rack.Von(1)
+            h.Menue(6, "Show Inputs...")
+            Dim w As Ain = h.OwnedForms.OfType(Of Ain)().Single()
+            Kopie.Abschalten(1)
+            Assert.True(Rack.Warten(Function() w.StatusBar.Visible))
+            Assert.Equal(Parameter.VerbindungsZustaende.Gestoert, h.Tile(6).Verbindungszustand)
+        End Using
     End Sub
 
     <Fact>
@@ -127,7 +110,7 @@ Public Class AnalogTests
                 w.butUndo.PerformClick()
                 Assert.Equal(Vorher, Poti(1, 7, Parameter.Modultypen.ADC, 2))
                 ' Input 32768 is 0 V at ±10 V; one LSB of the 12-bit ADC is 20 V / 4096.
-                Assert.True(Warten(Function() Kanal.labMesswert.Text = String.Format("{0:0.0000} V", 0.0)))
+                Assert.True(Rack.Warten(Function() Kanal.labMesswert.Text = String.Format("{0:0.0000} V", 0.0)))
                 Assert.Equal(String.Format("{0:0.0} µV", 4882.8), Kanal.labLsb.Text)
                 Kanal.cbxRange.SelectedIndex = 1
                 Kanal.cbxPgaGain.SelectedIndex = 1
@@ -146,7 +129,7 @@ Public Class AnalogTests
             ' OK at 0 V, +9.375 V and -9.375 V; the device answers each step (D5 +68: 3->4, 6->7, 9->10).
             For Each Schritt As String In {"Step 3:", "Step 4:", "Info:"}
                 w.ButtonOK.PerformClick()
-                Assert.True(Warten(Function() w.LabelSchritt.Text = Schritt))
+                Assert.True(Rack.Warten(Function() w.LabelSchritt.Text = Schritt))
             Next
             Assert.Equal("Calibration successful", w.LabelStatus.Text)
             w.ButtonAbbrechen.PerformClick()
@@ -155,7 +138,7 @@ Public Class AnalogTests
             w.SaveFileDialogExport.FileName = Datei
             ImDialog(Sub(d) d.AcceptButton.PerformClick())
             w.MenuItemExport.PerformClick()
-            Assert.True(Warten(Function() w.LabelAnweisung.Text = "EEPROM successfully saved to file."))
+            Assert.True(Rack.Warten(Function() w.LabelAnweisung.Text = "EEPROM successfully saved to file."))
             Dim Export = CType(Serialisierung.xml_deserialize(GetType(AinKalibrierung2.ModulEEPROM), Datei), AinKalibrierung2.ModulEEPROM)
             ' 4 channels of 25 address/value pairs and -1, -1; channel 1's offset (its input) at 4096.
             Assert.Equal(4 * 50 + 2, Export.EEPROM.Length)
@@ -207,7 +190,7 @@ Public Class AnalogTests
                 ' it outputs +9.375 V, then -9.375 V; the gain comes from 9.3 V and -9.3 V.
                 For Each Wert As String In {Nothing, Nothing, "0.01", "9.3", "-9.3"}
                     Weiter(w, Wert, w.RightButton)
-                    Assert.True(Warten(Function() CType(w.BS.Current, AoutC2Step).ValueEnabled OrElse w.HeaderLabel.Text = "Finish" OrElse
+                    Assert.True(Rack.Warten(Function() CType(w.BS.Current, AoutC2Step).ValueEnabled OrElse w.HeaderLabel.Text = "Finish" OrElse
                                            CType(w.BS.Current, AoutC2Step).ChannelEnabled))
                 Next
                 Assert.Equal("Finish", w.HeaderLabel.Text)
@@ -231,7 +214,7 @@ Public Class AnalogTests
             w.DigitalOutputs.Wert = 5
             w.DigitalOutputs.doWertSichGeaendert()
             Assert.Equal(5 << 16, D5(2, 11 * 128 + 1))
-            Assert.True(Warten(Function() w.DigitalInputs.Wert = 43690))
+            Assert.True(Rack.Warten(Function() w.DigitalInputs.Wert = 43690))
         End Using
     End Sub
 
@@ -245,7 +228,7 @@ Public Class AnalogTests
                 ' readings are entered after each.
                 For Each Wert As String In {Nothing, "0.5", "1.48", "-0.5", "-1.5", "0.002"}
                     Weiter(w, Wert, w.RightButton)
-                    Assert.True(Warten(Function() CType(w.BS.Current, Aout116CStep).ValueEnabled OrElse w.HeaderLabel.Text = "Finish"))
+                    Assert.True(Rack.Warten(Function() CType(w.BS.Current, Aout116CStep).ValueEnabled OrElse w.HeaderLabel.Text = "Finish"))
                 Next
                 Assert.Equal("Finish", w.HeaderLabel.Text)
                 ' 61440 / (1.48 - 0.5) and 61440 / (-0.5 - -1.5); offset -0.002 V * 15600.
@@ -263,7 +246,7 @@ Public Class AnalogTests
             Dim Kanaele As List(Of ThermoKanal) = w.PanelMiddle.Controls.OfType(Of ThermoKanal)().ToList()
             w.PanelMiddle.Controls.OfType(Of ThermoEnabled)().Last().CheckBoxAktiv.Checked = True
             Assert.Equal(1 << 7, D5(2, 8 * 128 + 33))
-            Assert.True(Warten(Function() Kanaele(7).LabelWert.Text = String.Format("{0:0.0}", 24.0)))
+            Assert.True(Rack.Warten(Function() Kanaele(7).LabelWert.Text = String.Format("{0:0.0}", 24.0)))
             w.ComboBoxSensorTyp.SelectedIndex = 2
             Assert.Equal(Parameter.ThermofuehlerTypen.PT1000, CType(D5(2, 8 * 128 + 35), Parameter.ThermofuehlerTypen))
             w.ComboBoxEinheit.SelectedIndex = 1
@@ -281,9 +264,9 @@ Public Class AnalogTests
             Assert.True(w.Visible)
             Aktivieren(w)
             Dim Kanaele As List(Of ThermoKanal) = w.PanelMiddle.Controls.OfType(Of ThermoKanal)().ToList()
-            Assert.True(Warten(Function() Kanaele(3).LabelWert.Text = String.Format("{0:0.0}", 300.0)))
+            Assert.True(Rack.Warten(Function() Kanaele(3).LabelWert.Text = String.Format("{0:0.0}", 300.0)))
             ' The AIN 8/12 in slot 7 is the only AIN module with channels.
-            Assert.True(Warten(Function() w.ComboBoxAinModul.Items.Count = 1))
+            Assert.True(Rack.Warten(Function() w.ComboBoxAinModul.Items.Count = 1))
             Assert.Equal(7, D5(1, 10 * 128 + 68))
             w.ComboBoxAinKanal.SelectedItem = 3
             Assert.Equal(3, D5(1, 10 * 128 + 69))

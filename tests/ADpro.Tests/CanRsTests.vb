@@ -31,7 +31,7 @@ Public Class CanRsTests
             Assert.False(Kanal.ButtonSend.Enabled)
             Kanal.SendBox.Text = "Hi/x21//"
             Kanal.ButtonSend.PerformClick()
-            Assert.True(Warten(Function() Kanal.ReceiveBox.Data.All IsNot Nothing))
+            Assert.True(Rack.Warten(Function() Kanal.ReceiveBox.Data.All IsNot Nothing))
             Assert.Equal(New Byte() {72, 105, 33, 47, 13, 10}, Kanal.ReceiveBox.Data.All)
             Assert.Equal(Kanal.ReceiveBox.Data.All, Kanal.SendBoxHistory.Data.All)
 
@@ -74,7 +74,7 @@ Public Class CanRsTests
 
             Zeilen(0).Bytes = {&H11, &H22, &H33}
             Zeilen(0).ButtonSend.PerformClick()
-            Assert.True(Warten(Function() Zeilen(1).Dlc = 3))
+            Assert.True(Rack.Warten(Function() Zeilen(1).Dlc = 3))
             Assert.Equal(New Byte() {&H11, &H22, &H33, 0, 0, 0, 0, 0}, Zeilen(1).Bytes)
             Assert.Equal("--", Zeilen(2).ByteTextBox0.Text)
 
@@ -108,24 +108,16 @@ Public Class CanRsTests
 
     <Fact>
     Public Sub VerbindungsverlustZeigenBeideFenster()
-        Dim Datei = IO.Path.GetTempFileName()
-        IO.File.Copy(ADwinSystem.SystemFile, Datei, True)
-        ADwinSystem.SystemFile = Datei
-        Try
-            Using h = Rack.Von(1)
-                h.Menue(11, "Show CAN Channels...")
-                h.Menue(12, "Show Send/Receive...")
-                Dim Can = h.OwnedForms.OfType(Of CAN)().Single(), Rs = h.OwnedForms.OfType(Of RSxxx)().Single()
-                IO.File.WriteAllText(Datei, IO.File.ReadAllText(Datei).Replace("device 1 USB 4711", "device 1 USB 4711" & vbLf & "down"))
-                Assert.True(Warten(Function() Rs.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert, 5000))
-                Assert.Equal(Parameter.VerbindungsZustaende.Gestoert, Can.Verbindungszustand)
-                Assert.Equal("Connection discontinued", Can.ToolStripStatusLabel1.Text)
-                Assert.Equal("Connection discontinued", Rs.StatusBarPanel.Text)
-            End Using
-        Finally
-            ADwinSystem.SystemFile = Nothing
-            IO.File.Delete(Datei)
-        End Try
+        Using Kopie As New Systemkopie, h = Rack.Von(1)
+            h.Menue(11, "Show CAN Channels...")
+            h.Menue(12, "Show Send/Receive...")
+            Dim Can = h.OwnedForms.OfType(Of CAN)().Single(), Rs = h.OwnedForms.OfType(Of RSxxx)().Single()
+            Kopie.Abschalten(1)
+            Assert.True(Rack.Warten(Function() Rs.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert))
+            Assert.Equal(Parameter.VerbindungsZustaende.Gestoert, Can.Verbindungszustand)
+            Assert.Equal("Connection discontinued", Can.ToolStripStatusLabel1.Text)
+            Assert.Equal("Connection discontinued", Rs.StatusBarPanel.Text)
+        End Using
     End Sub
 
     ''' <summary>
@@ -169,12 +161,4 @@ Public Class CanRsTests
         Return c.Controls.Cast(Of Control)().SelectMany(Function(k) If(TypeOf k Is T, {CType(k, T)}, Unter(Of T)(k)))
     End Function
 
-    Private Shared Function Warten(ByVal Bedingung As Func(Of Boolean), Optional ByVal Ms As Integer = 2000) As Boolean
-        Dim Uhr = Stopwatch.StartNew()
-        Do Until Bedingung() OrElse Uhr.ElapsedMilliseconds > Ms
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Return Bedingung()
-    End Function
 End Class

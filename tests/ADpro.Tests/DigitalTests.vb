@@ -266,23 +266,13 @@ Public Class DigitalTests
 
     <Fact>
     Public Sub Dio32MeldetVerbindungsverlustBeimLesen()
-        Dim Original = ADwinSystem.SystemFile
-        Dim Kopie = IO.Path.GetTempFileName()
-        IO.File.Copy(Original, Kopie, True)
-        ADwinSystem.SystemFile = Kopie
-        Try
-            Using h = Rack.Von(1)
-                h.Menue(1, "Show and set IO...")
-                IO.File.WriteAllText(Kopie, IO.File.ReadAllText(Kopie).Replace("device 1 USB 4711", "device 1 USB 4711" & vbLf & "down"))
-                IO.File.SetLastWriteTimeUtc(Kopie, DateTime.UtcNow.AddMinutes(1))
-                Warten(700)
-                Assert.Equal("Connection discontinued", Fenster(Of Dio32)(h).ToolStripStatusLabel1.Text)
-                Assert.Equal(Parameter.VerbindungsZustaende.Gestoert, h.Tile(5).Verbindungszustand)
-            End Using
-        Finally
-            ADwinSystem.SystemFile = Original
-            IO.File.Delete(Kopie)
-        End Try
+        Using Kopie As New Systemkopie, h = Rack.Von(1)
+            h.Menue(1, "Show and set IO...")
+            Kopie.Abschalten(1)
+            Warten(700)
+            Assert.Equal("Connection discontinued", Fenster(Of Dio32)(h).ToolStripStatusLabel1.Text)
+            Assert.Equal(Parameter.VerbindungsZustaende.Gestoert, h.Tile(5).Verbindungszustand)
+        End Using
     End Sub
 
     <Fact>

@@ -62,21 +62,11 @@ Public Class HauptformTests
 
     <Fact>
     Public Sub ProzessPruefungErkenntVerlorenesGeraet()
-        Dim Original = ADwinSystem.SystemFile
-        Dim Datei = IO.Path.GetTempFileName
-        Try
-            IO.File.Copy(Original, Datei, True)
-            ADwinSystem.SystemFile = Datei
-            Using h = Rack.Von(1)
-                Assert.True(h.Scanner.CheckProcess)
-                IO.File.WriteAllText(Datei, IO.File.ReadAllText(Datei).Replace("device 1 USB", "device 1 USB" & vbLf & "down"))
-                IO.File.SetLastWriteTime(Datei, Date.Now.AddMinutes(1))
-                Assert.False(h.Scanner.CheckProcess)
-            End Using
-        Finally
-            ADwinSystem.SystemFile = Original
-            IO.File.Delete(Datei)
-        End Try
+        Using Kopie As New Systemkopie, h = Rack.Von(1)
+            Assert.True(h.Scanner.CheckProcess)
+            Kopie.Abschalten(1)
+            Assert.False(h.Scanner.CheckProcess)
+        End Using
     End Sub
 
     <Fact>

@@ -35,4 +35,43 @@ Friend Class Rack
         Eintrag.PerformClick()
         Application.DoEvents()
     End Sub
+
+    ''' <summary>
+    ''' Lets the windows' timers run until the condition holds or the time is up.
+    ''' </summary>
+    Friend Shared Function Warten(ByVal Bedingung As Func(Of Boolean), Optional ByVal Ms As Integer = 5000) As Boolean
+        Dim Uhr = Stopwatch.StartNew()
+        Do Until Bedingung() OrElse Uhr.ElapsedMilliseconds > Ms
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Return Bedingung()
+    End Function
+End Class
+
+''' <summary>
+''' A copy of the sample system file that the device stand-in reads while a test runs; Abschalten
+''' takes a device's connection down as a line "down" in the file does.
+''' </summary>
+Friend Class Systemkopie
+    Implements IDisposable
+
+    Private ReadOnly Original As String = ADwin.Driver.ADwinSystem.SystemFile
+    Private ReadOnly Datei As String = IO.Path.GetTempFileName()
+
+    Friend Sub New()
+        IO.File.Copy(Original, Datei, True)
+        ADwin.Driver.ADwinSystem.SystemFile = Datei
+    End Sub
+
+    Friend Sub Abschalten(ByVal Geraet As Integer)
+        Dim Inhalt = System.Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(Datei), "(?m)^device " & Geraet & " .*$", "$0" & vbLf & "down")
+        IO.File.WriteAllText(Datei, Inhalt)
+        IO.File.SetLastWriteTimeUtc(Datei, DateTime.UtcNow.AddMinutes(1))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ADwin.Driver.ADwinSystem.SystemFile = Original
+        IO.File.Delete(Datei)
+    End Sub
 End Class
