@@ -10,10 +10,6 @@ Imports System.IO
 Public Class AnalogTests
 
     ''' <summary>Lets the windows' timers run until the condition holds (at most 5 s).</summary>
-    Private Shared Function D5(ByVal Geraet As Integer, ByVal Index As Integer) As Integer
-        Return New ADwin.Driver.ADwinSystem(Geraet).Datas(5).GetAsInteger(Index, 1)(0)
-    End Function
-
     ''' <summary>A pot as the device's pot task reads it: Data 8 = {address, type, 1, pot}, Par 1 = 5, Data 10.</summary>
     Private Shared Function Poti(ByVal Geraet As Integer, ByVal Adresse As Integer, ByVal Typ As Integer, ByVal Nummer As Integer) As Integer
         Dim Adwin As New ADwin.Driver.ADwinSystem(Geraet)
@@ -65,7 +61,7 @@ Public Class AnalogTests
             w.mitBipolar5V.PerformClick()
             Assert.Equal("+5V", Kanaele(0).labOg.Text)
             Kanaele(1).cbxPgaGain.SelectedIndex = 3
-            Assert.Equal(3, D5(1, 6 * 128 + 32 + 2))
+            Assert.Equal(3, Rack.D5(1, 6 * 128 + 32 + 2))
             w.ShowBars.PerformClick()
             Assert.False(Kanaele(0).panBalken.Visible)
         End Using
@@ -154,10 +150,10 @@ Public Class AnalogTests
             h.Menue(8, "Set Outputs...")
             Dim Kanal As AoutKanal = h.OwnedForms.OfType(Of Aout)().Single().Controls.OfType(Of AoutKanal)().First()
             Kanal.mySlider.Wert = 5
-            Assert.Equal(49152, D5(1, 8 * 128 + 1))
+            Assert.Equal(49152, Rack.D5(1, 8 * 128 + 1))
             Kanal.tbxDigits.Text = "16384"
             Kanal.ValidateChildren()
-            Assert.Equal(16384, D5(1, 8 * 128 + 1))
+            Assert.Equal(16384, Rack.D5(1, 8 * 128 + 1))
             Assert.Equal(String.Format("{0:0.0}", -5.0), Kanal.TbxVoltage.Text)
         End Using
     End Sub
@@ -169,7 +165,7 @@ Public Class AnalogTests
             Using w As New AoutKalib(8, t.Moduladresse, t.Slot, t.Modulbezeichner, t.Modulcode, t.Adwin, t.Modultyp)
                 w.Show()
                 w.rbuHigh.Checked = True
-                Assert.Equal(64080, D5(1, 8 * 128 + 8))
+                Assert.Equal(64080, Rack.D5(1, 8 * 128 + 8))
                 Dim Kanal As AoutKalibrierkanal = w.gbxKanaele.Controls.OfType(Of AoutKalibrierkanal)().First()
                 Dim Vorher As Integer = Poti(1, 9, t.Modultyp, 1)
                 Kanal.Gain.Value = Vorher + 20
@@ -194,9 +190,9 @@ Public Class AnalogTests
                                            CType(w.BS.Current, AoutC2Step).ChannelEnabled))
                 Next
                 Assert.Equal("Finish", w.HeaderLabel.Text)
-                Assert.Equal(1, D5(2, Basis + 78))
-                Assert.Equal(-33, D5(2, Basis + 69))
-                Assert.Equal(CInt(9.375 / 9.3 * 32768), D5(2, Basis + 68))
+                Assert.Equal(1, Rack.D5(2, Basis + 78))
+                Assert.Equal(-33, Rack.D5(2, Basis + 69))
+                Assert.Equal(CInt(9.375 / 9.3 * 32768), Rack.D5(2, Basis + 68))
             End Using
         End Using
     End Sub
@@ -210,10 +206,10 @@ Public Class AnalogTests
             Dim w As Aout116 = h.OwnedForms.OfType(Of Aout116)().Single()
             Aktivieren(w)
             w.AoutKanal1.Digits = 40000
-            Assert.Equal(40000, D5(2, 11 * 128 + 2))
+            Assert.Equal(40000, Rack.D5(2, 11 * 128 + 2))
             w.DigitalOutputs.Wert = 5
             w.DigitalOutputs.doWertSichGeaendert()
-            Assert.Equal(5 << 16, D5(2, 11 * 128 + 1))
+            Assert.Equal(5 << 16, Rack.D5(2, 11 * 128 + 1))
             Assert.True(Rack.Warten(Function() w.DigitalInputs.Wert = 43690))
         End Using
     End Sub
@@ -233,7 +229,7 @@ Public Class AnalogTests
                 Assert.Equal("Finish", w.HeaderLabel.Text)
                 ' 61440 / (1.48 - 0.5) and 61440 / (-0.5 - -1.5); offset -0.002 V * 15600.
                 Assert.Equal({62694, 61440}, New ADwin.Driver.ADwinSystem(2).Datas(5).GetAsInteger(Basis + 71, 2))
-                Assert.Equal(-31, D5(2, Basis + 73))
+                Assert.Equal(-31, Rack.D5(2, Basis + 73))
             End Using
         End Using
     End Sub
@@ -245,14 +241,14 @@ Public Class AnalogTests
             Dim w As Thermo = h.OwnedForms.OfType(Of Thermo)().Single()
             Dim Kanaele As List(Of ThermoKanal) = w.PanelMiddle.Controls.OfType(Of ThermoKanal)().ToList()
             w.PanelMiddle.Controls.OfType(Of ThermoEnabled)().Last().CheckBoxAktiv.Checked = True
-            Assert.Equal(1 << 7, D5(2, 8 * 128 + 33))
+            Assert.Equal(1 << 7, Rack.D5(2, 8 * 128 + 33))
             Assert.True(Rack.Warten(Function() Kanaele(7).LabelWert.Text = String.Format("{0:0.0}", 24.0)))
             w.ComboBoxSensorTyp.SelectedIndex = 2
-            Assert.Equal(Parameter.ThermofuehlerTypen.PT1000, CType(D5(2, 8 * 128 + 35), Parameter.ThermofuehlerTypen))
+            Assert.Equal(Parameter.ThermofuehlerTypen.PT1000, CType(Rack.D5(2, 8 * 128 + 35), Parameter.ThermofuehlerTypen))
             w.ComboBoxEinheit.SelectedIndex = 1
-            Assert.Equal(Parameter.ThermoelementEinheiten.GradFahrenheit, CType(D5(2, 8 * 128 + 66), Parameter.ThermoelementEinheiten))
+            Assert.Equal(Parameter.ThermoelementEinheiten.GradFahrenheit, CType(Rack.D5(2, 8 * 128 + 66), Parameter.ThermoelementEinheiten))
             w.ComboBoxSensing.SelectedIndex = 1
-            Assert.Equal(1, D5(2, 8 * 128 + 34))
+            Assert.Equal(1, Rack.D5(2, 8 * 128 + 34))
         End Using
     End Sub
 
@@ -267,11 +263,11 @@ Public Class AnalogTests
             Assert.True(Rack.Warten(Function() Kanaele(3).LabelWert.Text = String.Format("{0:0.0}", 300.0)))
             ' The AIN 8/12 in slot 7 is the only AIN module with channels.
             Assert.True(Rack.Warten(Function() w.ComboBoxAinModul.Items.Count = 1))
-            Assert.Equal(7, D5(1, 10 * 128 + 68))
+            Assert.Equal(7, Rack.D5(1, 10 * 128 + 68))
             w.ComboBoxAinKanal.SelectedItem = 3
-            Assert.Equal(3, D5(1, 10 * 128 + 69))
+            Assert.Equal(3, Rack.D5(1, 10 * 128 + 69))
             w.ComboBoxEinheit.SelectedIndex = 1
-            Assert.Equal(2, D5(1, 10 * 128 + 66))
+            Assert.Equal(2, Rack.D5(1, 10 * 128 + 66))
         End Using
     End Sub
 
@@ -284,7 +280,7 @@ Public Class AnalogTests
             AinModule(3) = 16
             w.SetAinModules(AinModule)
             Assert.Equal({1, 2, 3, 4, 5, 6, 7, 8, 17, 18, 19, 20, 21, 22, 23, 24}, w.ComboBoxAinKanal.Items.Cast(Of Integer)())
-            Assert.Equal(4, D5(1, 10 * 128 + 68))
+            Assert.Equal(4, Rack.D5(1, 10 * 128 + 68))
         End Using
     End Sub
 

@@ -69,7 +69,7 @@ Public Class CanRsTests
             Setzen(d, 2, False, "123")
             Setzen(d, 3, False, "124")
             d.ButtonOpenInterface.PerformClick()
-            Dim Zeilen = Unter(Of CanChannel)(Fenster).ToList()
+            Dim Zeilen = Rack.Alle(Of CanChannel)(Fenster).ToList()
             Assert.Equal(15, Zeilen.Count)
 
             Zeilen(0).Bytes = {&H11, &H22, &H33}
@@ -142,7 +142,7 @@ Public Class CanRsTests
     End Sub
 
     Private Shared Function Konfiguration(ByVal Fenster As CAN, ByVal Kanal As Integer) As CANKonfiguration
-        Dim Knopf = Unter(Of Button)(Fenster).Where(Function(b) b.Text = "Configure...").ElementAt(Kanal - 1)
+        Dim Knopf = Rack.Alle(Of Button)(Fenster).Where(Function(b) b.Text = "Configure...").ElementAt(Kanal - 1)
         CType(Knopf.Parent.Parent, TabControl).SelectedTab = CType(Knopf.Parent, TabPage)
         Knopf.PerformClick()
         Application.DoEvents()
@@ -156,9 +156,5 @@ Public Class CanRsTests
         m.TextBoxId.Text = Id
         m.ValidateChildren()
     End Sub
-
-    Private Shared Function Unter(Of T As Control)(ByVal c As Control) As IEnumerable(Of T)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(k) If(TypeOf k Is T, {CType(k, T)}, Unter(Of T)(k)))
-    End Function
 
 End Class

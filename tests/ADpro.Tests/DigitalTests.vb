@@ -19,20 +19,6 @@ Public Class DigitalTests
         Return h.OwnedForms.OfType(Of T)().Single()
     End Function
 
-    ''' <summary>All controls of type T inside c, in the order they were added.</summary>
-    Private Shared Function Alle(Of T As Control)(ByVal c As Control) As List(Of T)
-        Dim Liste = c.Controls.OfType(Of T)().ToList()
-        For Each Kind As Control In c.Controls
-            Liste.AddRange(Alle(Of T)(Kind))
-        Next
-        Return Liste
-    End Function
-
-    ''' <summary>Data_5 word of a slot (0-based) of a device.</summary>
-    Private Shared Function Wort(ByVal Geraet As Integer, ByVal Slot As Integer, ByVal Offset As Integer) As Integer
-        Return New ADwinSystem(Geraet).Datas(5).GetAsInteger(Slot * 128 + Offset, 1)(0)
-    End Function
-
     Private Shared Sub Setzen(ByVal Geraet As Integer, ByVal Slot As Integer, ByVal Offset As Integer, ByVal Wert As Integer)
         Call New ADwinSystem(Geraet).Datas(5).SetAsInteger(Slot * 128 + Offset, 1, {Wert})
     End Sub
@@ -54,11 +40,11 @@ Public Class DigitalTests
     Public Sub Dio32ZeigtEingaengeUndSetztAusgaengeUndRichtung()
         Using h = Rack.Von(1)
             h.Menue(1, "Show and set IO...")
-            Dim Dil = Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
+            Dim Dil = Rack.Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
             Klick(Dil, KanalX(7), 15)                   ' channels 7..0 to output
-            Assert.Equal(&HFF, Wort(1, 1, 33))
+            Assert.Equal(&HFF, Rack.D5(1, 1 * 128 + 33))
             Klick(Dil, KanalX(0), 60)                   ' output 0 on
-            Assert.Equal(1, Wort(1, 1, 1))
+            Assert.Equal(1, Rack.D5(1, 1 * 128 + 1))
             Setzen(1, 1, 81, &H101)                     ' input 8 on
             Warten(500)
             Assert.Equal(&H101L, Dil.Wert)
@@ -77,7 +63,7 @@ Public Class DigitalTests
             Assert.Equal(3L, f.Ttl16Dil.Wert)
             Assert.Equal(5L, f.Ttl24Dil.Wert)
             Klick(f.Ttl16Dil, 5, 8)                     ' TTL 16..19 to output
-            Assert.Equal(4, Wort(2, 4, 33))
+            Assert.Equal(4, Rack.D5(2, 4 * 128 + 33))
         End Using
     End Sub
 
@@ -90,7 +76,7 @@ Public Class DigitalTests
             Assert.Equal({"132 (2,5V)", "36 (1,8V)", "191 (3,3V)", "0 (1,6V)"}, Bloecke.Select(Function(b) b.ActualValueLabel.Text))
             Bloecke(2).SetValueComboBox.SelectedIndex = 4
             Bloecke(2).SetButton.PerformClick()
-            Assert.Equal((3 << 8) Or 255, Wort(2, 3, 35))
+            Assert.Equal((3 << 8) Or 255, Rack.D5(2, 3 * 128 + 35))
             Assert.Equal("255 (4,7V)", Bloecke(2).ActualValueLabel.Text)
             Assert.Equal("36 (1,8V)", Bloecke(1).ActualValueLabel.Text)
         End Using
@@ -102,12 +88,12 @@ Public Class DigitalTests
             h.Tile(2).MelvaDexStarted = False
             h.Menue(2, "Show Counters...")
             Warten(500)
-            Dim Kanal1 = Alle(Of CntChannel)(Fenster(Of CNT)(h)).First()
+            Dim Kanal1 = Rack.Alle(Of CntChannel)(Fenster(Of CNT)(h)).First()
             Assert.Equal("1000", Kanal1.LabelCounter.Text)
-            Assert.Equal(&H200, Wort(2, 2, 33))        ' every channel's configuration is sent on open
-            Assert.Equal(&H200, Wort(2, 2, 36))
+            Assert.Equal(&H200, Rack.D5(2, 2 * 128 + 33))        ' every channel's configuration is sent on open
+            Assert.Equal(&H200, Rack.D5(2, 2 * 128 + 36))
             Kanal1.ButtonClear.PerformClick()
-            Assert.Equal(1, Wort(2, 2, 38))
+            Assert.Equal(1, Rack.D5(2, 2 * 128 + 38))
             Warten(500)
             Assert.Equal("0", Kanal1.LabelCounter.Text)
         End Using
@@ -118,10 +104,10 @@ Public Class DigitalTests
         Using h = Rack.Von(1)
             h.Menue(4, "Show inputs...")
             Warten(500)
-            Dim Kanal2 = Alle(Of Countkanal)(Fenster(Of Cnt1632)(h)).Single(Function(k) k.Kanalnummer = 2)
+            Dim Kanal2 = Rack.Alle(Of Countkanal)(Fenster(Of Cnt1632)(h)).Single(Function(k) k.Kanalnummer = 2)
             Assert.Equal(200, Kanal2.Ticks)
             Kanal2.ButtonClear.PerformClick()
-            Assert.Equal(1, Wort(1, 4, 50))
+            Assert.Equal(1, Rack.D5(1, 4 * 128 + 50))
             Warten(500)
             Assert.Equal(0, Kanal2.Ticks)
         End Using
@@ -132,14 +118,14 @@ Public Class DigitalTests
         Using h = Rack.Von(1)
             h.Menue(3, "Show Counters...")
             Warten(300)
-            Dim Kanaele = Alle(Of CO4channel)(Fenster(Of CO4)(h)).OrderBy(Function(k) k.Kanalnummer).ToArray()
+            Dim Kanaele = Rack.Alle(Of CO4channel)(Fenster(Of CO4)(h)).OrderBy(Function(k) k.Kanalnummer).ToArray()
             Assert.Equal("1000", Kanaele(0).myCO4counter.LabelCounter.Text)
             Kanaele(0).ComboBoxMode.SelectedIndex = 2       ' PWM analysis
-            Assert.Equal(2, Wort(1, 3, 33))
+            Assert.Equal(2, Rack.D5(1, 3 * 128 + 33))
             Assert.Equal("1.000 kHz", Kanaele(0).myCO4pwm.LabelFrequency.Text)
             Assert.Equal("25.0 %", Kanaele(0).myCO4pwm.LabelDutyCycle.Text)
             Kanaele(2).myCO4counter.ButtonClear.PerformClick()
-            Assert.Equal(4, Wort(1, 3, 34))
+            Assert.Equal(4, Rack.D5(1, 3 * 128 + 34))
             Warten(300)
             Assert.Equal("0", Kanaele(2).myCO4counter.LabelCounter.Text)
         End Using
@@ -151,7 +137,7 @@ Public Class DigitalTests
             h.Menue(3, "Show SSI...")
             Warten(300)
             Dim f = Fenster(Of SSI)(h)
-            Assert.Equal(1 + 64 + 4096 * 200 + &H4000000, Wort(1, 3, 37))
+            Assert.Equal(1 + 64 + 4096 * 200 + &H4000000, Rack.D5(1, 3 * 128 + 37))
             Assert.Equal("4660", f.LabelSsiValue1.Text)
             Assert.Equal("-1", f.LabelSsiValue2.Text)
             Assert.Equal(" = 50 kHz", f.LabelClock.Text)
@@ -181,7 +167,7 @@ Public Class DigitalTests
     Public Sub CpuInfoZeigtTypUndSteckplatz()
         Using h = Rack.Von(1)
             h.Menue(0, "Show Info...")
-            Dim Text = Alle(Of Label)(Fenster(Of Cpu)(h)).Single().Text
+            Dim Text = Rack.Alle(Of Label)(Fenster(Of Cpu)(h)).Single().Text
             Assert.Contains("CPU type: T11 (code 6)", Text)
             Assert.Contains("Slot: 1", Text)
         End Using
@@ -244,11 +230,11 @@ Public Class DigitalTests
     Public Sub Dio32PacktKanal31InsVorzeichenbit()
         Using h = Rack.Von(1)
             h.Menue(1, "Show and set IO...")
-            Dim Dil = Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
+            Dim Dil = Rack.Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
             Klick(Dil, KanalX(31), 15)                  ' channels 31..24 to output
-            Assert.Equal(&HFF000000, Wort(1, 1, 33))
+            Assert.Equal(&HFF000000, Rack.D5(1, 1 * 128 + 33))
             Klick(Dil, KanalX(31), 60)
-            Assert.Equal(Integer.MinValue, Wort(1, 1, 1))
+            Assert.Equal(Integer.MinValue, Rack.D5(1, 1 * 128 + 1))
         End Using
     End Sub
 
@@ -256,7 +242,7 @@ Public Class DigitalTests
     Public Sub Dio32LiestKeineEingaengeInAusgangskanaele()
         Using h = Rack.Von(1)
             h.Menue(1, "Show and set IO...")
-            Dim Dil = Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
+            Dim Dil = Rack.Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
             Klick(Dil, KanalX(15), 15)                  ' channels 15..8 to output, all off
             Setzen(1, 1, 81, &HFFFF)
             Warten(500)
@@ -281,7 +267,7 @@ Public Class DigitalTests
             h.Tile(2).MelvaDexStarted = False
             h.Menue(2, "Show Counters...")
             Warten(500)
-            Dim Kanaele = Alle(Of CntChannel)(Fenster(Of CNT)(h))
+            Dim Kanaele = Rack.Alle(Of CntChannel)(Fenster(Of CNT)(h))
             Assert.Equal("5.000 kHz", Kanaele(3).LabelFrequency.Text)    ' 40 MHz / 8000
             Assert.Equal("75.0 %", Kanaele(3).LabelDutyCycle.Text)      ' 6000 / 8000
             Assert.Equal("0.0 %", Kanaele(1).LabelDutyCycle.Text)       ' no period measured
@@ -293,15 +279,15 @@ Public Class DigitalTests
         Using h = Rack.Von(2)
             h.Tile(2).MelvaDexStarted = False
             h.Menue(2, "Show Counters...")
-            Dim k = Alle(Of CntConfigChannel)(Fenster(Of CNT)(h))(1)
+            Dim k = Rack.Alle(Of CntConfigChannel)(Fenster(Of CNT)(h))(1)
             k.ComboBoxCounterMode.SelectedIndex = 1      ' AB: 1
             k.ComboBoxClearMode.SelectedIndex = 1        ' A & B & CLR: 2
             k.CheckBoxBDirInputInvert.Checked = True     ' 8
             k.ComboBoxClrLatchInput.SelectedIndex = 2    ' Latch: 48
             k.ComboBoxPwmInput.SelectedIndex = 2         ' CLR/LATCH: 256
             k.ComboBoxPwmReferenceEdge.SelectedIndex = 1 ' Negative: 64
-            Assert.Equal(1 + 2 + 8 + 48 + 256 + 64 + &H200, Wort(2, 2, 34))
-            Assert.Equal(&H200, Wort(2, 2, 33))
+            Assert.Equal(1 + 2 + 8 + 48 + 256 + 64 + &H200, Rack.D5(2, 2 * 128 + 34))
+            Assert.Equal(&H200, Rack.D5(2, 2 * 128 + 33))
         End Using
     End Sub
 
@@ -310,7 +296,7 @@ Public Class DigitalTests
         Using h = Rack.Von(1)
             h.Menue(3, "Show Counters...")
             Warten(300)
-            Dim Kanaele = Alle(Of CO4channel)(Fenster(Of CO4)(h)).OrderBy(Function(k) k.Kanalnummer).ToArray()
+            Dim Kanaele = Rack.Alle(Of CO4channel)(Fenster(Of CO4)(h)).OrderBy(Function(k) k.Kanalnummer).ToArray()
             Kanaele(1).ComboBoxMode.SelectedIndex = 1                     ' channel 2 CLK/DIR
             Kanaele(3).ComboBoxMode.SelectedIndex = 2                     ' channel 4 PWM
             Kanaele(0).myCO4counter.ComboBoxClrLatch.SelectedIndex = 1    ' channel 1 clear
@@ -328,7 +314,7 @@ Public Class DigitalTests
             f.ComboBoxBits2.SelectedIndex = 31           ' 32 bits
             f.ComboBoxClock.SelectedIndex = 90           ' 10 MHz / 100
             f.ComboBoxDecoder2.SelectedIndex = 1         ' Gray
-            Assert.Equal(13 + 64 * 32 + 4096 * 100 + 8 * 1024 * 1024 + &H4000000, Wort(1, 3, 37))
+            Assert.Equal(13 + 64 * 32 + 4096 * 100 + 8 * 1024 * 1024 + &H4000000, Rack.D5(1, 3 * 128 + 37))
             Assert.Equal(" = 100 kHz", f.LabelClock.Text)
         End Using
     End Sub

@@ -36,6 +36,20 @@ Friend Class Rack
         Application.DoEvents()
     End Sub
 
+    ''' <summary>All controls of type T inside c, in the order they were added.</summary>
+    Friend Shared Function Alle(Of T As Control)(ByVal c As Control) As List(Of T)
+        Dim Liste = c.Controls.OfType(Of T)().ToList()
+        For Each Kind As Control In c.Controls
+            Liste.AddRange(Alle(Of T)(Kind))
+        Next
+        Return Liste
+    End Function
+
+    ''' <summary>A word of the device's Data_5 (1-based index), as the device stand-in holds it.</summary>
+    Friend Shared Function D5(ByVal Geraet As Integer, ByVal Index As Integer) As Integer
+        Return New ADwin.Driver.ADwinSystem(Geraet).Datas(5).GetAsInteger(Index, 1)(0)
+    End Function
+
     ''' <summary>
     ''' Lets the windows' timers run until the condition holds or the time is up.
     ''' </summary>
