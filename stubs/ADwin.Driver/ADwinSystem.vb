@@ -21,8 +21,8 @@ Namespace Global.ADwin.Driver
             myDeviceNo = deviceNo
         End Sub
 
-        ''' <summary>The simulated system file. Setting it drops all cached devices.</summary>
-        Public Shared Property SystemFile As String
+        ''' <summary>The simulated system file (the tests' setting). Setting it drops all cached devices.</summary>
+        Friend Shared Property SystemFile As String
             Get
                 Return SimulatedDevice.SystemFile
             End Get
