@@ -141,8 +141,6 @@ Public Class Cnt1632
         MyBase.StatusBarVisible = False      ' Statusbar im übergeordneten Fenster nicht sichtbar machen
         ' All channels share X = 2, so the last one gives the width.
         Width = Me.myKanal.Location.X + Me.myKanal.Width + 24
-        ' Polling starts here too: a window shown without being activated gets no Activated event.
-        Timer1.Enabled = Not (Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert)
     End Sub
 
     ' Fehlerausgabe bei Exceptions

@@ -60,8 +60,6 @@ Public Class DIO8_D12
     Private Sub DIO8_D12_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitForm()
         Me.CenterToParent()
-        ' Polling starts here too: a window shown without being activated gets no Activated event.
-        AdwinTimer.Enabled = Verbindungszustand = Parameter.VerbindungsZustaende.OK
     End Sub
     Private Sub DIO8_D12_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         RaiseEvent ModulAusgewaehlt(Nothing, Nothing)

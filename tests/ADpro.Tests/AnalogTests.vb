@@ -4,12 +4,11 @@ Imports System.IO
 
 ''' <summary>
 ''' The analog, calibration and thermo windows as the tiles open them, on the sample racks
-''' (device 1: Pro I, device 2: PRO II). The calibration windows start with a warning MessageBox,
-''' so they are made here as basisModul makes them.
+''' (device 1: Pro I, device 2: PRO II); the calibration warning and the MelvaDex stop prompt are
+''' answered Yes.
 ''' </summary>
 Public Class AnalogTests
 
-    ''' <summary>Lets the windows' timers run until the condition holds (at most 5 s).</summary>
     ''' <summary>A pot as the device's pot task reads it: Data 8 = {address, type, 1, pot}, Par 1 = 5, Data 10.</summary>
     Private Shared Function Poti(ByVal Geraet As Integer, ByVal Adresse As Integer, ByVal Typ As Integer, ByVal Nummer As Integer) As Integer
         Dim Adwin As New ADwin.Driver.ADwinSystem(Geraet)
@@ -17,26 +16,6 @@ Public Class AnalogTests
         Adwin.Pars(1).Value = 5
         Return Adwin.Datas(10).GetAsInteger(1, 1)(0)
     End Function
-
-    ''' <summary>Has the next modal window do its part, as the user would (file and settings dialogs).</summary>
-    Private Shared Sub ImDialog(ByVal Aktion As Action(Of Form))
-        Dim Uhr As New Timer With {.Interval = 200}
-        AddHandler Uhr.Tick, Sub()
-                                 Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
-                                 If Dialog Is Nothing Then Return
-                                 Uhr.Dispose()
-                                 Aktion(Dialog)
-                             End Sub
-        Uhr.Start()
-    End Sub
-
-    ''' <summary>
-    ''' What the window manager does when the user clicks into a window: raise Activated (Xvfb has
-    ''' no window manager to give the focus).
-    ''' </summary>
-    Private Shared Sub Aktivieren(ByVal w As Form)
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, {EventArgs.Empty})
-    End Sub
 
     ''' <summary>Enters a value in a calibration step and goes on, as Enter in the value box does.</summary>
     Private Shared Sub Weiter(ByVal w As ContainerControl, ByVal Wert As String, ByVal Rechts As Button)
@@ -64,18 +43,10 @@ Public Class AnalogTests
             Assert.Equal(3, Rack.D5(1, 6 * 128 + 32 + 2))
             w.ShowBars.PerformClick()
             Assert.False(Kanaele(0).panBalken.Visible)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub AinStromBereichTeiltDurchDenPgaGain()
-        Using h = Rack.Von(1)
-            h.Menue(6, "Show Inputs...")
-            Dim w As Ain = h.OwnedForms.OfType(Of Ain)().Single()
-            Dim Kanal As AinKanal = w.Controls.OfType(Of AinKanal)().First()
-            Kanal.cbxPgaGain.SelectedIndex = 1
+            ' The current range is divided by the PGA gain.
+            Kanaele(0).cbxPgaGain.SelectedIndex = 1
             w.mitBipolar20mA.PerformClick()
-            Assert.Equal("+10mA", Kanal.labOg.Text)
+            Assert.Equal("+10mA", Kanaele(0).labOg.Text)
             Assert.Equal("Current [mA]", w.Controls.OfType(Of AinLinks)().Single().labUnit.Text)
         End Using
     End Sub
@@ -94,10 +65,9 @@ Public Class AnalogTests
     <Fact>
     Public Sub AinKaliStelltPotisUndMachtSieRueckgaengig()
         Using h = Rack.Von(1)
-            Dim t As basisModul = h.Tile(6)
+            h.Menue(6, "Calibration...", Rack.Ja)
             ' basisModul.AinCalibration: code 8 (one multiplexed ADC) has one channel.
-            Using w As New AinKali(1, t.Moduladresse, t.Slot, t.Modulbezeichner, t.Modulcode, t.Adwin)
-                w.Show()
+            Using w As AinKali = h.OwnedForms.OfType(Of AinKali)().Single()
                 Dim Kanal As AinKalibrierkanal = w.gbxKanaele.Controls.OfType(Of AinKalibrierkanal)().Single()
                 Dim Vorher As Integer = Poti(1, 7, Parameter.Modultypen.ADC, 2)
                 Assert.Equal(Vorher, CInt(Kanal.Offset.Value))
@@ -118,9 +88,8 @@ Public Class AnalogTests
     <Fact>
     Public Sub AinKalibrierung2KalibriertKanalUndExportiertEeprom()
         Using h = Rack.Von(2)
-            Dim t As basisModul = h.Tile(7)
-            Dim w As New AinKalibrierung2(t.Modulkanalanzahl, t.Moduladresse, t.Slot, t.Modulbezeichner, t.Modulcode, t.Modultyp, t.Adwin, t.Verbindungszustand)
-            w.Show()
+            h.Menue(7, "Calibration...", Rack.Ja, Rack.Ja)
+            Dim w As AinKalibrierung2 = h.OwnedForms.OfType(Of AinKalibrierung2)().Single()
             w.ButtonOK.PerformClick()
             ' OK at 0 V, +9.375 V and -9.375 V; the device answers each step (D5 +68: 3->4, 6->7, 9->10).
             For Each Schritt As String In {"Step 3:", "Step 4:", "Info:"}
@@ -132,8 +101,7 @@ Public Class AnalogTests
             Dim Datei As String = Path.Combine(Path.GetTempPath(), "AnalogTests.eep")
             File.Delete(Datei)
             w.SaveFileDialogExport.FileName = Datei
-            ImDialog(Sub(d) d.AcceptButton.PerformClick())
-            w.MenuItemExport.PerformClick()
+            Rack.Dialoge(Sub() w.MenuItemExport.PerformClick(), Sub(d) d.AcceptButton.PerformClick())
             Assert.True(Rack.Warten(Function() w.LabelAnweisung.Text = "EEPROM successfully saved to file."))
             Dim Export = CType(Serialisierung.xml_deserialize(GetType(AinKalibrierung2.ModulEEPROM), Datei), AinKalibrierung2.ModulEEPROM)
             ' 4 channels of 25 address/value pairs and -1, -1; channel 1's offset (its input) at 4096.
@@ -161,9 +129,9 @@ Public Class AnalogTests
     <Fact>
     Public Sub AoutKalibStelltPotisMitTestdigitsUndUndo()
         Using h = Rack.Von(1)
+            h.Menue(8, "Calibration...", Rack.Ja)
             Dim t As basisModul = h.Tile(8)
-            Using w As New AoutKalib(8, t.Moduladresse, t.Slot, t.Modulbezeichner, t.Modulcode, t.Adwin, t.Modultyp)
-                w.Show()
+            Using w As AoutKalib = h.OwnedForms.OfType(Of AoutKalib)().Single()
                 w.rbuHigh.Checked = True
                 Assert.Equal(64080, Rack.D5(1, 8 * 128 + 8))
                 Dim Kanal As AoutKalibrierkanal = w.gbxKanaele.Controls.OfType(Of AoutKalibrierkanal)().First()
@@ -180,31 +148,32 @@ Public Class AnalogTests
     Public Sub AoutC2KalibriertOffsetUndGain()
         Using h = Rack.Von(2)
             Dim Basis As Integer = 9 * 128
-            Using w As New AoutC2(h.Tile(9))
-                w.Show()
-                ' Start, channel 1; the device outputs 0 V (state 2 -> 3), offset from +0.01 V;
-                ' it outputs +9.375 V, then -9.375 V; the gain comes from 9.3 V and -9.3 V.
-                For Each Wert As String In {Nothing, Nothing, "0.01", "9.3", "-9.3"}
-                    Weiter(w, Wert, w.RightButton)
-                    Assert.True(Rack.Warten(Function() CType(w.BS.Current, AoutC2Step).ValueEnabled OrElse w.HeaderLabel.Text = "Finish" OrElse
-                                           CType(w.BS.Current, AoutC2Step).ChannelEnabled))
-                Next
-                Assert.Equal("Finish", w.HeaderLabel.Text)
-                Assert.Equal(1, Rack.D5(2, Basis + 78))
-                Assert.Equal(-33, Rack.D5(2, Basis + 69))
-                Assert.Equal(CInt(9.375 / 9.3 * 32768), Rack.D5(2, Basis + 68))
-            End Using
+            ' The window is modal: it is worked while the menu entry runs.
+            h.Menue(9, "Calibration...", Rack.Ja, Rack.Ja,
+                    Sub(d)
+                        Dim w = CType(d, AoutC2)
+                        ' Start, channel 1; the device outputs 0 V (state 2 -> 3), offset from +0.01 V;
+                        ' it outputs +9.375 V, then -9.375 V; the gain comes from 9.3 V and -9.3 V.
+                        For Each Wert As String In {Nothing, Nothing, "0.01", "9.3", "-9.3"}
+                            Weiter(w, Wert, w.RightButton)
+                            Assert.True(Rack.Warten(Function() CType(w.BS.Current, AoutC2Step).ValueEnabled OrElse w.HeaderLabel.Text = "Finish" OrElse
+                                                   CType(w.BS.Current, AoutC2Step).ChannelEnabled))
+                        Next
+                        Assert.Equal("Finish", w.HeaderLabel.Text)
+                        Assert.Equal(1, Rack.D5(2, Basis + 78))
+                        Assert.Equal(-33, Rack.D5(2, Basis + 69))
+                        Assert.Equal(CInt(9.375 / 9.3 * 32768), Rack.D5(2, Basis + 68))
+                        w.Close()
+                    End Sub)
         End Using
     End Sub
 
     <Fact>
     Public Sub Aout116SetztAnalogUndDigitalUndZeigtEingaenge()
         Using h = Rack.Von(2)
-            ' The MelvaDex of this rack runs; its stop prompt is a MessageBox.
-            h.Tile(11).MelvaDexStarted = False
-            h.Menue(11, "Show and set IOs...")
+            h.Menue(11, "Show and set IOs...", Rack.Ja)
             Dim w As Aout116 = h.OwnedForms.OfType(Of Aout116)().Single()
-            Aktivieren(w)
+            Rack.Aktivieren(w)
             w.AoutKanal1.Digits = 40000
             Assert.Equal(40000, Rack.D5(2, 11 * 128 + 2))
             w.DigitalOutputs.Wert = 5
@@ -218,19 +187,21 @@ Public Class AnalogTests
     Public Sub Aout116KalibrierungBerechnetGainUndOffset()
         Using h = Rack.Von(2)
             Dim Basis As Integer = 11 * 128
-            Using w As New Aout116Kalibrierung(h.Tile(11))
-                w.Show()
-                ' The device outputs 0.5, 1.5, -0.5, -1.5 and 0 V (states 1, 3, 5, 7, 9 -> +1), the
-                ' readings are entered after each.
-                For Each Wert As String In {Nothing, "0.5", "1.48", "-0.5", "-1.5", "0.002"}
-                    Weiter(w, Wert, w.RightButton)
-                    Assert.True(Rack.Warten(Function() CType(w.BS.Current, Aout116CStep).ValueEnabled OrElse w.HeaderLabel.Text = "Finish"))
-                Next
-                Assert.Equal("Finish", w.HeaderLabel.Text)
-                ' 61440 / (1.48 - 0.5) and 61440 / (-0.5 - -1.5); offset -0.002 V * 15600.
-                Assert.Equal({62694, 61440}, New ADwin.Driver.ADwinSystem(2).Datas(5).GetAsInteger(Basis + 71, 2))
-                Assert.Equal(-31, Rack.D5(2, Basis + 73))
-            End Using
+            h.Menue(11, "Calibration...", Rack.Ja, Rack.Ja,
+                    Sub(d)
+                        Dim w = CType(d, Aout116Kalibrierung)
+                        ' The device outputs 0.5, 1.5, -0.5, -1.5 and 0 V (states 1, 3, 5, 7, 9 -> +1), the
+                        ' readings are entered after each.
+                        For Each Wert As String In {Nothing, "0.5", "1.48", "-0.5", "-1.5", "0.002"}
+                            Weiter(w, Wert, w.RightButton)
+                            Assert.True(Rack.Warten(Function() CType(w.BS.Current, Aout116CStep).ValueEnabled OrElse w.HeaderLabel.Text = "Finish"))
+                        Next
+                        Assert.Equal("Finish", w.HeaderLabel.Text)
+                        ' 61440 / (1.48 - 0.5) and 61440 / (-0.5 - -1.5); offset -0.002 V * 15600.
+                        Assert.Equal({62694, 61440}, New ADwin.Driver.ADwinSystem(2).Datas(5).GetAsInteger(Basis + 71, 2))
+                        Assert.Equal(-31, Rack.D5(2, Basis + 73))
+                        w.Close()
+                    End Sub)
         End Using
     End Sub
 
@@ -258,7 +229,7 @@ Public Class AnalogTests
             h.Menue(10, "Show inputs...")
             Dim w As Thermo2 = h.OwnedForms.OfType(Of Thermo2)().Single()
             Assert.True(w.Visible)
-            Aktivieren(w)
+            Rack.Aktivieren(w)
             Dim Kanaele As List(Of ThermoKanal) = w.PanelMiddle.Controls.OfType(Of ThermoKanal)().ToList()
             Assert.True(Rack.Warten(Function() Kanaele(3).LabelWert.Text = String.Format("{0:0.0}", 300.0)))
             ' The AIN 8/12 in slot 7 is the only AIN module with channels.
@@ -295,18 +266,18 @@ Public Class AnalogTests
             Dim Regler = CType(Host.CreateComponent(GetType(Schieberegler)), Schieberegler)
             Dim Geaendert As Boolean = False
             AddHandler CType(Host.GetService(GetType(IComponentChangeService)), IComponentChangeService).ComponentChanged, Sub(s, e) Geaendert = True
-            ImDialog(Sub(d)
-                         Dim Einstellungen = CType(d, cSchiebereglerEinstellungen)
-                         Einstellungen.CBUmgekehrt.Checked = Not Regler.Umgekehrt
-                         ImDialog(Sub(f)
-                                      CType(f, FormFarbe).LB.SelectedItem = "Highlight"
-                                      CType(f, FormFarbe).BOK.PerformClick()
-                                  End Sub)
-                         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Einstellungen.PSFarbe, {EventArgs.Empty})
-                         Einstellungen.Close()
-                     End Sub)
             Dim Umgekehrt As Boolean = Regler.Umgekehrt
-            Host.GetDesigner(Regler).Verbs(0).Invoke()
+            Rack.Dialoge(Sub() Host.GetDesigner(Regler).Verbs(0).Invoke(),
+                         Sub(d)
+                             Dim Einstellungen = CType(d, cSchiebereglerEinstellungen)
+                             Einstellungen.CBUmgekehrt.Checked = Not Regler.Umgekehrt
+                             Rack.Dialoge(Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Einstellungen.PSFarbe, {EventArgs.Empty}),
+                                          Sub(f)
+                                              CType(f, FormFarbe).LB.SelectedItem = "Highlight"
+                                              CType(f, FormFarbe).BOK.PerformClick()
+                                          End Sub)
+                             Einstellungen.Close()
+                         End Sub)
             Assert.NotEqual(Umgekehrt, Regler.Umgekehrt)
             Assert.Equal(SystemColors.Highlight, Regler.Schieber.Farbe)
             Assert.True(Geaendert)

@@ -125,20 +125,11 @@ Public Class CanRsTests
     ''' then closed, so the test never waits on it.
     ''' </summary>
     Private Shared Sub Konfigurieren(ByVal Kanal As SendReceive, ByVal Bedienen As Action(Of RSxxxKonfiguration))
-        Dim Fehler As Exception = Nothing
-        Kanal.BeginInvoke(Sub()
-                              Try
-                                  Bedienen(Application.OpenForms.OfType(Of RSxxxKonfiguration)().Single())
-                              Catch ex As Exception
-                                  Fehler = ex
-                              Finally
-                                  For Each f In Application.OpenForms.OfType(Of RSxxxKonfiguration)().ToList()
-                                      f.Close()
-                                  Next
-                              End Try
-                          End Sub)
-        Kanal.ButtonConfiguration.PerformClick()
-        If Fehler IsNot Nothing Then Throw Fehler
+        Rack.Dialoge(Sub() Kanal.ButtonConfiguration.PerformClick(),
+                     Sub(d)
+                         Bedienen(CType(d, RSxxxKonfiguration))
+                         d.Close()
+                     End Sub)
     End Sub
 
     Private Shared Function Konfiguration(ByVal Fenster As CAN, ByVal Kanal As Integer) As CANKonfiguration

@@ -7,14 +7,6 @@ Imports ADwin.Driver
 ''' </summary>
 Public Class DigitalTests
 
-    Private Shared Sub Warten(ByVal ms As Integer)
-        Dim Uhr = Diagnostics.Stopwatch.StartNew()
-        While Uhr.ElapsedMilliseconds < ms
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
-
     Private Shared Function Fenster(Of T As Form)(ByVal h As Rack) As T
         Return h.OwnedForms.OfType(Of T)().Single()
     End Function
@@ -23,17 +15,18 @@ Public Class DigitalTests
         Call New ADwinSystem(Geraet).Datas(5).SetAsInteger(Slot * 128 + Offset, 1, {Wert})
     End Sub
 
-    ''' <summary>A left mouse click at x, y on a control, as the user gives it.</summary>
-    Private Shared Sub Klick(ByVal c As Control, ByVal x As Integer, ByVal y As Integer)
+    ''' <summary>
+    ''' A left mouse click, as the user gives it, on channel k of a DIL control: on its switch or on
+    ''' the IO button of its group, where the control itself has placed them.
+    ''' </summary>
+    Private Shared Sub Klick(ByVal Dil As UCDIL, ByVal k As Integer, ByVal Io As Boolean)
+        Dim Feld = Function(o As Object, Name As String) o.GetType().GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(o)
+        Dim Schalter = CType(Feld(Dil, "dilSchalter"), UCDIL.DilSwitch)
+        Dim r = CType(If(Io, Feld(Schalter.Ios(k \ Dil.IoGruppe), "rect"), Feld(Schalter.Dills(k), "dilRect")), Rectangle)
         GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
-            .Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+            .Invoke(Dil, {New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
         Application.DoEvents()
     End Sub
-
-    ''' <summary>The DIO-32's DIL control: channel k of 32 (border 10, 15 px per channel, 10 px per group gap).</summary>
-    Private Shared Function KanalX(ByVal k As Integer) As Integer
-        Return 15 + 15 * (31 - k) + 10 * ((31 - k) \ 8)
-    End Function
 
 #Region "Jobs"
     <Fact>
@@ -41,12 +34,12 @@ Public Class DigitalTests
         Using h = Rack.Von(1)
             h.Menue(1, "Show and set IO...")
             Dim Dil = Rack.Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
-            Klick(Dil, KanalX(7), 15)                   ' channels 7..0 to output
+            Klick(Dil, 7, True)                         ' channels 7..0 to output
             Assert.Equal(&HFF, Rack.D5(1, 1 * 128 + 33))
-            Klick(Dil, KanalX(0), 60)                   ' output 0 on
+            Klick(Dil, 0, False)                        ' output 0 on
             Assert.Equal(1, Rack.D5(1, 1 * 128 + 1))
             Setzen(1, 1, 81, &H101)                     ' input 8 on
-            Warten(500)
+            Rack.Warten(Function() Dil.Wert = &H101L)
             Assert.Equal(&H101L, Dil.Wert)
         End Using
     End Sub
@@ -54,15 +47,15 @@ Public Class DigitalTests
     <Fact>
     Public Sub Dio8D12ZeigtEingaengeUndSetztRichtung()
         Using h = Rack.Von(2)
-            h.Tile(4).MelvaDexStarted = False
-            h.Menue(4, "Show and set IO...")
+            h.Menue(4, "Show and set IO...", Rack.Ja)
             Dim f = Fenster(Of DIO8_D12)(h)
+            Rack.Aktivieren(f)
             Setzen(2, 4, 81, &H5030ABC)
-            Warten(500)
+            Rack.Warten(Function() f.DiffDil.Wert = &HABCL)
             Assert.Equal(&HABCL, f.DiffDil.Wert)
             Assert.Equal(3L, f.Ttl16Dil.Wert)
             Assert.Equal(5L, f.Ttl24Dil.Wert)
-            Klick(f.Ttl16Dil, 5, 8)                     ' TTL 16..19 to output
+            Klick(f.Ttl16Dil, 0, True)                  ' TTL 16..19 to output
             Assert.Equal(4, Rack.D5(2, 4 * 128 + 33))
         End Using
     End Sub
@@ -70,8 +63,7 @@ Public Class DigitalTests
     <Fact>
     Public Sub IoLevelZeigtUndSetztDieBloecke()
         Using h = Rack.Von(2)
-            h.Tile(3).MelvaDexStarted = False
-            h.Menue(3, "Set IO level...")
+            h.Menue(3, "Set IO level...", Rack.Ja)
             Dim Bloecke = Fenster(Of IOLevelView)(h).Blocks.Cast(Of IOLevelBlockView)().ToArray()
             Assert.Equal({"132 (2,5V)", "36 (1,8V)", "191 (3,3V)", "0 (1,6V)"}, Bloecke.Select(Function(b) b.ActualValueLabel.Text))
             Bloecke(2).SetValueComboBox.SelectedIndex = 4
@@ -85,16 +77,25 @@ Public Class DigitalTests
     <Fact>
     Public Sub CntZeigtUndLoeschtZaehler()
         Using h = Rack.Von(2)
-            h.Tile(2).MelvaDexStarted = False
-            h.Menue(2, "Show Counters...")
-            Warten(500)
+            h.Menue(2, "Show Counters...", Rack.Ja)
             Dim Kanal1 = Rack.Alle(Of CntChannel)(Fenster(Of CNT)(h)).First()
+            Rack.Warten(Function() Kanal1.LabelCounter.Text = "1000")
             Assert.Equal("1000", Kanal1.LabelCounter.Text)
             Assert.Equal(&H200, Rack.D5(2, 2 * 128 + 33))        ' every channel's configuration is sent on open
             Assert.Equal(&H200, Rack.D5(2, 2 * 128 + 36))
+            ' Each field of a channel's configuration has its bits in the word.
+            Dim k = Rack.Alle(Of CntConfigChannel)(Fenster(Of CNT)(h))(1)
+            k.ComboBoxCounterMode.SelectedIndex = 1      ' AB: 1
+            k.ComboBoxClearMode.SelectedIndex = 1        ' A & B & CLR: 2
+            k.CheckBoxBDirInputInvert.Checked = True     ' 8
+            k.ComboBoxClrLatchInput.SelectedIndex = 2    ' Latch: 48
+            k.ComboBoxPwmInput.SelectedIndex = 2         ' CLR/LATCH: 256
+            k.ComboBoxPwmReferenceEdge.SelectedIndex = 1 ' Negative: 64
+            Assert.Equal(1 + 2 + 8 + 48 + 256 + 64 + &H200, Rack.D5(2, 2 * 128 + 34))
+            Assert.Equal(&H200, Rack.D5(2, 2 * 128 + 33))
             Kanal1.ButtonClear.PerformClick()
             Assert.Equal(1, Rack.D5(2, 2 * 128 + 38))
-            Warten(500)
+            Rack.Warten(Function() Kanal1.LabelCounter.Text = "0")
             Assert.Equal("0", Kanal1.LabelCounter.Text)
         End Using
     End Sub
@@ -103,12 +104,13 @@ Public Class DigitalTests
     Public Sub Cnt1632ZeigtUndLoeschtZaehler()
         Using h = Rack.Von(1)
             h.Menue(4, "Show inputs...")
-            Warten(500)
+            Rack.Aktivieren(Fenster(Of Cnt1632)(h))
             Dim Kanal2 = Rack.Alle(Of Countkanal)(Fenster(Of Cnt1632)(h)).Single(Function(k) k.Kanalnummer = 2)
+            Rack.Warten(Function() Kanal2.Ticks = 200)
             Assert.Equal(200, Kanal2.Ticks)
             Kanal2.ButtonClear.PerformClick()
             Assert.Equal(1, Rack.D5(1, 4 * 128 + 50))
-            Warten(500)
+            Rack.Warten(Function() Kanal2.Ticks = 0)
             Assert.Equal(0, Kanal2.Ticks)
         End Using
     End Sub
@@ -117,16 +119,22 @@ Public Class DigitalTests
     Public Sub Co4ZeigtZaehlerUndPwmUndLoescht()
         Using h = Rack.Von(1)
             h.Menue(3, "Show Counters...")
-            Warten(300)
             Dim Kanaele = Rack.Alle(Of CO4channel)(Fenster(Of CO4)(h)).OrderBy(Function(k) k.Kanalnummer).ToArray()
+            Rack.Warten(Function() Kanaele(0).myCO4counter.LabelCounter.Text = "1000")
             Assert.Equal("1000", Kanaele(0).myCO4counter.LabelCounter.Text)
             Kanaele(0).ComboBoxMode.SelectedIndex = 2       ' PWM analysis
             Assert.Equal(2, Rack.D5(1, 3 * 128 + 33))
             Assert.Equal("1.000 kHz", Kanaele(0).myCO4pwm.LabelFrequency.Text)
             Assert.Equal("25.0 %", Kanaele(0).myCO4pwm.LabelDutyCycle.Text)
+            ' Each channel has its own bits in the mode word and the clear and latch words.
+            Kanaele(1).ComboBoxMode.SelectedIndex = 1                     ' channel 2 CLK/DIR
+            Kanaele(3).ComboBoxMode.SelectedIndex = 2                     ' channel 4 PWM
+            Kanaele(0).myCO4counter.ComboBoxClrLatch.SelectedIndex = 1    ' channel 1 clear
+            Kanaele(2).myCO4counter.ComboBoxClrLatch.SelectedIndex = 2    ' channel 3 latch
+            Assert.Equal({2 + 1 * 4 + 2 * 64, 0, 1, 4}, New ADwinSystem(1).Datas(5).GetAsInteger(3 * 128 + 33, 4))
             Kanaele(2).myCO4counter.ButtonClear.PerformClick()
             Assert.Equal(4, Rack.D5(1, 3 * 128 + 34))
-            Warten(300)
+            Rack.Warten(Function() Kanaele(2).myCO4counter.LabelCounter.Text = "0")
             Assert.Equal("0", Kanaele(2).myCO4counter.LabelCounter.Text)
         End Using
     End Sub
@@ -135,12 +143,19 @@ Public Class DigitalTests
     Public Sub SsiSchreibtKonfigurationUndZeigtWerte()
         Using h = Rack.Von(1)
             h.Menue(3, "Show SSI...")
-            Warten(300)
             Dim f = Fenster(Of SSI)(h)
+            Rack.Warten(Function() f.LabelSsiValue1.Text = "4660")
             Assert.Equal(1 + 64 + 4096 * 200 + &H4000000, Rack.D5(1, 3 * 128 + 37))
             Assert.Equal("4660", f.LabelSsiValue1.Text)
             Assert.Equal("-1", f.LabelSsiValue2.Text)
             Assert.Equal(" = 50 kHz", f.LabelClock.Text)
+            ' Each field has its bits in the configuration word.
+            f.ComboBoxBits1.SelectedIndex = 12           ' 13 bits
+            f.ComboBoxBits2.SelectedIndex = 31           ' 32 bits
+            f.ComboBoxClock.SelectedIndex = 90           ' 10 MHz / 100
+            f.ComboBoxDecoder2.SelectedIndex = 1         ' Gray
+            Assert.Equal(13 + 64 * 32 + 4096 * 100 + 8 * 1024 * 1024 + &H4000000, Rack.D5(1, 3 * 128 + 37))
+            Assert.Equal(" = 100 kHz", f.LabelClock.Text)
         End Using
     End Sub
 
@@ -148,16 +163,10 @@ Public Class DigitalTests
     Public Sub StorageInfoZeigtUndSchliesst()
         Using h = Rack.Von(1)
             Dim Gesehen As String = Nothing
-            Dim Uhr As New Timer With {.Interval = 200}
-            AddHandler Uhr.Tick, Sub()
-                                     Dim d = Application.OpenForms.OfType(Of Storage)().FirstOrDefault(Function(s) s.Visible)
-                                     If d Is Nothing Then Return
-                                     Uhr.Stop()
-                                     Gesehen = String.Join("|", d.Controls.Cast(Of Control).Select(Function(c) c.Text))
-                                     d.Controls.OfType(Of Button)().Single().PerformClick()
-                                 End Sub
-            Uhr.Start()
-            h.Menue(2, "Info...")
+            h.Menue(2, "Info...", Sub(d)
+                                      Gesehen = String.Join("|", CType(d, Storage).Controls.Cast(Of Control).Select(Function(c) c.Text))
+                                      d.Controls.OfType(Of Button)().Single().PerformClick()
+                                  End Sub)
             Assert.Contains("removable mass storage", Gesehen)
             Assert.DoesNotContain(Application.OpenForms.OfType(Of Storage)(), Function(d) d.Visible)
         End Using
@@ -209,10 +218,7 @@ Public Class DigitalTests
     <Fact>
     Public Sub VerbindungsverlustInJedemFensterDesProIIRacks()
         Using h = Rack.Von(2)
-            For Each Slot In {2, 3, 4}
-                h.Tile(Slot).MelvaDexStarted = False
-            Next
-            h.Menue(2, "Show Counters...")
+            h.Menue(2, "Show Counters...", Rack.Ja)      ' the later windows stop the MelvaDex without asking
             h.Menue(3, "Set IO level...")
             h.Menue(4, "Show and set IO...")
             h.Tile(2).Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
@@ -231,9 +237,9 @@ Public Class DigitalTests
         Using h = Rack.Von(1)
             h.Menue(1, "Show and set IO...")
             Dim Dil = Rack.Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
-            Klick(Dil, KanalX(31), 15)                  ' channels 31..24 to output
+            Klick(Dil, 31, True)                        ' channels 31..24 to output
             Assert.Equal(&HFF000000, Rack.D5(1, 1 * 128 + 33))
-            Klick(Dil, KanalX(31), 60)
+            Klick(Dil, 31, False)
             Assert.Equal(Integer.MinValue, Rack.D5(1, 1 * 128 + 1))
         End Using
     End Sub
@@ -243,9 +249,9 @@ Public Class DigitalTests
         Using h = Rack.Von(1)
             h.Menue(1, "Show and set IO...")
             Dim Dil = Rack.Alle(Of UCDIL)(Fenster(Of Dio32)(h)).Single()
-            Klick(Dil, KanalX(15), 15)                  ' channels 15..8 to output, all off
+            Klick(Dil, 15, True)                        ' channels 15..8 to output, all off
             Setzen(1, 1, 81, &HFFFF)
-            Warten(500)
+            Rack.Warten(Function() Dil.Wert = &HFFL)
             Assert.Equal(&HFFL, Dil.Wert)
         End Using
     End Sub
@@ -255,7 +261,7 @@ Public Class DigitalTests
         Using Kopie As New Systemkopie, h = Rack.Von(1)
             h.Menue(1, "Show and set IO...")
             Kopie.Abschalten(1)
-            Warten(700)
+            Rack.Warten(Function() h.Tile(5).Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert)
             Assert.Equal("Connection discontinued", Fenster(Of Dio32)(h).ToolStripStatusLabel1.Text)
             Assert.Equal(Parameter.VerbindungsZustaende.Gestoert, h.Tile(5).Verbindungszustand)
         End Using
@@ -264,59 +270,14 @@ Public Class DigitalTests
     <Fact>
     Public Sub CntRechnetFrequenzUndTastverhaeltnis()
         Using h = Rack.Von(2)
-            h.Tile(2).MelvaDexStarted = False
-            h.Menue(2, "Show Counters...")
-            Warten(500)
+            h.Menue(2, "Show Counters...", Rack.Ja)
             Dim Kanaele = Rack.Alle(Of CntChannel)(Fenster(Of CNT)(h))
+            Rack.Warten(Function() Kanaele(3).LabelDutyCycle.Text = "75.0 %")
             Assert.Equal("5.000 kHz", Kanaele(3).LabelFrequency.Text)    ' 40 MHz / 8000
             Assert.Equal("75.0 %", Kanaele(3).LabelDutyCycle.Text)      ' 6000 / 8000
             Assert.Equal("0.0 %", Kanaele(1).LabelDutyCycle.Text)       ' no period measured
         End Using
     End Sub
 
-    <Fact>
-    Public Sub CntKonfigurationswortEinesKanals()
-        Using h = Rack.Von(2)
-            h.Tile(2).MelvaDexStarted = False
-            h.Menue(2, "Show Counters...")
-            Dim k = Rack.Alle(Of CntConfigChannel)(Fenster(Of CNT)(h))(1)
-            k.ComboBoxCounterMode.SelectedIndex = 1      ' AB: 1
-            k.ComboBoxClearMode.SelectedIndex = 1        ' A & B & CLR: 2
-            k.CheckBoxBDirInputInvert.Checked = True     ' 8
-            k.ComboBoxClrLatchInput.SelectedIndex = 2    ' Latch: 48
-            k.ComboBoxPwmInput.SelectedIndex = 2         ' CLR/LATCH: 256
-            k.ComboBoxPwmReferenceEdge.SelectedIndex = 1 ' Negative: 64
-            Assert.Equal(1 + 2 + 8 + 48 + 256 + 64 + &H200, Rack.D5(2, 2 * 128 + 34))
-            Assert.Equal(&H200, Rack.D5(2, 2 * 128 + 33))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub Co4KonfigurationswoerterAllerKanaele()
-        Using h = Rack.Von(1)
-            h.Menue(3, "Show Counters...")
-            Warten(300)
-            Dim Kanaele = Rack.Alle(Of CO4channel)(Fenster(Of CO4)(h)).OrderBy(Function(k) k.Kanalnummer).ToArray()
-            Kanaele(1).ComboBoxMode.SelectedIndex = 1                     ' channel 2 CLK/DIR
-            Kanaele(3).ComboBoxMode.SelectedIndex = 2                     ' channel 4 PWM
-            Kanaele(0).myCO4counter.ComboBoxClrLatch.SelectedIndex = 1    ' channel 1 clear
-            Kanaele(2).myCO4counter.ComboBoxClrLatch.SelectedIndex = 2    ' channel 3 latch
-            Assert.Equal({1 * 4 + 2 * 64, 0, 1, 4}, New ADwinSystem(1).Datas(5).GetAsInteger(3 * 128 + 33, 4))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub SsiKonfigurationswortMitAllenFeldern()
-        Using h = Rack.Von(1)
-            h.Menue(3, "Show SSI...")
-            Dim f = Fenster(Of SSI)(h)
-            f.ComboBoxBits1.SelectedIndex = 12           ' 13 bits
-            f.ComboBoxBits2.SelectedIndex = 31           ' 32 bits
-            f.ComboBoxClock.SelectedIndex = 90           ' 10 MHz / 100
-            f.ComboBoxDecoder2.SelectedIndex = 1         ' Gray
-            Assert.Equal(13 + 64 * 32 + 4096 * 100 + 8 * 1024 * 1024 + &H4000000, Rack.D5(1, 3 * 128 + 37))
-            Assert.Equal(" = 100 kHz", f.LabelClock.Text)
-        End Using
-    End Sub
 #End Region
 End Class

@@ -5,11 +5,16 @@ Public Class HauptformTests
 
     <Fact>
     Public Sub ScanDialogZeigtGeraeteUndProzessoren()
-        Using Dialog As New ScanForm(New Scan)
-            Dialog.Show()
-            Assert.Equal({1, 2, 3, 4}, Dialog.DeviceNoBox1.Items.Cast(Of Valdavio.DeviceNumber).Select(Function(d) d.DeviceNo))
-            Assert.Equal(4, Dialog.cbxProzessor.Items.Count)
-            Assert.True(Dialog.butscan.Enabled)
+        Using h As New Hauptform
+            Rack.Dialoge(Sub() h.Show(),
+                         Sub(d)
+                             Dim Dialog = CType(d, ScanForm)
+                             Assert.Equal({1, 2, 3, 4}, Dialog.DeviceNoBox1.Items.Cast(Of Valdavio.DeviceNumber).Select(Function(n) n.DeviceNo))
+                             Assert.Equal(4, Dialog.cbxProzessor.Items.Count)
+                             Assert.True(Dialog.butscan.Enabled)
+                             Dialog.butCancel.PerformClick()
+                         End Sub)
+            Assert.Empty(h.Modulliste)
         End Using
     End Sub
 
@@ -80,15 +85,16 @@ Public Class HauptformTests
     End Sub
 
     <Fact>
-    Public Sub MelvaDexStartetWiederWennDasTestfensterSchliesst()
+    Public Sub MelvaDexStopptFuerDasTestfensterUndStartetWiederWennEsSchliesst()
         Using h = Rack.Von(2)
-            Assert.True(h.Tile(1).MelvaDex AndAlso h.Tile(1).MelvaDexStarted)
-            Call New AdwinController(h.Scanner.Adwin).StopMelvaDex(1)
-            h.Tile(1).MelvaDexStarted = False
-            ' A closing test window reaches the tile's SubFormClosing handler.
-            GetType(basisModul).GetMethod("SubFormClosing_Handler", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(h.Tile(1), {Nothing})
+            Dim Status = Function() h.Scanner.Adwin.Datas(Parameter.Data.MelvaDex).GetAsInteger(Parameter.MelvaDex.Status, 1)(0)
+            Assert.True(h.Tile(3).MelvaDex AndAlso h.Tile(3).MelvaDexStarted)
+            h.Menue(3, "Set IO level...", Rack.Ja)      ' the stop prompt, answered Yes
+            Assert.Equal(0, Status())
+            Assert.All(h.Modulliste.OfType(Of basisModul), Sub(m) Assert.False(m.MelvaDexStarted))
+            h.OwnedForms.OfType(Of IOLevelView)().Single().Close()
             Assert.All(h.Modulliste.OfType(Of basisModul), Sub(m) Assert.True(m.MelvaDexStarted))
-            Assert.Equal(1, h.Scanner.Adwin.Datas(Parameter.Data.MelvaDex).GetAsInteger(Parameter.MelvaDex.Status, 1)(0))
+            Assert.Equal(1, Status())
         End Using
     End Sub
 

@@ -1,25 +1,35 @@
 Imports ADpro
 
 ''' <summary>
-''' The main window as the program shows it, without the scan dialog of its start: it scans a
-''' device of the sample system (stubs/ADwinSystem.txt) and shows the rack.
+''' The main window as the program starts it: its scan dialog picks a device of the sample system
+''' (stubs/ADwinSystem.txt) and the processor and scans, then the rack shows.
 ''' </summary>
 Friend Class Rack
     Inherits Hauptform
 
-    Protected Overrides Sub OnShown(ByVal e As System.EventArgs)
-    End Sub
-
     ''' <summary>
-    ''' Device 1: Pro I rack, device 2: PRO II rack (see stubs/ADwinSystem.txt).
+    ''' Device 1: Pro I rack, device 2: PRO II rack (see stubs/ADwinSystem.txt). The dialog saves its
+    ''' choices in the settings; they are put back afterwards, so no later start finds them.
     ''' </summary>
     Friend Shared Function Von(ByVal Geraet As Integer) As Rack
         Dim h As New Rack
-        Dim Prozessor As ProcessorFiles = CType(h.Scanner.Prozessoren(3), ProcessorFiles)
-        Assert.Equal(Parameter.ScanErgebnis.Success, h.Scanner.Scan(Geraet, Prozessor, Nothing))
-        h.Show()
-        h.RackAufbauen()
-        Application.DoEvents()
+        Dim Einstellungen = MySettings.Default
+        Dim Vorher = Einstellungen.Properties.Cast(Of Configuration.SettingsProperty).ToDictionary(Function(p) p.Name, Function(p) Einstellungen(p.Name))
+        Try
+            Dialoge(Sub() h.Show(),
+                    Sub(d)
+                        Dim s = CType(d, ScanForm)
+                        s.DeviceNoBox1.SelectedItem = s.DeviceNoBox1.Items.Cast(Of Valdavio.DeviceNumber).Single(Function(n) n.DeviceNo = Geraet)
+                        s.cbxProzessor.SelectedIndex = 3
+                        Dialoge(Sub() s.butscan.PerformClick(), Ja)
+                    End Sub)
+        Finally
+            For Each Wert In Vorher
+                Einstellungen(Wert.Key) = Wert.Value
+            Next
+            Einstellungen.Save()
+        End Try
+        Assert.Equal(Parameter.ScanErgebnis.Success, h.Scanner.ScanErgebnis)
         Return h
     End Function
 
@@ -30,11 +40,55 @@ Friend Class Rack
     ''' <summary>
     ''' Chooses the context menu entry of a tile as the user does.
     ''' </summary>
-    Friend Sub Menue(ByVal Slot As Integer, ByVal Text As String)
+    Friend Sub Menue(ByVal Slot As Integer, ByVal Text As String, ByVal ParamArray Antworten() As Action(Of Form))
         Dim Eintrag As MenuItem = Tile(Slot).ContextMenu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text.Replace("&", "") = Text)
-        Eintrag.PerformClick()
+        Dialoge(Sub() Eintrag.PerformClick(), Antworten)
         Application.DoEvents()
     End Sub
+
+    ''' <summary>
+    ''' Runs Oeffnen; each modal window it opens is worked by the next of Schritte, as the user would.
+    ''' A step that fails closes its window, and its exception is thrown here.
+    ''' </summary>
+    Friend Shared Sub Dialoge(ByVal Oeffnen As Action, ByVal ParamArray Schritte() As Action(Of Form))
+        Dim Bekannt = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim Naechster As Integer = 0, Fehler As Exception = Nothing
+        Dim Uhr As New Timer With {.Interval = 100}
+        AddHandler Uhr.Tick, Sub()
+                                 Dim Dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Bekannt.Contains(f))
+                                 If Dialog Is Nothing Then Return
+                                 Bekannt.Add(Dialog)
+                                 Uhr.Stop()
+                                 Naechster += 1
+                                 Try
+                                     Schritte(Naechster - 1)(Dialog)
+                                 Catch ex As Exception
+                                     Fehler = ex
+                                     Dialog.Close()
+                                     Return
+                                 End Try
+                                 If Naechster < Schritte.Length Then Uhr.Start()
+                             End Sub
+        If Schritte.Length > 0 Then Uhr.Start()
+        Try
+            Oeffnen()
+        Finally
+            Uhr.Dispose()
+        End Try
+        If Fehler IsNot Nothing Then Throw New Exception("In a dialog: " & Fehler.Message, Fehler)
+        Assert.Equal(Schritte.Length, Naechster)
+    End Sub
+
+    ''' <summary>
+    ''' What the window manager does when the user clicks into a window: raise Activated (Xvfb has
+    ''' no window manager to give the focus).
+    ''' </summary>
+    Friend Shared Sub Aktivieren(ByVal w As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Answers a message box with Yes.</summary>
+    Friend Shared ReadOnly Ja As Action(Of Form) = Sub(d) d.Controls.OfType(Of Button)().Single(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
 
     ''' <summary>All controls of type T inside c, in the order they were added.</summary>
     Friend Shared Function Alle(Of T As Control)(ByVal c As Control) As List(Of T)
