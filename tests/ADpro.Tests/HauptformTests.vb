@@ -100,20 +100,25 @@ Public Class HauptformTests
 
     <Fact>
     Public Sub AboutZeigtDieAngabenDesProgramms()
-        Using h As New Hauptform, Dialog As New About(h, " test")
-            Dialog.Show()
-            Assert.Equal("ADpro", Dialog.labTitle.Text)
-            Assert.Equal("Test and service program for the modules of an ADwin system", Dialog.labDescription.Text)
-            Assert.Contains("ADpro developers", Dialog.labCopyright.Text)
-            Dialog.butOk.PerformClick()
-            Assert.False(Dialog.Visible)
+        ' About reads the program's data from the main window's assembly: a Hauptform, not a Rack.
+        Using h As New Hauptform
+            Rack.Dialoge(Sub() h.Show(), Sub(d) CType(d, ScanForm).butCancel.PerformClick())
+            Rack.Dialoge(Sub() h.Menu.MenuItems(1).MenuItems(0).PerformClick(),
+                         Sub(d)
+                             Dim Dialog = CType(d, About)
+                             Assert.Equal("ADpro", Dialog.labTitle.Text)
+                             Assert.Equal("Test and service program for the modules of an ADwin system", Dialog.labDescription.Text)
+                             Assert.Contains("ADpro developers", Dialog.labCopyright.Text)
+                             Dialog.butOk.PerformClick()
+                         End Sub)
         End Using
     End Sub
 
     <Fact>
     Public Sub BeendenStopptDasAdwinSystem()
         Dim h = Rack.Von(1)
-        h.Close()
+        h.Menu.MenuItems(0).MenuItems(2).PerformClick()
+        Assert.False(h.Visible)
         Assert.Equal(Parameter.ScanState.Beendet, New ADwinSystem(1).Pars(Parameter.Par.Scan).Value)
     End Sub
 End Class
