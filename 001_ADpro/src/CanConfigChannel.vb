@@ -104,6 +104,18 @@ Public Class CanConfigChannel
         TextBoxId.Focus()
     End Sub
 
+    ''' <summary>
+    ''' Tab enters the row only once the form has made it the active control, as on Windows. Mono
+    ''' enters it also when the previous row's refused identifier kept the focus: that box is then
+    ''' validated a second time and stays this row's active control, and the next Tab into the row
+    ''' throws.
+    ''' </summary>
+    Protected Overrides Sub [Select](ByVal directed As Boolean, ByVal forward As Boolean)
+        Dim Container As IContainerControl = Parent.GetContainerControl()
+        Container.ActiveControl = Me
+        If directed AndAlso Container.ActiveControl Is Me Then SelectNextControl(Nothing, forward, True, True, False)
+    End Sub
+
 
     Friend Property MessageObjectNummer() As Integer
         Get

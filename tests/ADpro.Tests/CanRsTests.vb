@@ -87,6 +87,28 @@ Public Class CanRsTests
     End Sub
 
     <Fact>
+    Public Sub CanKonfigurationNimmtDieBerichtigteIdNachDemFehler()
+        Using h = Rack.Von(1)
+            h.Menue(11, "Show CAN Channels...")
+            Dim Fenster = h.OwnedForms.OfType(Of CAN)().Single()
+            Dim d = Konfiguration(Fenster, 1)
+            Dim m = d.MessageObjects(0)
+            m.CheckBoxEnabled.Checked = True
+            Dim Meldungen As New List(Of String)
+            Using Antworten(Meldungen)
+                For Each Id In {"800", "7ff"}
+                    m.TextBoxId.Focus()
+                    m.TextBoxId.Text = Id
+                    d.SelectNextControl(d.ActiveControl, True, True, True, True)   ' Tab, as the form takes it
+                Next
+            End Using
+            Assert.Equal({"Id Error"}, Meldungen)
+            Assert.Equal(&H7FF, m.MessageObjectIdentifier)
+            Assert.True(d.Visible AndAlso Fenster.Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CanKonfigurationSchreibtDieWorteDesKanals()
         Using h = Rack.Von(2)
             Using Fenster As New CAN With {.Tag = h.Tile(5), .Owner = h}
@@ -147,6 +169,19 @@ Public Class CanRsTests
         Knopf.PerformClick()
         Application.DoEvents()
         Return Fenster.OwnedForms.OfType(Of CANKonfiguration)().Single(Function(k) k.Kanalnummer = Kanal)
+    End Function
+
+    ''' <summary>Answers each message box that opens, as the user does, and keeps its title.</summary>
+    Private Shared Function Antworten(ByVal Titel As List(Of String)) As Timer
+        Dim Uhr As New Timer With {.Interval = 200}
+        AddHandler Uhr.Tick, Sub()
+                                 For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                     Titel.Add(f.Text)
+                                     f.Close()
+                                 Next
+                             End Sub
+        Uhr.Start()
+        Return Uhr
     End Function
 
     Private Shared Sub Setzen(ByVal d As CANKonfiguration, ByVal Objekt As Integer, ByVal Senden As Boolean, ByVal Id As String)
