@@ -26,31 +26,58 @@ Public Class CAN
     Private ReadOnly Konfigurationen As New List(Of CANKonfiguration)
     Private ReadOnly Zeilen As New List(Of List(Of CanChannel))
     Private ReadOnly Zustandsanzeigen As New List(Of Label)
-    Private WithEvents AdwinTimer As New Timer With {.Interval = 300}
-    Private Shared ReadOnly ZustandsTexte() As String = {"Interface closed", "Initialising", "Interface open", "Sending"}
+    Private WithEvents AdwinTimer As New Timer
+    Private Shared ReadOnly ZustandsTexte() As String = _
+        New String() {"Interface closed", "Initialising", "Interface open", "Sending"}
 
     Private Sub CAN_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim Geschwindigkeit As CANKonfiguration.CanSpeedTypes
+        Dim Kanaele As New TabControl
+        Dim Konf As CANKonfiguration
+        Dim Seite As TabPage
+        Dim Knopf As Button
+        Dim Anzeige As Label
+        Dim Zeile As CanChannel
+        Dim Anweisung As New Label
+
         Modul = CType(Me.Tag, IBasismodulDaten)
+        AdwinTimer.Interval = 300
         ' CAN 1LS, CAN 2LS and the PRO2 CAN 2 LS are low speed modules.
-        Dim Geschwindigkeit = CANKonfiguration.CanSpeedTypes.HS
-        If {18, 19, 3635}.Contains(Modul.Modulcode) Then Geschwindigkeit = CANKonfiguration.CanSpeedTypes.LS
-        Dim Kanaele As New TabControl With {.Location = New Point(7, 0), .Size = New Size(450, 16 * 25 + 40)}
-        For k = 1 To Modul.Modulkanalanzahl
-            Dim Konf As New CANKonfiguration(k, Geschwindigkeit) With {.Owner = Me}
+        Select Case Modul.Modulcode
+            Case 18, 19, 3635
+                Geschwindigkeit = CANKonfiguration.CanSpeedTypes.LS
+            Case Else
+                Geschwindigkeit = CANKonfiguration.CanSpeedTypes.HS
+        End Select
+        Kanaele.Location = New Point(7, 0)
+        Kanaele.Size = New Size(450, 16 * 25 + 40)
+        For k As Integer = 1 To Modul.Modulkanalanzahl
+            Konf = New CANKonfiguration(k, Geschwindigkeit)
+            Konf.Owner = Me
             AddHandler Konf.CanOpenInterface, AddressOf OpenInterface
             AddHandler Konf.CanCloseInterface, AddressOf CloseInterface
             AddHandler Konf.FocusModul, AddressOf Basisformular_Activated
             Konfigurationen.Add(Konf)
 
-            Dim Seite As New TabPage("Channel " & k)
-            Dim Knopf As New Button With {.Text = "Configure...", .Tag = k, .Location = New Point(4, 4), .Width = 90}
+            Seite = New TabPage("Channel " & k)
+            Knopf = New Button
+            Knopf.Text = "Configure..."
+            Knopf.Tag = k
+            Knopf.Location = New Point(4, 4)
+            Knopf.Width = 90
             AddHandler Knopf.Click, AddressOf Konfigurieren
-            Dim Anzeige As New Label With {.Location = New Point(100, 9), .AutoSize = True, .Text = ZustandsTexte(0)}
-            Seite.Controls.AddRange({Knopf, Anzeige})
+            Anzeige = New Label
+            Anzeige.Location = New Point(100, 9)
+            Anzeige.AutoSize = True
+            Anzeige.Text = ZustandsTexte(0)
+            Seite.Controls.Add(Knopf)
+            Seite.Controls.Add(Anzeige)
             Zustandsanzeigen.Add(Anzeige)
             Zeilen.Add(New List(Of CanChannel))
-            For n = 1 To CanConfigChannel.MessageObjectsPerChannel
-                Dim Zeile As New CanChannel(k, n) With {.Location = New Point(4, 8 + n * 25), .Enabled = False}
+            For n As Integer = 1 To CanConfigChannel.MessageObjectsPerChannel
+                Zeile = New CanChannel(k, n)
+                Zeile.Location = New Point(4, 8 + n * 25)
+                Zeile.Enabled = False
                 AddHandler Zeile.SendMessageObjectEvent, AddressOf Senden
                 Seite.Controls.Add(Zeile)
                 Zeilen(k - 1).Add(Zeile)
@@ -59,98 +86,140 @@ Public Class CAN
         Next
         PanelValues.Controls.Add(Kanaele)
         PanelValues.AutoSize = True
-        GroupBoxInstructions.Controls.Add(New Label With {.Dock = DockStyle.Fill, .Text =
-            "Configure... sets a channel's baud rate and message objects and opens it. " &
-            "Send transmits a transmit object's bytes; receive objects show what arrives."})
+        Anweisung.Dock = DockStyle.Fill
+        Anweisung.Text = "Configure... sets a channel's baud rate and message objects and opens it. " & _
+                         "Send transmits a transmit object's bytes; receive objects show what arrives."
+        GroupBoxInstructions.Controls.Add(Anweisung)
         Me.ShowConfiguration = False
         ShowConfigurationToolStripMenuItem.Visible = False
         Me.ShowInstructions = True
         ' Mono shrinks an auto-sized form of docked panels to no width.
         Me.AutoSize = False
-        Me.ClientSize = New Size(PanelValues.Padding.Horizontal + Kanaele.Width, MenuStrip1.Height + PanelValues.Height + PanelInstructions.Height + PanelAbstandhalterUnten.Height + StatusStrip1.Height)
+        Me.ClientSize = New Size(PanelValues.Padding.Horizontal + Kanaele.Width, _
+                                 MenuStrip1.Height + PanelValues.Height + PanelInstructions.Height + _
+                                 PanelAbstandhalterUnten.Height + StatusStrip1.Height)
         Me.CenterToParent()
     End Sub
 
     Private Sub Konfigurieren(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim Konf = Konfigurationen(CInt(CType(sender, Button).Tag) - 1)
+        Dim Konf As CANKonfiguration = Konfigurationen(CInt(CType(sender, Button).Tag) - 1)
         Konf.Show()
         Konf.BringToFront()
     End Sub
 
     Private Sub OpenInterface(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim Konf = CType(sender, CANKonfiguration), k = Konf.Kanalnummer
-        Dim Init(CanConfigChannel.MessageObjectsPerChannel) As Integer, Maske As Integer
+        Dim Konf As CANKonfiguration = CType(sender, CANKonfiguration)
+        Dim k As Integer = Konf.Kanalnummer
+        Dim Init(CanConfigChannel.MessageObjectsPerChannel) As Integer
+        Dim Maske As Integer
+        Dim n As Integer
+        Dim Zeile As CanChannel
+
         Init(0) = CInt(Konf.Baudrate)
-        For Each m In Konf.MessageObjects
-            Dim n = m.MessageObjectNummer, Zeile = Zeilen(k - 1)(n - 1)
-            Init(n) = m.MessageObjectIdentifier Or If(m.MessageObjectIdentifierSize = CanConfigChannel.MessagObjectIdentifierSizes.n29Bit, &H20000000, 0)
+        For Each m As CanConfigChannel In Konf.MessageObjects
+            n = m.MessageObjectNummer
+            Zeile = Zeilen(k - 1)(n - 1)
+            Init(n) = m.MessageObjectIdentifier
+            If m.MessageObjectIdentifierSize = CanConfigChannel.MessagObjectIdentifierSizes.n29Bit Then
+                Init(n) = Init(n) Or &H20000000
+            End If
             Zeile.Enabled = m.MessageObjectEnabled
             Zeile.Direction = m.MessageObjectDirection
-            Zeile.Identifier = If(m.MessageObjectEnabled, Hex(m.MessageObjectIdentifier), "-")
-            If m.MessageObjectEnabled Then Maske = Maske Or 1 << (n - 1) Or If(Zeile.Direction = CanConfigChannel.MessageObjectDirections.Transmit, 1 << (n + 15), 0)
+            If m.MessageObjectEnabled Then
+                Zeile.Identifier = Hex(m.MessageObjectIdentifier)
+                Maske = Maske Or 1 << (n - 1)
+                If Zeile.Direction = CanConfigChannel.MessageObjectDirections.Transmit Then
+                    Maske = Maske Or 1 << (n + 15)
+                End If
+            Else
+                Zeile.Identifier = "-"
+            End If
         Next
-        AdwinZugriff(Sub()
-                         Schreiben(Parameter.CAN.AktuellerKanal, {k})
-                         Schreiben(Parameter.CAN.Initialisierung, Init)
-                         Schreiben(Parameter.CAN.Kanal1MessageObjKonfig + k - 1, {Maske})
-                         Schreiben(Parameter.CAN.Kanal1Zustand + k - 1, {CInt(Parameter.CAN_ZUSTAENDE.Initialisierung)})
-                     End Sub)
+        Try
+            If Me.Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
+                Schreiben(Parameter.CAN.AktuellerKanal, New Integer() {k})
+                Schreiben(Parameter.CAN.Initialisierung, Init)
+                Schreiben(Parameter.CAN.Kanal1MessageObjKonfig + k - 1, New Integer() {Maske})
+                Schreiben(Parameter.CAN.Kanal1Zustand + k - 1, _
+                          New Integer() {CInt(Parameter.CAN_ZUSTAENDE.Initialisierung)})
+            End If
+        Catch ex As ADwin.Driver.ADwinSystemException
+            ' Through the property, so the status bar and the tile show the lost connection.
+            Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
+        End Try
         Konf.Zustand = Parameter.CAN_ZUSTAENDE.Initialisierung
     End Sub
 
     Private Sub CloseInterface(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim Konf = CType(sender, CANKonfiguration)
-        AdwinZugriff(Sub() Schreiben(Parameter.CAN.Kanal1Zustand + Konf.Kanalnummer - 1, {CInt(Parameter.CAN_ZUSTAENDE.InterfaceDeaktiviert)}))
+        Dim Konf As CANKonfiguration = CType(sender, CANKonfiguration)
+        Try
+            If Me.Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
+                Schreiben(Parameter.CAN.Kanal1Zustand + Konf.Kanalnummer - 1, _
+                          New Integer() {CInt(Parameter.CAN_ZUSTAENDE.InterfaceDeaktiviert)})
+            End If
+        Catch ex As ADwin.Driver.ADwinSystemException
+            Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
+        End Try
         Konf.Zustand = Parameter.CAN_ZUSTAENDE.InterfaceDeaktiviert
-        For Each Zeile In Zeilen(Konf.Kanalnummer - 1)
+        For Each Zeile As CanChannel In Zeilen(Konf.Kanalnummer - 1)
             Zeile.Enabled = False
         Next
     End Sub
 
     Private Sub Senden(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim Zeile = CType(sender, CanChannel), Daten(1) As Integer
+        Dim Zeile As CanChannel = CType(sender, CanChannel)
+        Dim Daten(1) As Integer
         Buffer.BlockCopy(Zeile.Bytes, 0, Daten, 0, 8)
-        AdwinZugriff(Sub()
-                         Schreiben(Parameter.CAN.AktuellerKanal, {Zeile.CanChannelNumber})
-                         Schreiben(Parameter.CAN.Transmit, {Zeile.MessageObjectNumber, Zeile.Dlc, Daten(0), Daten(1)})
-                         Schreiben(Parameter.CAN.Kanal1Zustand + Zeile.CanChannelNumber - 1, {CInt(Parameter.CAN_ZUSTAENDE.Senden)})
-                     End Sub)
+        Try
+            If Me.Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
+                Schreiben(Parameter.CAN.AktuellerKanal, New Integer() {Zeile.CanChannelNumber})
+                Schreiben(Parameter.CAN.Transmit, _
+                          New Integer() {Zeile.MessageObjectNumber, Zeile.Dlc, Daten(0), Daten(1)})
+                Schreiben(Parameter.CAN.Kanal1Zustand + Zeile.CanChannelNumber - 1, _
+                          New Integer() {CInt(Parameter.CAN_ZUSTAENDE.Senden)})
+            End If
+        Catch ex As ADwin.Driver.ADwinSystemException
+            Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
+        End Try
     End Sub
 
     Private Sub AdwinTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdwinTimer.Tick
-        AdwinZugriff(Sub()
-                         Dim Block = Modul.Adwin.Datas(5).GetAsInteger(Modul.Modulsteckplatz * 128 + 1, Parameter.CAN.Kanal2Receive + 33)
-                         For k = 1 To Zeilen.Count
-                             Zustandsanzeigen(k - 1).Text = ZustandsTexte(Block(k - 1))
-                             Dim Empfang(135) As Byte
-                             Buffer.BlockCopy(Block, (If(k = 1, Parameter.CAN.Kanal1Receive, Parameter.CAN.Kanal2Receive) - 1) * 4, Empfang, 0, 136)
-                             For Each Zeile In Zeilen(k - 1)
-                                 Dim Dlc = Empfang(119 + Zeile.MessageObjectNumber)
-                                 If Zeile.Enabled AndAlso Zeile.Direction = CanConfigChannel.MessageObjectDirections.Receive AndAlso Dlc > 0 Then
-                                     Dim Bytes(Dlc - 1) As Byte
-                                     Array.Copy(Empfang, (Zeile.MessageObjectNumber - 1) * 8, Bytes, 0, Dlc)
-                                     Zeile.Bytes = Bytes
-                                 End If
-                             Next
-                         Next
-                     End Sub)
+        Dim Block() As Integer
+        Dim Empfang(135) As Byte
+        Dim Empfangsblock As Integer
+        Dim Dlc As Byte
+
+        Try
+            If Me.Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
+                Block = Modul.Adwin.Datas(5).GetAsInteger(Modul.Modulsteckplatz * 128 + 1, _
+                                                          Parameter.CAN.Kanal2Receive + 33)
+                For k As Integer = 1 To Zeilen.Count
+                    Zustandsanzeigen(k - 1).Text = ZustandsTexte(Block(k - 1))
+                    If k = 1 Then
+                        Empfangsblock = Parameter.CAN.Kanal1Receive
+                    Else
+                        Empfangsblock = Parameter.CAN.Kanal2Receive
+                    End If
+                    Buffer.BlockCopy(Block, (Empfangsblock - 1) * 4, Empfang, 0, 136)
+                    For Each Zeile As CanChannel In Zeilen(k - 1)
+                        Dlc = Empfang(119 + Zeile.MessageObjectNumber)
+                        If Zeile.Enabled AndAlso _
+                           Zeile.Direction = CanConfigChannel.MessageObjectDirections.Receive AndAlso _
+                           Dlc > 0 Then
+                            Dim Bytes(Dlc - 1) As Byte
+                            Array.Copy(Empfang, (Zeile.MessageObjectNumber - 1) * 8, Bytes, 0, Dlc)
+                            Zeile.Bytes = Bytes
+                        End If
+                    Next
+                Next
+            End If
+        Catch ex As ADwin.Driver.ADwinSystemException
+            Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
+        End Try
     End Sub
 
     Private Sub Schreiben(ByVal Stelle As Integer, ByVal Werte() As Integer)
         Modul.Adwin.Datas(5).SetAsInteger(Modul.Modulsteckplatz * 128 + Stelle, Werte.Length, Werte)
-    End Sub
-
-    ''' <summary>
-    ''' Runs the access only while the connection is OK; a failing access marks the connection as
-    ''' lost, which the status bar and the tile show.
-    ''' </summary>
-    Private Sub AdwinZugriff(ByVal Zugriff As Action)
-        If Verbindungszustand <> Parameter.VerbindungsZustaende.OK Then Return
-        Try
-            Zugriff()
-        Catch ex As ADwin.Driver.ADwinSystemException
-            Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
-        End Try
     End Sub
 
     Protected Overrides Sub VerbindungszustandGeaendert()
@@ -178,8 +247,10 @@ Public Class CAN
     ''' Open interfaces are closed. A user close only hides the window, so it can be shown again;
     ''' Basisformular raises SubFormClosing for every close reason.
     ''' </summary>
-    Private Sub CAN_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        For Each Konf In Konfigurationen
+    Private Sub CAN_FormClosing(ByVal sender As Object, _
+                                ByVal e As System.Windows.Forms.FormClosingEventArgs) _
+                                Handles Me.FormClosing
+        For Each Konf As CANKonfiguration In Konfigurationen
             If Konf.Zustand <> Parameter.CAN_ZUSTAENDE.InterfaceDeaktiviert Then Konf.CloseInterface()
             Konf.Hide()
         Next
