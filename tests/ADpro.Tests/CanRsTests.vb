@@ -94,15 +94,12 @@ Public Class CanRsTests
             Dim d = Konfiguration(Fenster, 1)
             Dim m = d.MessageObjects(0)
             m.CheckBoxEnabled.Checked = True
-            Dim Meldungen As New List(Of String)
-            Using Antworten(Meldungen)
-                For Each Id In {"800", "7ff"}
-                    m.TextBoxId.Focus()
-                    m.TextBoxId.Text = Id
-                    d.SelectNextControl(d.ActiveControl, True, True, True, True)   ' Tab, as the form takes it
-                Next
-            End Using
-            Assert.Equal({"Id Error"}, Meldungen)
+            ' Tab, as the form takes it: the refused identifier gives one error box
+            Rack.Dialoge(Sub() Eingeben(d, m.TextBoxId, "800"), Sub(b)
+                                                                  Assert.Equal("Id Error", b.Text)
+                                                                  b.Close()
+                                                              End Sub)
+            Rack.Dialoge(Sub() Eingeben(d, m.TextBoxId, "7ff"))
             Assert.Equal(&H7FF, m.MessageObjectIdentifier)
             Assert.True(d.Visible AndAlso Fenster.Visible)
         End Using
@@ -162,18 +159,12 @@ Public Class CanRsTests
         Return Fenster.OwnedForms.OfType(Of CANKonfiguration)().Single(Function(k) k.Kanalnummer = Kanal)
     End Function
 
-    ''' <summary>Answers each message box that opens, as the user does, and keeps its title.</summary>
-    Private Shared Function Antworten(ByVal Titel As List(Of String)) As Timer
-        Dim Uhr As New Timer With {.Interval = 200}
-        AddHandler Uhr.Tick, Sub()
-                                 For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                     Titel.Add(f.Text)
-                                     f.Close()
-                                 Next
-                             End Sub
-        Uhr.Start()
-        Return Uhr
-    End Function
+    ''' <summary>Types a value into a box and leaves it with Tab.</summary>
+    Private Shared Sub Eingeben(ByVal d As Form, ByVal Feld As TextBox, ByVal Wert As String)
+        Feld.Focus()
+        Feld.Text = Wert
+        d.SelectNextControl(d.ActiveControl, True, True, True, True)
+    End Sub
 
     Private Shared Sub Setzen(ByVal d As CANKonfiguration, ByVal Objekt As Integer, ByVal Senden As Boolean, ByVal Id As String)
         Dim m = d.MessageObjects(Objekt - 1)
