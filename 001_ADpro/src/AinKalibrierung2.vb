@@ -582,13 +582,12 @@ Partial Public Class AinKalibrierung2
         Me.myState = 99
 
       Case 11
-        '   Kalibrierung abgebrochen
+        '   Kalibrierung abgebrochen: dem Controller melden, zurück zum Startbildschirm
 
         AktiviereTimer = False
-        MessageBox.Show("Noch zu implementieren!", _
-                "Info", _
-                MessageBoxButtons.OK, _
-                MessageBoxIcon.Information)
+        Me.SetStateMachineOnAdwin()
+        Me.myState = 0
+        Me.StateMachine(Sender)
 
       Case 80
         '   Exportiere EEPROM Daten
@@ -799,6 +798,13 @@ Partial Public Class AinKalibrierung2
         ' Reads 4 values from the same block that SetStateMachineOnAdwin writes; element 1 is the
         ' controller's state.
         I_Arraytemp_long = myAdwin.Datas(5).GetAsInteger(StartIndex, I_Arraytemp_long.Length)
+
+        ' The channel's present input in volts, read and converted as Ain and AinKanal do: Data_5
+        ' at slot * 128 + DataInOffset + channel, ±10 V over the ADC's bits (12 and 14 count as 16).
+        If Me.PanelCurrentValue.Visible Then
+          Dim Digits As Integer = myAdwin.Datas(5).GetAsInteger(mySteckplatz * 128 + Parameter.DataInOffset + Convert.ToInt32(Me.ComboBoxChannel.SelectedItem), 1)(0)
+          Me.LabelMesswert.Text = String.Format("{0:0.0000}", 20 * Digits / 2 ^ Math.Max(Ain.AnzahlBits(Me.myModulcode), 16) - 10)
+        End If
 
         Select Case I_Arraytemp_long(1)
           ' A higher controller state is the only way past the waiting states 3, 6, 9, 81, 84 and

@@ -313,4 +313,27 @@ Public Class AnalogTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AinKalibrierung2ZeigtDenEingangUndBrichtAb()
+        Using h = Rack.Von(2)
+            h.Tile(7).MelvaDexStarted = False
+            ImDialog(Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Yes").PerformClick())
+            h.Menue(7, "Calibration...")
+            Dim w As AinKalibrierung2 = h.OwnedForms.OfType(Of AinKalibrierung2)().Single()
+            w.ComboBoxChannel.SelectedIndex = 1
+            w.ButtonOK.PerformClick()
+            ' Channel 2's input (Data 5 at slot 7 * 128 + 80 + 2), 18 bits over ±10 V.
+            Call New ADwin.Driver.ADwinSystem(2).Datas(5).SetAsInteger(7 * 128 + 82, 1, {196608})
+            Assert.True(Rack.Warten(Function() w.LabelMesswert.Text = String.Format("{0:0.0000}", 5.0)))
+            w.ButtonAbbrechen.PerformClick()
+            Assert.Equal("Select channel to configure.", w.LabelAnweisung.Text)
+            Assert.Equal(11, Rack.D5(2, 7 * 128 + 68))
+            ' A new calibration: Start, OK at 0 V, the device answers the offset step (3 -> 4).
+            w.ButtonOK.PerformClick()
+            w.ButtonOK.PerformClick()
+            Assert.True(Rack.Warten(Function() w.LabelSchritt.Text = "Step 3:"))
+            w.Close()
+        End Using
+    End Sub
+
 End Class
