@@ -416,8 +416,11 @@ Public Class Thermo
 
         ' Da das Fenster in Tabs eingebettet ist, und dort die Höhe vorgegeben wird
         ' muss man die Größe per Hand anpassen
-        Me.AutoSize = True
-        Me.AutoSizeMode = AutoSizeMode.GrowAndShrink
+        ' Mono leaves the filled middle panel out when it sizes an auto-sized form (see Dio32, CAN),
+        ' so the size with the channel row and the status bar is set here; SetFormSize starts from it.
+        Me.AutoSize = False
+        Me.ClientSize = New Size(PanelMiddle.PreferredSize.Width, PanelTop.Height + PanelMiddle.PreferredSize.Height + PanelBottom.Height + StatusBar.Height)
+        formBaseSize = Me.Size
 
         ' The status bar stays visible only for a disturbed connection.
         If Verbindungszustand <> Parameter.VerbindungsZustaende.Gestoert Then
@@ -529,7 +532,7 @@ Public Class Thermo
                     Case Parameter.VerbindungsZustaende.OK
                         ' After reconnecting, the sample rate, sensor type and unit are written
                         ' again, because every write was skipped while the connection was not OK.
-                        If myModulcode <> 6656 Then SetAbtastrate(myKennzahl)
+                        SetAbtastrate(myKennzahl)
 
                         ' The handlers ignore sender and e, so Nothing is enough here.
                         ComboBoxSensorTyp_SelectedIndexChanged(Nothing, Nothing)
