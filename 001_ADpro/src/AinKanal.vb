@@ -192,8 +192,8 @@ Public Class AinKanal
         Try
             Dim StrDigits As String
             ' Rescales the raw digits to the display resolution. For example, 32768 digits at 16
-            ' bits shown at 12 bits gives 32768 * 2^-4 = 2048.
-            Dim i As Integer = CInt(Digits * 2 ^ (DigitsResolutionDisplay - myAnzahlBits))
+            ' bits shown at 12 bits gives 32768 * 2^-4 = 2048. Truncated, so 65535 gives 4095.
+            Dim i As Integer = Fix(Digits * 2 ^ (DigitsResolutionDisplay - myAnzahlBits))
             StrDigits = i.ToString
             Dim Font As Font = CType(sender, Control).Font
             Dim ZeichensatzabstandKorrektur As Integer = 1

@@ -79,10 +79,11 @@ Public Class SSI
 
         ' Init Multiplier
         '--------------------------------------------------------------
-        TextBoxMultiplier1.Text = "1,0"
+        ' Written in the current culture, as Multiplier_Validating parses it ("1,0" or "1.0").
+        TextBoxMultiplier1.Text = String.Format("{0:0.0}", 1.0)
         ' Tag holds the parsed multiplier as a Double. UpdateValues reads Tag, not Text.
         TextBoxMultiplier1.Tag = 1.0
-        TextBoxMultiplier2.Text = "1,0"
+        TextBoxMultiplier2.Text = String.Format("{0:0.0}", 1.0)
         TextBoxMultiplier2.Tag = 1.0
 
         ' nachladen der Event Handler muss als letztes erfolgen

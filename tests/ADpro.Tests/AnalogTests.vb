@@ -58,6 +58,14 @@ Public Class AnalogTests
             Assert.True(Rack.Warten(Function() Kanaele(7).Digits = 65535))
             Assert.Equal(32768.0, Kanaele(0).Digits)
             Assert.Equal(65535, Kanaele(7).balWert.Wert)
+            ' The 12-bit digits are drawn, not set as text: 65535 draws as 65520 does (4095, no 4096).
+            Dim Gezeichnet = Function(d As Double)
+                                 Kanaele(7).Digits = d
+                                 Dim Bild As New Bitmap(Kanaele(7).labDigits.Width, Kanaele(7).labDigits.Height)
+                                 GetType(Control).GetMethod("OnPaint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Kanaele(7).labDigits, {New PaintEventArgs(Graphics.FromImage(Bild), New Rectangle(Point.Empty, Bild.Size))})
+                                 Return String.Concat(From i In Enumerable.Range(0, Bild.Width * Bild.Height) Select Bild.GetPixel(i Mod Bild.Width, i \ Bild.Width).ToArgb())
+                             End Function
+            Assert.Equal(Gezeichnet(65520), Gezeichnet(65535))
             w.mitBipolar5V.PerformClick()
             Assert.Equal("+5V", Kanaele(0).labOg.Text)
             Kanaele(1).cbxPgaGain.SelectedIndex = 3

@@ -140,6 +140,8 @@ Public Class DigitalTests
             Assert.Equal(1 + 64 + 4096 * 200 + &H4000000, Rack.D5(1, 3 * 128 + 37))
             Assert.Equal("4660", f.LabelSsiValue1.Text)
             Assert.Equal("-1", f.LabelSsiValue2.Text)
+            f.ValidateChildren()    ' leaving the multiplier boxes parses their preset 1
+            Assert.Equal("4660", f.LabelValue1.Text)
             Assert.Equal(" = 50 kHz", f.LabelClock.Text)
         End Using
     End Sub
