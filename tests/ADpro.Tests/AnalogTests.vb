@@ -37,6 +37,14 @@ Public Class AnalogTests
             Assert.True(Rack.Warten(Function() Kanaele(7).Digits = 65535))
             Assert.Equal(32768.0, Kanaele(0).Digits)
             Assert.Equal(65535, Kanaele(7).balWert.Wert)
+            ' The 12-bit digits are drawn, not set as text: 65535 draws as 65520 does (4095, no 4096).
+            Dim Gezeichnet = Function(d As Double)
+                                 Kanaele(7).Digits = d
+                                 Dim Bild As New Bitmap(Kanaele(7).labDigits.Width, Kanaele(7).labDigits.Height)
+                                 GetType(Control).GetMethod("OnPaint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Kanaele(7).labDigits, {New PaintEventArgs(Graphics.FromImage(Bild), New Rectangle(Point.Empty, Bild.Size))})
+                                 Return String.Concat(From i In Enumerable.Range(0, Bild.Width * Bild.Height) Select Bild.GetPixel(i Mod Bild.Width, i \ Bild.Width).ToArgb())
+                             End Function
+            Assert.Equal(Gezeichnet(65520), Gezeichnet(65535))
             w.mitBipolar5V.PerformClick()
             Assert.Equal("+5V", Kanaele(0).labOg.Text)
             Kanaele(1).cbxPgaGain.SelectedIndex = 3
@@ -281,6 +289,29 @@ Public Class AnalogTests
             Assert.NotEqual(Umgekehrt, Regler.Umgekehrt)
             Assert.Equal(SystemColors.Highlight, Regler.Schieber.Farbe)
             Assert.True(Geaendert)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AinKalibrierung2ZeigtDenEingangUndBrichtAb()
+        Using h = Rack.Von(2)
+            h.Tile(7).MelvaDexStarted = False
+            ImDialog(Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Yes").PerformClick())
+            h.Menue(7, "Calibration...")
+            Dim w As AinKalibrierung2 = h.OwnedForms.OfType(Of AinKalibrierung2)().Single()
+            w.ComboBoxChannel.SelectedIndex = 1
+            w.ButtonOK.PerformClick()
+            ' Channel 2's input (Data 5 at slot 7 * 128 + 80 + 2), 18 bits over ±10 V.
+            Call New ADwin.Driver.ADwinSystem(2).Datas(5).SetAsInteger(7 * 128 + 82, 1, {196608})
+            Assert.True(Rack.Warten(Function() w.LabelMesswert.Text = String.Format("{0:0.0000}", 5.0)))
+            w.ButtonAbbrechen.PerformClick()
+            Assert.Equal("Select channel to configure.", w.LabelAnweisung.Text)
+            Assert.Equal(11, Rack.D5(2, 7 * 128 + 68))
+            ' A new calibration: Start, OK at 0 V, the device answers the offset step (3 -> 4).
+            w.ButtonOK.PerformClick()
+            w.ButtonOK.PerformClick()
+            Assert.True(Rack.Warten(Function() w.LabelSchritt.Text = "Step 3:"))
+            w.Close()
         End Using
     End Sub
 
