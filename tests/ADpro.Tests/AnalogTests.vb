@@ -295,9 +295,7 @@ Public Class AnalogTests
     <Fact>
     Public Sub AinKalibrierung2ZeigtDenEingangUndBrichtAb()
         Using h = Rack.Von(2)
-            h.Tile(7).MelvaDexStarted = False
-            ImDialog(Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Yes").PerformClick())
-            h.Menue(7, "Calibration...")
+            h.Menue(7, "Calibration...", Rack.Ja, Rack.Ja)
             Dim w As AinKalibrierung2 = h.OwnedForms.OfType(Of AinKalibrierung2)().Single()
             w.ComboBoxChannel.SelectedIndex = 1
             w.ButtonOK.PerformClick()
