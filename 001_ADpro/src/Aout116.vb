@@ -109,6 +109,9 @@ Public Class Aout116
         Me.TopMost = Me.StayOnTopMenuItem.Checked
         Me.AoutKanal1.ModuleCode = Me.modul.Modulcode
         Me.AoutKanal1.Digits = &H8000
+        ' Sized by Aout116_Layout from now on.
+        Me.AutoSize = False
+        Me.PerformLayout()
     End Sub
 
     Private Sub Aout116_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -150,6 +153,15 @@ Public Class Aout116
         ' Invert Checked Status
         Me.ShowSliderMenuItem.Checked = Not Me.ShowSliderMenuItem.Checked
         Me.AoutKanal1.SliderVisible = Me.ShowSliderMenuItem.Checked
+    End Sub
+
+    ''' <summary>
+    ''' Mono sizes an auto-sized window without its menu, and the table without the analog box, which
+    ''' spans both rows; the window is sized to the table here instead, as Windows sizes it.
+    ''' </summary>
+    Private Sub Aout116_Layout(ByVal sender As Object, ByVal e As LayoutEventArgs) Handles MyBase.Layout
+        Me.ClientSize = New Size(Me.TableLayoutPanel1.PreferredSize.Width, Math.Max(Me.TableLayoutPanel1.PreferredSize.Height, _
+            Me.GroupBox3.PreferredSize.Height + Me.TableLayoutPanel1.Padding.Vertical) + If(Me.StatusBar.Visible, Me.StatusBar.Height, 0))
     End Sub
 
     Private Sub ShowDigitalIOsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowDigitalIOsMenuItem.Click

@@ -181,7 +181,7 @@ Partial Public Class Aout116Kalibrierung
         '
         'ValueLabel
         '
-        Me.ValueLabel.Anchor = System.Windows.Forms.AnchorStyles.Right
+        Me.ValueLabel.Anchor = System.Windows.Forms.AnchorStyles.Left
         Me.ValueLabel.AutoSize = True
         Me.ValueLabel.Location = New System.Drawing.Point(17, 17)
         Me.ValueLabel.Name = "ValueLabel"

@@ -45,6 +45,11 @@ Public Class Aout116Kalibrierung
     End Sub
 
     Private Sub Aout116Kalibrierung_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono leaves the controls that span both columns out of the table's preferred size, so the
+        ' window would shrink to the buttons; the table keeps the description's width. Mono's wider
+        ' font also lets the value label reach the error icon, which is kept in front of it.
+        Me.TableLayoutPanel1.MinimumSize = New Size(Me.DescriptionLabel.MinimumSize.Width + Me.DescriptionLabel.Margin.Horizontal + Me.TableLayoutPanel1.Padding.Horizontal, 0)
+        Me.ValueLabel.SendToBack()
         Me.InitForm()
         Me.CenterToParent()
     End Sub
@@ -83,9 +88,10 @@ Public Class Aout116Kalibrierung
 
     Private Sub ValueTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ValueTextBox.KeyDown
         If e.KeyCode = System.Windows.Forms.Keys.Enter Then
-            ' Pressing Enter does not move focus, so Validating would not run on its own. Validate
-            ' runs it here, and the next step only follows valid input.
-            If Me.Validate Then
+            ' Pressing Enter does not move focus, so Validating would not run on its own. The value
+            ' is checked and stored here as that handler does, and the next step only follows valid
+            ' input.
+            If ValueValid(Me.ValueTextBox, Me.ValueErrorProvider, Me.BS) Then
                 RightButton_Click(Me.ValueTextBox, New System.EventArgs())
             End If
         End If

@@ -187,7 +187,7 @@ Partial Class AoutC2
 		'
 		'ValueLabel
 		'
-		Me.ValueLabel.Anchor = System.Windows.Forms.AnchorStyles.Right
+		Me.ValueLabel.Anchor = System.Windows.Forms.AnchorStyles.Left
 		Me.ValueLabel.AutoSize = True
 		Me.ValueLabel.Location = New System.Drawing.Point(17, 17)
 		Me.ValueLabel.Name = "ValueLabel"
@@ -230,7 +230,7 @@ Partial Class AoutC2
 		'
 		'ChannelLabel
 		'
-		Me.ChannelLabel.Anchor = System.Windows.Forms.AnchorStyles.Right
+		Me.ChannelLabel.Anchor = System.Windows.Forms.AnchorStyles.Left
 		Me.ChannelLabel.AutoSize = True
 		Me.ChannelLabel.Location = New System.Drawing.Point(17, 17)
 		Me.ChannelLabel.Name = "ChannelLabel"

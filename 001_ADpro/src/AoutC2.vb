@@ -80,6 +80,11 @@ Public Class AoutC2
     End Sub
 
     Private Sub AoutC2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono leaves the controls that span both columns out of the table's preferred size, so the
+        ' window would shrink to the buttons; the table keeps the description's width. Mono's wider
+        ' font also lets the value label reach the error icon, which is kept in front of it.
+        TableLayoutPanel1.MinimumSize = New Size(DescriptionLabel.MinimumSize.Width + DescriptionLabel.Margin.Horizontal + TableLayoutPanel1.Padding.Horizontal, 0)
+        ValueLabel.SendToBack()
         InitForm()
         CenterToParent()
     End Sub
@@ -114,9 +119,9 @@ Public Class AoutC2
 
     Private Sub ValueTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ValueTextBox.KeyDown
         If e.KeyCode = Keys.Enter Then
-            ' Validate runs the Validating handlers, which store the parsed value. Enter only
-            ' advances when they pass.
-            If Me.Validate Then
+            ' The value is checked and stored as its Validating handler does. Enter only advances
+            ' when it is valid.
+            If ValueValid(ValueTextBox, ValueErrorProvider, BS) Then
                 RightButton_Click(ValueTextBox, New EventArgs)
             End If
         End If

@@ -486,7 +486,9 @@ Imports System.Drawing
         Else
             r = New Region(New Rectangle(p - CInt(pSchieber.Breite / 2) - 1 + pRandBreite, Mitte - CInt(pSchieber.Hoehe / 2) - 1, pSchieber.Breite + 2, pSchieber.Hoehe + 2))
         End If
-        Me.Invalidate(r)
+        ' Windows ignores an invalidation before the window exists; Mono would create the window
+        ' here, outside its parent, where it is never shown.
+        If Me.IsHandleCreated Then Me.Invalidate(r)
     End Sub
     Private Sub PosNachWert()
         For Each renzo As cUnterteilung In Unterteilungen

@@ -17,14 +17,17 @@ Public Class AnalogTests
         Return Adwin.Datas(10).GetAsInteger(1, 1)(0)
     End Function
 
-    ''' <summary>Enters a value in a calibration step and goes on, as Enter in the value box does.</summary>
-    Private Shared Sub Weiter(ByVal w As ContainerControl, ByVal Wert As String, ByVal Rechts As Button)
-        If Wert IsNot Nothing Then
-            w.Controls.Find("ValueTextBox", True)(0).Text = Wert
-            w.ValidateChildren()
-        End If
-        Rechts.PerformClick()
+    ''' <summary>Types a value into a calibration step's value box and presses Enter, as the user does.</summary>
+    Private Shared Sub Eingeben(ByVal w As Form, ByVal Wert As String)
+        Dim Feld As Control = w.Controls.Find("ValueTextBox", True)(0)
+        Feld.Text = Wert
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Feld, {New KeyEventArgs(Keys.Enter)})
     End Sub
+
+    ''' <summary>Whether the control lies wholly inside the window's client area.</summary>
+    Private Shared Function Innen(ByVal w As Form, ByVal c As Control) As Boolean
+        Return w.ClientRectangle.Contains(w.RectangleToClient(c.RectangleToScreen(c.ClientRectangle)))
+    End Function
 
     <Fact>
     Public Sub AinZeigtEingaengeLiveMitBereichUndGain()
@@ -160,15 +163,30 @@ Public Class AnalogTests
             h.Menue(9, "Calibration...", Rack.Ja, Rack.Ja,
                     Sub(d)
                         Dim w = CType(d, AoutC2)
-                        ' Start, channel 1; the device outputs 0 V (state 2 -> 3), offset from +0.01 V;
-                        ' it outputs +9.375 V, then -9.375 V; the gain comes from 9.3 V and -9.3 V.
-                        For Each Wert As String In {Nothing, Nothing, "0.01", "9.3", "-9.3"}
-                            Weiter(w, Wert, w.RightButton)
-                            Assert.True(Rack.Warten(Function() CType(w.BS.Current, AoutC2Step).ValueEnabled OrElse w.HeaderLabel.Text = "Finish" OrElse
-                                                   CType(w.BS.Current, AoutC2Step).ChannelEnabled))
+                        Dim Naechster = Sub() Assert.True(Rack.Warten(Function() CType(w.BS.Current, AoutC2Step).ValueEnabled OrElse
+                                                          CType(w.BS.Current, AoutC2Step).ChannelEnabled OrElse w.HeaderLabel.Text = "Finish"))
+                        w.RightButton.PerformClick()
+                        Naechster()
+                        ' Channel 3, taken as the list is left; Next sends it.
+                        Assert.True(Innen(w, w.ChannelComboBox))
+                        w.ChannelComboBox.SelectedIndex = 2
+                        w.ValidateChildren(ValidationConstraints.Visible)
+                        w.RightButton.PerformClick()
+                        Assert.Equal(3, Rack.D5(2, Basis + 78))
+                        Naechster()
+                        ' The device outputs 0 V (state 2 -> 3); 0.5 V is outside ±0.07 V, and Enter stays.
+                        Assert.True(Innen(w, w.ValueTextBox))
+                        Dim Schritt As Integer = w.BS.Position
+                        Eingeben(w, "0.5")
+                        Assert.Equal(Schritt, w.BS.Position)
+                        Assert.NotEqual("", w.ValueErrorProvider.GetError(w.ValueTextBox))
+                        ' Offset from +0.01 V; it outputs +9.375 V, then -9.375 V; the gain comes from 9.3 V
+                        ' and -9.3 V.
+                        For Each Wert As String In {"0.01", "9.3", "-9.3"}
+                            Eingeben(w, Wert)
+                            Naechster()
                         Next
                         Assert.Equal("Finish", w.HeaderLabel.Text)
-                        Assert.Equal(1, Rack.D5(2, Basis + 78))
                         Assert.Equal(-33, Rack.D5(2, Basis + 69))
                         Assert.Equal(CInt(9.375 / 9.3 * 32768), Rack.D5(2, Basis + 68))
                         w.Close()
@@ -188,6 +206,9 @@ Public Class AnalogTests
             w.DigitalOutputs.doWertSichGeaendert()
             Assert.Equal(5 << 16, Rack.D5(2, 11 * 128 + 1))
             Assert.True(Rack.Warten(Function() w.DigitalInputs.Wert = 43690))
+            ' View > Show Slider: the window grows with the analog box.
+            w.ShowSliderMenuItem.PerformClick()
+            Assert.True(Rack.Warten(Function() Innen(w, w.AoutKanal1.ValueSlider)))
         End Using
     End Sub
 
@@ -198,11 +219,19 @@ Public Class AnalogTests
             h.Menue(11, "Calibration...", Rack.Ja, Rack.Ja,
                     Sub(d)
                         Dim w = CType(d, Aout116Kalibrierung)
+                        Dim Naechster = Sub() Assert.True(Rack.Warten(Function() CType(w.BS.Current, Aout116CStep).ValueEnabled OrElse w.HeaderLabel.Text = "Finish"))
+                        w.RightButton.PerformClick()
+                        Naechster()
+                        ' 0.9 V is above the 0.75 V of step 1, and Enter stays.
+                        Assert.True(Innen(w, w.ValueTextBox))
+                        Dim Schritt As Integer = w.BS.Position
+                        Eingeben(w, "0.9")
+                        Assert.Equal(Schritt, w.BS.Position)
                         ' The device outputs 0.5, 1.5, -0.5, -1.5 and 0 V (states 1, 3, 5, 7, 9 -> +1), the
                         ' readings are entered after each.
-                        For Each Wert As String In {Nothing, "0.5", "1.48", "-0.5", "-1.5", "0.002"}
-                            Weiter(w, Wert, w.RightButton)
-                            Assert.True(Rack.Warten(Function() CType(w.BS.Current, Aout116CStep).ValueEnabled OrElse w.HeaderLabel.Text = "Finish"))
+                        For Each Wert As String In {"0.5", "1.48", "-0.5", "-1.5", "0.002"}
+                            Eingeben(w, Wert)
+                            Naechster()
                         Next
                         Assert.Equal("Finish", w.HeaderLabel.Text)
                         ' 61440 / (1.48 - 0.5) and 61440 / (-0.5 - -1.5); offset -0.002 V * 15600.
