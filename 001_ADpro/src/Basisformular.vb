@@ -89,6 +89,13 @@ Public Class Basisformular
     Public Event SubFormClosing(ByVal sender As Object)
 #End Region
 
+    ''' <summary>The module data of the tile, passed in Tag before the window loads.</summary>
+    Protected ReadOnly Property Modul() As IBasismodulDaten
+        Get
+            Return CType(Me.Tag, IBasismodulDaten)
+        End Get
+    End Property
+
 #Region "Konstruktor"
     Public Sub New()
         InitializeComponent()

@@ -22,7 +22,6 @@
 Public Class CAN
     Inherits Basisformular
 
-    Private Modul As IBasismodulDaten
     Private ReadOnly Konfigurationen As New List(Of CANKonfiguration)
     Private ReadOnly Zeilen As New List(Of List(Of CanChannel))
     Private ReadOnly Zustandsanzeigen As New List(Of Label)
@@ -40,7 +39,6 @@ Public Class CAN
         Dim Zeile As CanChannel
         Dim Anweisung As New Label
 
-        Modul = CType(Me.Tag, IBasismodulDaten)
         AdwinTimer.Interval = 300
         ' CAN 1LS, CAN 2LS and the PRO2 CAN 2 LS are low speed modules.
         Select Case Modul.Modulcode

@@ -15,12 +15,6 @@ Public Class CNT
     Private ReadOnly Kanaele(Kanalanzahl - 1) As CntChannel
     Private WithEvents AdwinTimer As New Timer With {.Interval = 300}
 
-    Private ReadOnly Property Modul() As IBasismodulDaten
-        Get
-            Return CType(Me.Tag, IBasismodulDaten)
-        End Get
-    End Property
-
     Protected Overrides Sub Basisformular_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         MyBase.Basisformular_Load(sender, e)
         Dim Konfiguration As New FlowLayoutPanel With {.AutoSize = True, .WrapContents = False, .Location = New Point(6, 16)}

@@ -9,12 +9,6 @@ Public Class Dio32
     Private WithEvents Dil As New UCDIL
     Private WithEvents AdwinTimer As New Timer With {.Interval = 300}
 
-    Private ReadOnly Property Modul() As IBasismodulDaten
-        Get
-            Return CType(Me.Tag, IBasismodulDaten)
-        End Get
-    End Property
-
     Protected Overrides Sub Basisformular_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         MyBase.Basisformular_Load(sender, e)
         Dil.Kanaele = CType(Modul.Modulkanalanzahl, UCDIL.eKanaele)
