@@ -169,10 +169,12 @@ Public Class AoutKanal
     Private Sub textBox_KeyPress(ByVal sender As Object, _
                                  ByVal e As System.Windows.Forms.KeyPressEventArgs) _
                                  Handles tbxDigits.KeyPress, TbxVoltage.KeyPress
-        ' Enter validates the focused box at once, so its value is applied without leaving the
-        ' field.
+        ' Enter runs the focused box's check at once and, when it passes, applies the value as
+        ' leaving the box does; the focus stays in the box.
         If e.KeyChar = ChrW(&HD) Then
-            Validate()
+            Dim tmpCheck As New System.ComponentModel.CancelEventArgs
+            If sender Is tbxDigits Then tbxDigits_Validating(sender, tmpCheck) Else TbxVoltage_Validating(sender, tmpCheck)
+            If Not tmpCheck.Cancel Then handle_ValueChanged(sender, e)
         End If
     End Sub
 

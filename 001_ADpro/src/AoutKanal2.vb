@@ -208,7 +208,10 @@ Public Class AoutKanal2
         Handles DigitsTextBox.KeyPress, ValueTextBox.KeyPress
 
         If keyUndo Then Digits = Digits
-        If keyEnter Then Validate()
+        ' Enter runs the focused box's Validating handler at once; the focus stays in the box.
+        If keyEnter Then
+            If sender Is DigitsTextBox Then DigitsTextBox_Validating(sender, New CancelEventArgs) Else ValueTextBox_Validating(sender, New CancelEventArgs)
+        End If
 
     End Sub
 

@@ -17,11 +17,13 @@ Public Class AnalogTests
         Return Adwin.Datas(10).GetAsInteger(1, 1)(0)
     End Function
 
-    ''' <summary>Types a value into a calibration step's value box and presses Enter, as the user does.</summary>
-    Private Shared Sub Eingeben(ByVal w As Form, ByVal Wert As String)
-        Dim Feld As Control = w.Controls.Find("ValueTextBox", True)(0)
+    ''' <summary>Types a value into a box and presses Enter, as the user does: key down, then the key's character.</summary>
+    Private Shared Sub Eingeben(ByVal Feld As Control, ByVal Wert As String)
         Feld.Text = Wert
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Feld, {New KeyEventArgs(Keys.Enter)})
+        Dim Taste = Sub(Name As String, Args As EventArgs) GetType(Control).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Feld, {Args})
+        Taste("OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Enter))
+        Taste("OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Taste("OnKeyPress", New KeyPressEventArgs(ChrW(13)))
     End Sub
 
     ''' <summary>Whether the control lies wholly inside the window's client area.</summary>
@@ -134,6 +136,11 @@ Public Class AnalogTests
             Kanal.ValidateChildren()
             Assert.Equal(16384, Rack.D5(1, 8 * 128 + 1))
             Assert.Equal(String.Format("{0:0.0}", -5.0), Kanal.TbxVoltage.Text)
+            ' 3.3 + Enter in the Voltage box goes out at once; 12 + Enter gets the range box, and OK writes nothing.
+            Eingeben(Kanal.TbxVoltage, "3.3")
+            Assert.Equal(43581, Rack.D5(1, 8 * 128 + 1))
+            Rack.Dialoge(Sub() Eingeben(Kanal.TbxVoltage, "12"), Sub(d) d.AcceptButton.PerformClick())
+            Assert.Equal(43581, Rack.D5(1, 8 * 128 + 1))
         End Using
     End Sub
 
@@ -177,13 +184,13 @@ Public Class AnalogTests
                         ' The device outputs 0 V (state 2 -> 3); 0.5 V is outside ±0.07 V, and Enter stays.
                         Assert.True(Innen(w, w.ValueTextBox))
                         Dim Schritt As Integer = w.BS.Position
-                        Eingeben(w, "0.5")
+                        Eingeben(w.ValueTextBox, "0.5")
                         Assert.Equal(Schritt, w.BS.Position)
                         Assert.NotEqual("", w.ValueErrorProvider.GetError(w.ValueTextBox))
                         ' Offset from +0.01 V; it outputs +9.375 V, then -9.375 V; the gain comes from 9.3 V
                         ' and -9.3 V.
                         For Each Wert As String In {"0.01", "9.3", "-9.3"}
-                            Eingeben(w, Wert)
+                            Eingeben(w.ValueTextBox, Wert)
                             Naechster()
                         Next
                         Assert.Equal("Finish", w.HeaderLabel.Text)
@@ -202,6 +209,8 @@ Public Class AnalogTests
             Rack.Aktivieren(w)
             w.AoutKanal1.Digits = 40000
             Assert.Equal(40000, Rack.D5(2, 11 * 128 + 2))
+            Eingeben(w.AoutKanal1.ValueTextBox, "-1.5")
+            Assert.Equal(8192, Rack.D5(2, 11 * 128 + 2))
             w.DigitalOutputs.Wert = 5
             w.DigitalOutputs.doWertSichGeaendert()
             Assert.Equal(5 << 16, Rack.D5(2, 11 * 128 + 1))
@@ -225,12 +234,12 @@ Public Class AnalogTests
                         ' 0.9 V is above the 0.75 V of step 1, and Enter stays.
                         Assert.True(Innen(w, w.ValueTextBox))
                         Dim Schritt As Integer = w.BS.Position
-                        Eingeben(w, "0.9")
+                        Eingeben(w.ValueTextBox, "0.9")
                         Assert.Equal(Schritt, w.BS.Position)
                         ' The device outputs 0.5, 1.5, -0.5, -1.5 and 0 V (states 1, 3, 5, 7, 9 -> +1), the
                         ' readings are entered after each.
                         For Each Wert As String In {"0.5", "1.48", "-0.5", "-1.5", "0.002"}
-                            Eingeben(w, Wert)
+                            Eingeben(w.ValueTextBox, Wert)
                             Naechster()
                         Next
                         Assert.Equal("Finish", w.HeaderLabel.Text)
