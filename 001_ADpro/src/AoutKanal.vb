@@ -133,7 +133,7 @@ Public Class AoutKanal
                 Case DialogResult.OK
                     e.Cancel = True
                 Case DialogResult.Cancel
-                    tbxDigits.Text = myOldDigits.ToString
+                    tbxDigits.Text = myDigits.ToString
             End Select
         End Try
     End Sub

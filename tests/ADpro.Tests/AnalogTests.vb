@@ -141,6 +141,10 @@ Public Class AnalogTests
             Assert.Equal(43581, Rack.D5(1, 8 * 128 + 1))
             Rack.Dialoge(Sub() Eingeben(Kanal.TbxVoltage, "12"), Sub(d) d.AcceptButton.PerformClick())
             Assert.Equal(43581, Rack.D5(1, 8 * 128 + 1))
+            ' 70000 + Enter in the Digits box, and Cancel puts back the value that is out.
+            Rack.Dialoge(Sub() Eingeben(Kanal.tbxDigits, "70000"), Sub(d) d.CancelButton.PerformClick())
+            Assert.Equal("43581", Kanal.tbxDigits.Text)
+            Assert.Equal(43581, Rack.D5(1, 8 * 128 + 1))
         End Using
     End Sub
 
