@@ -96,6 +96,20 @@ Public Class Basisformular
         End Get
     End Property
 
+    ''' <summary>
+    ''' Writes the words to the module's part of Data_5 from Stelle on, only while the connection is
+    ''' OK. A failing write sets the state through the property, so the status bar and the tile show
+    ''' the lost connection, and the writes after it are skipped.
+    ''' </summary>
+    Protected Sub Schreiben(ByVal Stelle As Integer, ByVal ParamArray Werte() As Integer)
+        If Me.Verbindungszustand <> Parameter.VerbindungsZustaende.OK Then Return
+        Try
+            Modul.Adwin.Datas(5).SetAsInteger(Modul.Modulsteckplatz * 128 + Stelle, Werte.Length, Werte)
+        Catch ex As ADwin.Driver.ADwinSystemException
+            Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
+        End Try
+    End Sub
+
 #Region "Konstruktor"
     Public Sub New()
         InitializeComponent()

@@ -133,31 +133,18 @@ Public Class CAN
                 Zeile.Identifier = "-"
             End If
         Next
-        Try
-            If Me.Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-                Schreiben(Parameter.CAN.AktuellerKanal, New Integer() {k})
-                Schreiben(Parameter.CAN.Initialisierung, Init)
-                Schreiben(Parameter.CAN.Kanal1MessageObjKonfig + k - 1, New Integer() {Maske})
-                Schreiben(Parameter.CAN.Kanal1Zustand + k - 1, _
-                          New Integer() {CInt(Parameter.CAN_ZUSTAENDE.Initialisierung)})
-            End If
-        Catch ex As ADwin.Driver.ADwinSystemException
-            ' Through the property, so the status bar and the tile show the lost connection.
-            Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
-        End Try
+        Schreiben(Parameter.CAN.AktuellerKanal, k)
+        Schreiben(Parameter.CAN.Initialisierung, Init)
+        Schreiben(Parameter.CAN.Kanal1MessageObjKonfig + k - 1, Maske)
+        Schreiben(Parameter.CAN.Kanal1Zustand + k - 1, _
+                  CInt(Parameter.CAN_ZUSTAENDE.Initialisierung))
         Konf.Zustand = Parameter.CAN_ZUSTAENDE.Initialisierung
     End Sub
 
     Private Sub CloseInterface(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Konf As CANKonfiguration = CType(sender, CANKonfiguration)
-        Try
-            If Me.Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-                Schreiben(Parameter.CAN.Kanal1Zustand + Konf.Kanalnummer - 1, _
-                          New Integer() {CInt(Parameter.CAN_ZUSTAENDE.InterfaceDeaktiviert)})
-            End If
-        Catch ex As ADwin.Driver.ADwinSystemException
-            Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
-        End Try
+        Schreiben(Parameter.CAN.Kanal1Zustand + Konf.Kanalnummer - 1, _
+                  CInt(Parameter.CAN_ZUSTAENDE.InterfaceDeaktiviert))
         Konf.Zustand = Parameter.CAN_ZUSTAENDE.InterfaceDeaktiviert
         For Each Zeile As CanChannel In Zeilen(Konf.Kanalnummer - 1)
             Zeile.Enabled = False
@@ -168,17 +155,10 @@ Public Class CAN
         Dim Zeile As CanChannel = CType(sender, CanChannel)
         Dim Daten(1) As Integer
         Buffer.BlockCopy(Zeile.Bytes, 0, Daten, 0, 8)
-        Try
-            If Me.Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-                Schreiben(Parameter.CAN.AktuellerKanal, New Integer() {Zeile.CanChannelNumber})
-                Schreiben(Parameter.CAN.Transmit, _
-                          New Integer() {Zeile.MessageObjectNumber, Zeile.Dlc, Daten(0), Daten(1)})
-                Schreiben(Parameter.CAN.Kanal1Zustand + Zeile.CanChannelNumber - 1, _
-                          New Integer() {CInt(Parameter.CAN_ZUSTAENDE.Senden)})
-            End If
-        Catch ex As ADwin.Driver.ADwinSystemException
-            Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
-        End Try
+        Schreiben(Parameter.CAN.AktuellerKanal, Zeile.CanChannelNumber)
+        Schreiben(Parameter.CAN.Transmit, Zeile.MessageObjectNumber, Zeile.Dlc, Daten(0), Daten(1))
+        Schreiben(Parameter.CAN.Kanal1Zustand + Zeile.CanChannelNumber - 1, _
+                  CInt(Parameter.CAN_ZUSTAENDE.Senden))
     End Sub
 
     Private Sub AdwinTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdwinTimer.Tick
@@ -214,10 +194,6 @@ Public Class CAN
         Catch ex As ADwin.Driver.ADwinSystemException
             Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
         End Try
-    End Sub
-
-    Private Sub Schreiben(ByVal Stelle As Integer, ByVal Werte() As Integer)
-        Modul.Adwin.Datas(5).SetAsInteger(Modul.Modulsteckplatz * 128 + Stelle, Werte.Length, Werte)
     End Sub
 
     Protected Overrides Sub VerbindungszustandGeaendert()

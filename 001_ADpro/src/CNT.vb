@@ -73,13 +73,4 @@ Public Class CNT
     Private Sub ZaehlerLoeschen(ByVal sender As Object, ByVal e As CntClearEventArgs)
         Schreiben(e.Index, e.Kanalmatrix)
     End Sub
-
-    Private Sub Schreiben(ByVal Offset As Integer, ByVal Wert As Integer)
-        If Me.Verbindungszustand <> Parameter.VerbindungsZustaende.OK Then Return
-        Try
-            Modul.Adwin.Datas(5).SetAsInteger(Modul.Modulsteckplatz * 128 + Offset, 1, New Integer() {Wert})
-        Catch ex As ADwin.Driver.ADwinSystemException
-            Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
-        End Try
-    End Sub
 End Class

@@ -79,7 +79,7 @@ Public Class Dio32
         Schreiben(33, io)
     End Sub
 
-    Private Sub Schreiben(ByVal Offset As Integer, ByVal Bits As Long)
+    Private Shadows Sub Schreiben(ByVal Offset As Integer, ByVal Bits As Long)
         Try
             ' Bits 0 to 31 as one Int32 word: channel 31 is the sign bit.
             Modul.Adwin.Datas(5).SetAsInteger(Modul.Modulsteckplatz * 128 + Offset, 1, New Integer() {CInt((Bits Xor &H80000000L) - &H80000000L)})
