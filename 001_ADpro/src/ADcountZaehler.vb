@@ -68,19 +68,22 @@ Public Class Countkanal
       LabelTicks.Text = " - "
       LabelTicksProSekunde.Text = " - "
       LabelFrequenzEinheit.Text = " - "
+      MyBase.OnLoad(e)
    End Sub
 
    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
       MyBase.OnPaint(e)
 
       Dim myPen As Color = Color.Black
-      With e.Graphics
-         ' These x positions fall in the gaps between the labels and the button, so they move when
-         ' the layout does.
-         .DrawLine(New System.Drawing.Pen(myPen), 27, 0, 27, 23)
-         .DrawLine(New System.Drawing.Pen(myPen), 131, 0, 131, 23)
-         .DrawLine(New System.Drawing.Pen(myPen), 232, 0, 232, 23)
-      End With
+      Using linePen As New System.Drawing.Pen(myPen)
+         With e.Graphics
+            ' These x positions fall in the gaps between the labels and the button, so they move when
+            ' the layout does.
+            .DrawLine(linePen, 27, 0, 27, 23)
+            .DrawLine(linePen, 131, 0, 131, 23)
+            .DrawLine(linePen, 232, 0, 232, 23)
+         End With
+      End Using
    End Sub
 
 
@@ -138,12 +141,14 @@ Public Class Countkopf
       MyBase.OnPaint(e)
 
       Dim myPen As Color = Color.Black
-      With e.Graphics
-         .DrawLine(New System.Drawing.Pen(myPen), 27, 0, 27, Height - 1)
-         .DrawLine(New System.Drawing.Pen(myPen), 131, 0, 131, Height - 1)
-         .DrawLine(New System.Drawing.Pen(myPen), 232, 0, 232, Height - 1)
-         .DrawLine(New System.Drawing.Pen(myPen), 0, Height - 1, Width - 1, Height - 1)
-      End With
+      Using linePen As New System.Drawing.Pen(myPen)
+         With e.Graphics
+            .DrawLine(linePen, 27, 0, 27, Height - 1)
+            .DrawLine(linePen, 131, 0, 131, Height - 1)
+            .DrawLine(linePen, 232, 0, 232, Height - 1)
+            .DrawLine(linePen, 0, Height - 1, Width - 1, Height - 1)
+         End With
+      End Using
    End Sub
 
 End Class
