@@ -66,7 +66,7 @@ Public Class About
     End Sub
 
     Private Sub panTop_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panTop.Paint
-        e.Graphics.DrawLine(New Pen(Color.Black), labDescription.Location.X, panTop.Height - 1, Me.Width - 20, panTop.Height - 1)
+        e.Graphics.DrawLine(Pens.Black, labDescription.Location.X, panTop.Height - 1, Me.Width - 20, panTop.Height - 1)
     End Sub
 
     Private Sub labWebsite_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles labWebsite.LinkClicked
