@@ -417,7 +417,7 @@ Partial Public Class AinKalibrierung2
 
     Else
       '  Sonstiger Fehler
-      Fehlermeldung = ex.Message
+      Fehlermeldung = Fehlermeldung & ex.Message
     End If
 
     '   Meldung an den Benutzer senden
@@ -812,7 +812,7 @@ Partial Public Class AinKalibrierung2
           ' decides here.
           Case Is > Me.myState  '   ADwin-Pro-Zustand = Zielzustand
             Me.myState = I_Arraytemp_long(1)
-            Me.Timer1.Enabled = Me.StateMachine(sender)
+            Me.Timer1.Enabled = Me.StateMachine(sender) AndAlso Not Me.IsDisposed
                 '   Wechsel in den Zielzustand erfolgreich
 
           Case Is < Me.myState  '   ADwin-Pro-Zustand neuer als Zielzustand
