@@ -86,6 +86,7 @@ Public Class AinKalibrierung2InputVoltageRange
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         LabelCustomSign.Text = ChrW(177) '177: ±
         RadioButtonDefault.Text = "default (" & ChrW(177) & "10,0V)" '177: ±
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub TextBoxCustom_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxCustom.Validating
