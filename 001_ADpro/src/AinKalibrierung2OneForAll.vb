@@ -29,6 +29,7 @@ Public Class AinKalibrierung2OneForAll
         End Get
         Private Set(ByVal value As Boolean)
             _HasSingleEnded = value
+            CheckBoxApplyGainAndOffset.Visible = _HasSingleEnded
         End Set
     End Property
 
