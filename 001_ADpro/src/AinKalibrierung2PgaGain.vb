@@ -55,6 +55,7 @@ Public Class AinKalibrierung2PgaGain
 
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         Try
+            Dim gespeichert As Integer = _PgaValue
             Dim objList As ArrayList = New ArrayList
             For i As Integer = 0 To PgaStufen - 1
                 objList.Add(New Pga(i))
@@ -62,12 +63,14 @@ Public Class AinKalibrierung2PgaGain
             ComboBoxPgaGain.DataSource = objList
             ComboBoxPgaGain.DisplayMember = "PgaGain"
             ComboBoxPgaGain.ValueMember = "PgaValue"
-            ' Binding selects the first item. This call stores its value 0, which replaces any
-            ' PgaValue set before load.
+            ' Binding selects the first item. This call stores its value 0; any PgaValue set
+            ' before load is then restored below.
             ComboBoxPgaGain_SelectedIndexChanged(ComboBoxPgaGain, New EventArgs)
+            PgaValue = gespeichert
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        MyBase.OnLoad(e)
     End Sub
 
 End Class
