@@ -180,8 +180,8 @@ Public Class AinKanal
             Dim VorzeichenZeichensatzabstand As Integer = 0
             ' Non-negative values are drawn one pixel further left than negative values.
             If myValue >= 0 Then VorzeichenZeichensatzabstand = 1
-            Dim xPos As Integer = (e.ClipRectangle.Width - e.Graphics.MeasureString(StrValue, Font).Width - VorzeichenZeichensatzabstand)
-            Dim yPos As Integer = (e.ClipRectangle.Height - e.Graphics.MeasureString(StrValue, Font).Height) / 2
+            Dim xPos As Integer = (labWert.ClientSize.Width - e.Graphics.MeasureString(StrValue, Font).Width - VorzeichenZeichensatzabstand)
+            Dim yPos As Integer = (labWert.ClientSize.Height - e.Graphics.MeasureString(StrValue, Font).Height) / 2
             e.Graphics.DrawString(StrValue, labWert.Font, Brushes.White, xPos, yPos)
         Catch ErrException As Exception
             labWert.Text = "-"
@@ -198,8 +198,8 @@ Public Class AinKanal
             Dim Font As Font = CType(sender, Control).Font
             Dim ZeichensatzabstandKorrektur As Integer = 1
             If myDigits = 0 Then ZeichensatzabstandKorrektur = 2
-            Dim xPos As Integer = e.ClipRectangle.Width - e.Graphics.MeasureString(StrDigits, Font).Width - ZeichensatzabstandKorrektur
-            Dim yPos As Integer = (e.ClipRectangle.Height - e.Graphics.MeasureString(StrDigits, Font).Height) / 2
+            Dim xPos As Integer = labDigits.ClientSize.Width - e.Graphics.MeasureString(StrDigits, Font).Width - ZeichensatzabstandKorrektur
+            Dim yPos As Integer = (labDigits.ClientSize.Height - e.Graphics.MeasureString(StrDigits, Font).Height) / 2
             e.Graphics.DrawString(StrDigits, labDigits.Font, Brushes.White, xPos, yPos)
         Catch ErrException As Exception
             labDigits.Text = "-"
