@@ -142,7 +142,10 @@ Public Class Aout116Kalibrierung
             Dim str As System.IO.Stream
             str = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
 
+            Dim oldIcon As Icon = Me.StatusBarPanel.Icon
             Me.StatusBarPanel.Icon = New Icon(str)
+            str.Close()
+            If oldIcon IsNot Nothing Then oldIcon.Dispose()
         End If
         Me.StatusBarPanel.Text = PanelText
         Me.StatusBar.Show()
@@ -442,12 +445,12 @@ Public Class Aout116Kalibrierung
     End Function
 
     ''' <summary>
-    ''' Values outside -&amp;H800000 to &amp;HEFFFFF are clamped rather than rejected, so the write
+    ''' Values outside -&amp;H800000 to &amp;H7FFFFF are clamped rather than rejected, so the write
     ''' still happens.
     ''' </summary>
     Private Shared Sub LimitInt32ToInt24(ByRef value As Integer)
         ' Nötig, da der ADwin nur 24Bit aufnehmen kann.
-        If value > &HEFFFFF Then value = &HEFFFFF
+        If value > &H7FFFFF Then value = &H7FFFFF
         If value < -&H800000 Then value = -&H800000
     End Sub
 #End Region
