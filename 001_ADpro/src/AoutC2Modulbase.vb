@@ -4,11 +4,11 @@
 Friend MustInherit Class AoutC2Modulbase
 
     ''' <summary>
-    ''' Clamps value in place to the range -8388608 to 15728639. Values inside that range are left
+    ''' Clamps value in place to the range -8388608 to 8388607. Values inside that range are left
     ''' unchanged.
     ''' </summary>
     Protected Shared Sub LimitInt32ToInt24(ByRef value As Integer)
-        If value > 15728639 Then value = 15728639
+        If value > 8388607 Then value = 8388607
         If value < -8388608 Then value = -8388608
     End Sub
 
