@@ -155,12 +155,12 @@ Partial Public Class AoutKalibrierkanal
         RemoveHandler Me.Gain.ValueChanged, AddressOf GainOffset_ValueChanged
         RemoveHandler Me.Offset.ValueChanged, AddressOf GainOffset_ValueChanged
         If Offset >= 0 And Offset <= 255 Then
-            oldOffset = myOffset
+            oldOffset = Offset
             myOffset = Offset
             Me.Offset.Value = myOffset
         End If
         If Gain >= 0 And Gain <= 255 Then
-            oldGain = myGain
+            oldGain = Gain
             myGain = Gain
             Me.Gain.Value = myGain
         End If
@@ -207,6 +207,7 @@ Partial Public Class AoutKalibrierkanal
         AddHandler Me.cbxOutputRange.SelectedValueChanged, AddressOf Me.cbxOutputRange_SelectedValueChanged
         AddHandler Me.Gain.ValueChanged, AddressOf GainOffset_ValueChanged
         AddHandler Me.Offset.ValueChanged, AddressOf GainOffset_ValueChanged
+        MyBase.OnLoad(e)
     End Sub
 
     ''' <summary>
@@ -216,9 +217,11 @@ Partial Public Class AoutKalibrierkanal
         MyBase.OnPaint(e)
         Dim mycolor As Color = Color.Black
         Dim g As Graphics = e.Graphics
-        g.DrawLine(New Pen(mycolor), 27, 0, 27, 23)
-        g.DrawLine(New Pen(mycolor), 84, 0, 84, 23)
-        g.DrawLine(New Pen(mycolor), 181, 0, 181, 23)
+        Using myPen As New Pen(mycolor)
+            g.DrawLine(myPen, 27, 0, 27, 23)
+            g.DrawLine(myPen, 84, 0, 84, 23)
+            g.DrawLine(myPen, 181, 0, 181, 23)
+        End Using
     End Sub
 
     Public ReadOnly Property Kanalnummer() As Integer
