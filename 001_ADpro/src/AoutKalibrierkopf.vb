@@ -16,10 +16,12 @@ Partial Public Class AoutKalibrierkopf
         Dim g As Graphics = e.Graphics
         ' These x positions match the column lines of AoutKalibrierkanal. The line at y 21
         ' separates the header from the rows.
-        g.DrawLine(New Pen(mycolor), 27, 0, 27, 21)
-        g.DrawLine(New Pen(mycolor), 84, 0, 84, 21)
-        g.DrawLine(New Pen(mycolor), 181, 0, 181, 21)
-        g.DrawLine(New Pen(mycolor), 0, 21, 286, 21)
+        Using p As New Pen(mycolor)
+            g.DrawLine(p, 27, 0, 27, 21)
+            g.DrawLine(p, 84, 0, 84, 21)
+            g.DrawLine(p, 181, 0, 181, 21)
+            g.DrawLine(p, 0, 21, 286, 21)
+        End Using
     End Sub
 
 End Class
