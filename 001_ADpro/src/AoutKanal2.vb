@@ -13,7 +13,7 @@ Public Class AoutKanal2
 
     Private _channelNumber As Integer = 1
 
-    <DefaultValue(1L)> _
+    <DefaultValue(1)> _
     <Category("Fabrikam")> _
     Public Property ChannelNumber() As Integer
         Get
