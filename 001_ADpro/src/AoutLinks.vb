@@ -19,7 +19,7 @@ Public Class AoutLinks
 #Region "Ereignisse"
     Private Sub AoutLinks_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Location = myLocation
-        myShowSlider = True
+        Slider.Visible = myShowSlider
         ' Mirrors AoutKanal_Load: only module codes without a range list hide the Range caption.
         Select Case myModulCode
             Case 1, 2 ' - 12 Bit
@@ -77,7 +77,7 @@ Public Class AoutLinks
 
     End Sub
 
-    Private myShowSlider As Boolean
+    Private myShowSlider As Boolean = True
     Private myLocation As Point
     Private myModulCode As Integer
 
