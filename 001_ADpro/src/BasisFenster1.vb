@@ -44,7 +44,10 @@ Public Class BasisFenster1
         If PanelIcon Then
             Dim s As IO.Stream
             s = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
+            Dim oldIcon As System.Drawing.Icon = StatusBarPanel.Icon
             StatusBarPanel.Icon = New System.Drawing.Icon(s)
+            s.Close()
+            If Not oldIcon Is Nothing Then oldIcon.Dispose()
         End If
         StatusBarPanel.Text = PanelText
     End Sub
@@ -69,6 +72,7 @@ Public Class BasisFenster1
         MenuItemStayOnTop.Checked = myStayOnTop
         ' Replaces the designer's TopMost = True, so every window opens not on top.
         Me.TopMost = myStayOnTop
+        MyBase.OnLoad(e)
     End Sub
 
     Protected Overridable Function SetFormSize() As System.Drawing.Size
