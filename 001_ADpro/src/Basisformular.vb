@@ -154,13 +154,20 @@ Public Class Basisformular
     End Sub
 
     Protected Sub SetToolStripStatusLabel(ByVal Text As String, ByVal ShowIcon As Boolean)
+        Dim oldImage As Image = Me.ToolStripStatusLabel1.Image
         If ShowIcon Then
             Dim thisExe As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
             ' The icon must be embedded under exactly this name, or no stream is returned.
-            Dim file As System.IO.Stream = thisExe.GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
-            Me.ToolStripStatusLabel1.Image = Image.FromStream(file)
+            Using file As System.IO.Stream = thisExe.GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
+                Using img As Image = Image.FromStream(file)
+                    Me.ToolStripStatusLabel1.Image = New Bitmap(img)
+                End Using
+            End Using
         Else
             Me.ToolStripStatusLabel1.Image = Nothing
+        End If
+        If oldImage IsNot Nothing Then
+            oldImage.Dispose()
         End If
 
         Me.ToolStripStatusLabel1.Text = Text
