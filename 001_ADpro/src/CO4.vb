@@ -52,7 +52,7 @@ Public Class CO4
             If Value <> Me.myVerbindungszustand Then
                 Me.myVerbindungszustand = Value
                 ' Unlike the state check in the tick, the timer runs only in state OK.
-                Timer1.Enabled = (Me.myVerbindungszustand = Parameter.VerbindungsZustaende.OK)
+                Timer1.Enabled = Not Me.myStartUp AndAlso (Me.myVerbindungszustand = Parameter.VerbindungsZustaende.OK)
                 Select Case Me.myVerbindungszustand
                     Case Parameter.VerbindungsZustaende.Gestoert
                         ' Ist die Verbindung zwischen Mobile- und Adwin- Einheit nicht hergestellt, 
@@ -63,8 +63,8 @@ Public Class CO4
                     Case Parameter.VerbindungsZustaende.OK
                         ' When the connection returns, the settings of all four channel controls
                         ' are written again. Me is passed as sender, so no counter is cleared.
-                        Me.SetConfiguration(Me, New EventArgs)
                         MyBase.StatusBarVisible = False
+                        If Not Me.myStartUp Then Me.SetConfiguration(Me, New EventArgs)
                 End Select
             End If
         End Set
