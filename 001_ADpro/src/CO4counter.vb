@@ -31,6 +31,7 @@ Public Class CO4counter
         ComboBoxClrLatch.DisplayMember = "Beschreibung"
         ' This is wired after the binding, so setting up the list raises no ClrLatchModeChanged.
         AddHandler ComboBoxClrLatch.SelectedIndexChanged, AddressOf ComboBoxClrLatch_SelectedIndexChanged
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub ComboBoxClrLatch_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
