@@ -52,7 +52,10 @@ Public Class ByteTextBox
             Me.Text = "00"
             Exit Sub
         End If
-        Dim byteValue As Byte = Byte.Parse(Me.Text, Globalization.NumberStyles.AllowHexSpecifier)
+        Dim byteValue As Byte
+        If Not Byte.TryParse(Me.Text, Globalization.NumberStyles.AllowHexSpecifier, Globalization.CultureInfo.CurrentCulture, byteValue) Then
+            Exit Sub
+        End If
         ' This normalises to two uppercase digits, for example "a" becomes "0A".
         Me.Text = String.Format("{0:X2}", byteValue)
     End Sub
