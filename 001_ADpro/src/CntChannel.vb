@@ -16,7 +16,6 @@ Public Class CntChannel
   Public WriteOnly Property Frequency() As Double
     Set(ByVal value As Double)
       _frequency = value
-      _dutyCycle = value
 
       Dim freqString As String = ""
       Dim freqUnit As String = "Hz"
