@@ -13,7 +13,7 @@ Public Class FormFarbe
         Dim AE() As KnownColor = CType(System.Enum.GetValues(GetType(KnownColor)), KnownColor())
         Dim i As Integer
         Dim AColor As Color
-        For i = 1 To AE.GetLength(0) - 1
+        For i = 0 To AE.GetLength(0) - 1
             AColor = color.FromKnownColor(AE(i))
             If AColor.IsSystemColor Then LB.Items.Add(AColor.Name)
         Next
@@ -45,9 +45,15 @@ Public Class FormFarbe
             StrBrush = New SolidBrush(Color.Black)
         End If
         e.Graphics.FillRectangle(FillBrush, e.Bounds)
-        e.Graphics.FillRectangle(New SolidBrush(AColor), rectColor)
-        e.Graphics.DrawRectangle(New Pen(color.Black), rectColor)
+        Using ColorBrush As New SolidBrush(AColor), BorderPen As New Pen(color.Black)
+            e.Graphics.FillRectangle(ColorBrush, rectColor)
+            e.Graphics.DrawRectangle(BorderPen, rectColor)
+        End Using
         e.Graphics.DrawString(colorname, LB.Font, StrBrush, 50, e.Bounds.Y)
+        If (e.State And DrawItemState.Selected) <> DrawItemState.Selected Then
+            FillBrush.Dispose()
+            StrBrush.Dispose()
+        End If
     End Sub
 
     Private Sub LB_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LB.SelectedValueChanged
