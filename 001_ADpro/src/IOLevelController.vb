@@ -3,6 +3,7 @@ Public Class IOLevelController
 
     Private WithEvents view As IIOLevelView
     Private model As IOLevelModel
+    Private verbindungGestoertBeimStart As Boolean
 
     Friend Event VerbindungGestoert As IVerbindung.VerbindungGestoertEventHandler Implements IVerbindung.VerbindungGestoert
 
@@ -19,7 +20,7 @@ Public Class IOLevelController
         Try
             Me.model.GetIOLevels()
         Catch ex As ADwin.Driver.ADwinSystemException
-            RaiseEvent VerbindungGestoert(Me, Nothing)
+            Me.verbindungGestoertBeimStart = True
         End Try
 
         Me.view = view
@@ -27,6 +28,10 @@ Public Class IOLevelController
     End Sub
 
     Friend Sub Show()
+        If Me.verbindungGestoertBeimStart Then
+            Me.verbindungGestoertBeimStart = False
+            RaiseEvent VerbindungGestoert(Me, Nothing)
+        End If
         Me.view.Display()
     End Sub
 
