@@ -249,9 +249,9 @@ Partial Public Class RSxxxKonfiguration
                 .ValueMember = "Wert"
                 .DisplayMember = "Beschreibung"
             End With
-            ' For Pro1 with RS485 the list holds only code 3, so the default must be 3 to match an
-            ' entry; all other lists contain 0.
-            If (myModulGeneration = Parameter.ModulGeneration.Pro1) AndAlso (mySchnittstelle = Schnittstellen.RS485) Then
+            ' With RS485 the combobox is disabled, so the default must be the RS485 code 3; all
+            ' other lists contain 0.
+            If mySchnittstelle = Schnittstellen.RS485 Then
                 myHandshake = 3
             Else
                 myHandshake = 0
@@ -391,9 +391,10 @@ Partial Public Class RSxxxKonfiguration
         StatusBar.Visible = True
         If PanelIcon Then
             ' The icon is read from the embedded resource on every call that asks for it.
-            Dim IconResource As IO.Stream = _
+            Using IconResource As IO.Stream = _
                 System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
-            StatusBarPanel.Icon = New Icon(IconResource)
+                StatusBarPanel.Icon = New Icon(IconResource)
+            End Using
         End If
         StatusBarPanel.Text = PanelText
         Me.Size = SetFormSize()
