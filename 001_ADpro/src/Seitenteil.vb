@@ -40,7 +40,7 @@ Public Class Seitenteil
                 MyRectangle.AddLine(0, 178, 0, 10)
                 MyRectangle.AddArc(New Rectangle(0, 0, 20, 20), 180, 90)
                 e.Graphics.FillPath(Brushes.DarkTurquoise, MyRectangle)
-                e.Graphics.DrawPath(New Pen(Color.CadetBlue), MyRectangle)
+                e.Graphics.DrawPath(Pens.CadetBlue, MyRectangle)
                 'die "Löcher"
                 e.Graphics.FillEllipse(Brushes.Gray, 4, 20, 13, 13)
                 ' Inset 3 px in the 13 px circle above, so both centre on x = 10.5 and y = 26.5;
@@ -57,7 +57,7 @@ Public Class Seitenteil
                 MyRectangle.AddLine(20, 178, 20, 10)
                 MyRectangle.AddArc(New Rectangle(0, 0, 20, 20), 0, -90)
                 e.Graphics.FillPath(Brushes.DarkTurquoise, MyRectangle)
-                e.Graphics.DrawPath(New Pen(Color.CadetBlue), MyRectangle)
+                e.Graphics.DrawPath(Pens.CadetBlue, MyRectangle)
                 'die "Löcher"
                 e.Graphics.FillEllipse(Brushes.Gray, 3, 20, 13, 13)
                 e.Graphics.FillEllipse(Brushes.DarkGray, 6, 23, 7, 7)
@@ -65,6 +65,7 @@ Public Class Seitenteil
                 e.Graphics.FillEllipse(Brushes.DarkGray, 6, 170, 7, 7)
 
         End Select
+        MyRectangle.Dispose()
 
 
     End Sub
