@@ -16,9 +16,9 @@ Friend Class Serialisierung
             'objekt serialisieren und in datei speichern
             Dim xmlSerializer As New XmlSerializer(objekt.GetType)
             ' StreamWriter with a path creates the file or overwrites an existing one.
-            Dim writer As New System.IO.StreamWriter(datei)
-            xmlSerializer.Serialize(writer, objekt)
-            writer.Close()
+            Using writer As New System.IO.StreamWriter(datei)
+                xmlSerializer.Serialize(writer, objekt)
+            End Using
 
         Catch e As Exception
             b = False
@@ -35,12 +35,12 @@ Friend Class Serialisierung
 
         Try
             'datei öffnen, XmlSerializer erzeugen und Daten deserialisieren
-            Dim myFileStream As New System.IO.StreamReader(datei)
-            Dim mySerializer As XmlSerializer
-            mySerializer = New XmlSerializer(typ)
+            Using myFileStream As New System.IO.StreamReader(datei)
+                Dim mySerializer As XmlSerializer
+                mySerializer = New XmlSerializer(typ)
 
-            obj = mySerializer.Deserialize(myFileStream)
-            myFileStream.Close()
+                obj = mySerializer.Deserialize(myFileStream)
+            End Using
         Catch e As Exception
             obj = Nothing
         End Try
