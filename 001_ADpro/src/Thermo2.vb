@@ -406,9 +406,9 @@ Partial Public Class Thermo2
                     myLinksArray(I).Einheit = Einheit.Beschreibung
                 Next
 
-                For I As Integer = 0 To myAnzahlKanaele - 1
+                For I As Integer = 0 To myKanaeleArray.Count - 1
                     ' Wert 1 and 2 of myEinheiten are cast directly to ThermoelementEinheiten, so
-                    ' they must match that enum's values. Only the visible channels are updated.
+                    ' they must match that enum's values. Hidden channels are updated as well.
                     myKanaeleArray(I).Einheit = CType(Einheit.Wert, Parameter.ThermoelementEinheiten)
                 Next
             End If
@@ -498,6 +498,8 @@ Partial Public Class Thermo2
             ComboBoxAinModul.DisplayMember = "Beschreibung"
             ComboBoxAinModul.ValueMember = "Kanalanzahl"
             ComboBoxAinModul.DataSource = myAinSlot
+
+            If myAinSlot.Count = 0 Then Return
 
             'Is the active slot still active?
             Dim Index As Integer = 0
