@@ -125,7 +125,7 @@ Public Class UCDIL
       End Set
    End Property
 
-   <System.ComponentModel.DefaultValue(GetType(eBeschriftung), "b0Bis7")> _
+   <System.ComponentModel.DefaultValue(GetType(eBeschriftung), "bDurchgehend")> _
    <System.ComponentModel.Category(EditorCategory)> _
    Public Property Beschriftung() As eBeschriftung
       Get
@@ -345,8 +345,11 @@ Public Class UCDIL
 
          Dim txt As String = GetLabelText()
          Dim w2 As Single = gr.MeasureString(txt, ioFont).Width / 2
-         gr.DrawString(txt, ioFont, New SolidBrush(Color.Black), _
+         gr.DrawString(txt, ioFont, Brushes.Black, _
                        rect.Left + rect.Width / 2 - w2, rect.Top)
+         myBrush.Dispose()
+         liPen.Dispose()
+         drPen.Dispose()
       End Sub
 
       Friend Function VergroessereFlaeche(ByVal rect As Rectangle) As Rectangle
@@ -508,6 +511,8 @@ Public Class UCDIL
          Dim myBrush As New SolidBrush(SystemColors.Control)
          Dim myPen As New Pen(Color.Black)
          gr.FillRectangle(myBrush, rect)
+         myBrush.Dispose()
+         myPen.Dispose()
          Select Case mode
             Case eMode.mON
                myBrush = New SolidBrush(parent.pLedAnFarbe)
@@ -522,6 +527,8 @@ Public Class UCDIL
          gr.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
          gr.FillEllipse(myBrush, rect)
          gr.DrawEllipse(myPen, rect)
+         myBrush.Dispose()
+         myPen.Dispose()
          ' Antialiasing is reset so the rectangles drawn afterwards keep hard edges.
          gr.SmoothingMode = Drawing2D.SmoothingMode.Default
       End Sub
@@ -534,6 +541,8 @@ Public Class UCDIL
       Private Shared Sub PaintDILBox(ByVal rect As Rectangle, ByVal mode As eMode, ByVal gr As Graphics)
          Dim myBrush As New SolidBrush(Color.White)
          Dim myPen As New Pen(Color.Black)
+         myBrush.Dispose()
+         myPen.Dispose()
          Select Case mode
             Case eMode.mON
                myBrush = New SolidBrush(Color.White)
@@ -547,6 +556,8 @@ Public Class UCDIL
          End Select
          gr.FillRectangle(myBrush, rect)
          gr.DrawRectangle(myPen, rect)
+         myBrush.Dispose()
+         myPen.Dispose()
       End Sub
 
       Private Shared Sub PaintDILSwitch(ByVal boxRect As Rectangle, ByVal mode As eMode, ByVal gr As Graphics)
@@ -562,11 +573,11 @@ Public Class UCDIL
             Case eMode.mDisabled
                Return
          End Select
-         gr.FillRectangle(New SolidBrush(Color.Black), rect)
+         gr.FillRectangle(Brushes.Black, rect)
       End Sub
 
       Private Sub PaintText(ByVal rect As Rectangle, ByVal gr As Graphics)
-         Dim myBrush As New SolidBrush(Color.Black)
+         Dim myBrush As Brush = Brushes.Black
          Dim size As SizeF = gr.MeasureString(Text, TextFont)
          Dim w2 As Single = size.Width / 2
          Dim x As Single = rect.Left + rect.Width / 2 - w2
@@ -593,7 +604,7 @@ Public Class UCDIL
          Me.ioGroup = ioGroup
          ' Highest index into Ios, not the count. With 32 channels and eIoGruppe.k8 this is 3,
          ' giving four IoSwitch entries.
-         ioGroups = CInt(parent.Kanaele / ioGroup) - 1
+         ioGroups = CInt(Ceiling(parent.Kanaele / ioGroup)) - 1
          ReDim Ios(ioGroups)
          ReDim Dills(parent.Kanaele - 1)
 
@@ -602,8 +613,8 @@ Public Class UCDIL
             ' Only the mixed mode gets IO buttons: one per ioGroup channels, placed at the x of
             ' the group's leftmost channel.
             If (parent.pEinAusgang = eEinAusgang.eaEinAusgang) AndAlso (i Mod ioGroup = 0) Then
-               ' Filled from the end for the same reason, so Ios(k) covers channels k * ioGroup to
-               ' k * ioGroup + ioGroup - 1. IsInput and MouseDown rely on this mapping.
+               ' Filled from the end for the same reason, so Ios(ioGroups) covers the leftmost
+               ' ioGroup channels drawn. IsInput and MouseDown rely on this mapping.
                Ios(ioGroups - ioGroupCounter) = New IoSwitch(borderLeft, parent.Border, ioGroup, parent)
                ioGroupCounter += 1
             End If
@@ -629,7 +640,7 @@ Public Class UCDIL
          Select Case Parent.pEinAusgang
             Case eEinAusgang.eaEinAusgang
                ' Integer division maps a channel to the IoSwitch of its group.
-               retVal = Ios(channel \ ioGroup).Input
+               retVal = Ios(ioGroups - (Parent.Kanaele - 1 - channel) \ ioGroup).Input
             Case eEinAusgang.eaAusgang
                retVal = False
             Case eEinAusgang.eaEingang
@@ -657,7 +668,8 @@ Public Class UCDIL
                   For j As Int32 = 0 To ioGroup - 1
                      ' Redraws the channels under the clicked button, because their LED and DIL
                      ' modes depend on the group's direction.
-                     Dills(i * ioGroup + j).Invalidate()
+                     Dim ch As Int32 = Parent.Kanaele - 1 - ((ioGroups - i) * ioGroup + j)
+                     If ch >= 0 Then Dills(ch).Invalidate()
                   Next
                   Parent.doIOHatSichGeaendert()
                End If
