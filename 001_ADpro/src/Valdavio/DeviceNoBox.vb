@@ -35,6 +35,7 @@ Partial Public Class DeviceNoBox
   ''' Aktualisiert die Liste der verfügbaren DeviceNumbers, speichert die aktuell ausgewählte DeviceNo und stellt diese abschließend wieder ein.
   ''' </summary>
   Public Sub UpdateDevices()
+    Dim BindingManager As BindingManagerBase = Nothing
     Try
       Dim curDeviceNo As Integer
       'die aktuell ausgewählte Deviceno speichern.(mit DefaultDeviceNo als Fallback)
@@ -46,7 +47,7 @@ Partial Public Class DeviceNoBox
 
       ' The binding manager is looked up for this exact list instance, so _deviceNumbers is
       ' cleared and refilled rather than replaced.
-      Dim BindingManager As BindingManagerBase = MyBase.BindingContext.Item(_deviceNumbers)
+      BindingManager = MyBase.BindingContext.Item(_deviceNumbers)
       BindingManager.SuspendBinding() 'Binding zu deviceNumbers unterbrechen, DeviceNoBox löst sonst reihenweise eigene Events aus
 
       Dim curDeviceNumbers() As Integer = AdwinClass.GetKnownDeviceNumbers()
@@ -87,6 +88,7 @@ Partial Public Class DeviceNoBox
     Catch ex As Exception
       ' Any other error is only shown to the user and not passed to the caller. _init is still
       ' cleared afterwards.
+      If Not IsNothing(BindingManager) Then BindingManager.ResumeBinding()
       MessageBox.Show(ex.Message, "Interner Fehler", MessageBoxButtons.OK, MessageBoxIcon.Hand)
     End Try
 
@@ -134,6 +136,7 @@ Partial Public Class DeviceNoBox
           e.Graphics.DrawImage(ImageListIcons.Images(Index), IconLocX, IconLocY)
         End If
       End If
+      LeftAlign.Dispose() : DeviceNoBrush.Dispose() : DeviceNoFont.Dispose()
     End If
   End Sub
 
