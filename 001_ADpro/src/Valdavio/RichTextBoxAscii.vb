@@ -62,6 +62,7 @@ Public Class RichTextBoxAscii
                 e.Handled = True
                 RaiseEvent EnterPushed(Me, e)
         End Select
+        MyBase.OnKeyDown(e)
     End Sub
 
     '***********************************************************************
@@ -70,16 +71,17 @@ Public Class RichTextBoxAscii
     '***********************************************************************
     Protected Overloads Overrides Sub OnKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
         Try
-            ' Only codes 32 to 127 reach the box. Characters whose code cannot be read are dropped
-            ' as well.
+            ' Only backspace and codes 32 to 127 reach the box. Characters whose code cannot be read
+            ' are dropped as well.
             Select Case Asc(e.KeyChar)
-                Case 32 To 127
+                Case 8, 32 To 127
                 Case Else
                     e.Handled = True
             End Select
         Catch ex As System.Exception
             e.Handled = True
         End Try
+        MyBase.OnKeyPress(e)
     End Sub
 
     '***********************************************************************
@@ -111,6 +113,10 @@ Public Class RichTextBoxAscii
         Dim tmpString As String = Hex(Value)
         tmpString = tmpString.PadLeft(Digits, "0"c)
         Return tmpString
+    End Function
+
+    Private Function EscapeRtf(ByVal Value As String) As String
+        Return Value.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
     End Function
 
     '***********************************************************************
@@ -238,13 +244,13 @@ Public Class RichTextBoxAscii
                             tmpString &= Me.GetColor(Color.Black)
                             tmpString &= Me.GetBold(False)
                             Dim tmpChar As String = MyBase.Text.Substring(i, 1)
-                            tmpString &= tmpChar
+                            tmpString &= EscapeRtf(tmpChar)
                             Me.myData.Add(Convert.ToByte(Asc(tmpChar)))
                             zeichenAnzahl = zeichenAnzahl + 1
                         Case 1
                             tmpString &= Me.GetColor(Color.Red)
                             tmpString &= Me.GetBold(True)
-                            tmpString &= MyBase.Text.Substring(i, 1)
+                            tmpString &= EscapeRtf(MyBase.Text.Substring(i, 1))
                             Me.SetTextValid(False)
                         Case 2
                             tmpString &= Me.GetColor(Color.Green)
@@ -255,7 +261,7 @@ Public Class RichTextBoxAscii
                         Case 3
                             tmpString &= Me.GetColor(Color.Red)
                             tmpString &= Me.GetBold(True)
-                            tmpString &= MyBase.Text.Substring(start, i - start + 1)
+                            tmpString &= EscapeRtf(MyBase.Text.Substring(start, i - start + 1))
                             Me.SetTextValid(False)
                         Case 4
                             tmpString &= Me.GetColor(Color.Green)
