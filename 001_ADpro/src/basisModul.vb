@@ -132,8 +132,8 @@ Partial Public Class basisModul
 #Region "Paint Methods and Init"
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
-        ' The LED state fields are only changed elsewhere, for example by a click or by
-        ' ModulTimer. Nothing there redraws the boxes, so new LED colours appear when the tile
+        ' The LED state fields are only changed elsewhere, for example by a click. Nothing
+        ' there redraws the boxes, so new LED colours appear when the tile
         ' paints and invalidates them here.
         pbxLed.Invalidate()
         pbxLed2.Invalidate()
@@ -2099,6 +2099,7 @@ ByVal e As EventArgs)
                 If Not IsNothing(myAin) AndAlso Not myAin.IsDisposed Then
                     myAin.Close()
                 End If
+                If AskForMelvaDexStop() = False Then Exit Sub
                 Dim Kanalanzahl As Int32 = 0
                 Select Case myModulcode
                     ' The F4 modules of the table and code 28 get 4, and the F8 modules get 8. The
@@ -2122,6 +2123,8 @@ ByVal e As EventArgs)
                     myFormList.Add(myAinCalibration)
                     AddHandler myAinCalibration.ModulAusgewaehlt, AddressOf basisModul_Click
                     AddHandler myAinCalibration.Closed, AddressOf EnableAllMenueItmes
+                    AddHandler myAinCalibration.Closed, AddressOf AinCalibrationClosed
+                    _windowCount += 1 'windowcount bei erstmaligem öffnen erhöhen
 
                     AddHandler myAinCalibration.VerbindungGestoert, AddressOf VerbindungGestoertHandler 'Eventhandler zufügen
                     RemoveHandler DoubleClick, AddressOf ShowAnalogInputs
@@ -2141,6 +2144,9 @@ ByVal e As EventArgs)
             myAinCalibration.Show()
             myAinCalibration.BringToFront()
         End If
+    End Sub
+    Private Sub AinCalibrationClosed(ByVal sender As Object, ByVal e As System.EventArgs)
+        SubFormClosing_Handler(sender)
     End Sub
     Private Sub ShowErrorMessage(ByVal Headline As String, ByVal Message As String)
         MessageBox.Show("The following error occured:" & vbCr & vbCr & Message, _
@@ -2327,43 +2333,43 @@ ByVal e As EventArgs)
         ' A value outside the three states draws no fill, only the black outline.
         Select Case myLed
             Case LedZustaende.Aus
-                Led1 = New SolidBrush(Color.DarkGreen)
+                Led1 = Brushes.DarkGreen
                 e.Graphics.FillEllipse(Led1, 0, 0, 10, 10)
             Case LedZustaende.Gruen
-                Led1 = New SolidBrush(Color.LightGreen)
+                Led1 = Brushes.LightGreen
                 e.Graphics.FillEllipse(Led1, 0, 0, 10, 10)
             Case LedZustaende.Rot
-                Led1 = New SolidBrush(Color.Red)
+                Led1 = Brushes.Red
                 e.Graphics.FillEllipse(Led1, 0, 0, 10, 10)
         End Select
 
         ' An ellipse at 0, 0 with size 10 covers pixels 0 through 10, which is 11 pixels. That
         ' exactly fits the 11 x 11 picture boxes from the designer.
-        e.Graphics.DrawEllipse(New Pen(Color.Black), 0, 0, 10, 10)
+        e.Graphics.DrawEllipse(Pens.Black, 0, 0, 10, 10)
 
     End Sub
     Private Sub pbxLed2_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
         Dim Led1 As Brush
         Select Case myLed2
             Case LedZustaende.Aus
-                Led1 = New SolidBrush(Color.DarkGreen)
+                Led1 = Brushes.DarkGreen
                 e.Graphics.FillEllipse(Led1, 0, 0, 10, 10)
             Case LedZustaende.Gruen
-                Led1 = New SolidBrush(Color.LightGreen)
+                Led1 = Brushes.LightGreen
                 e.Graphics.FillEllipse(Led1, 0, 0, 10, 10)
             Case LedZustaende.Rot
-                Led1 = New SolidBrush(Color.Red)
+                Led1 = Brushes.Red
                 e.Graphics.FillEllipse(Led1, 0, 0, 10, 10)
         End Select
 
-        e.Graphics.DrawEllipse(New Pen(Color.Black), 0, 0, 10, 10)
+        e.Graphics.DrawEllipse(Pens.Black, 0, 0, 10, 10)
 
     End Sub
     Private Sub pbxLed3_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
         Dim Led As Brush
-        Led = New SolidBrush(Color.DarkGreen)
+        Led = Brushes.DarkGreen
         e.Graphics.FillEllipse(Led, 0, 0, 10, 10)
-        e.Graphics.DrawEllipse(New Pen(Color.Black), 0, 0, 10, 10)
+        e.Graphics.DrawEllipse(Pens.Black, 0, 0, 10, 10)
 
     End Sub
 
@@ -2410,6 +2416,7 @@ ByVal e As EventArgs)
             Else
                 myLed = LedZustaende.Aus
             End If
+            pbxLed.Invalidate()
             ModulTimer.Enabled = True
         End If
     End Sub
