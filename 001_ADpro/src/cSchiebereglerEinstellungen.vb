@@ -286,6 +286,7 @@ Public Class cSchiebereglerEinstellungen
                 Edit_Schieberegler.Schlitz.Farbe = F.Color
             End If
         End If
+        F.Dispose()
     End Sub
 
     Private Sub CBSChlAutomatisch_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBSChlAutomatisch.CheckedChanged
