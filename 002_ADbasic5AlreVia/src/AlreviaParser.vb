@@ -223,7 +223,9 @@ Public Class AlreviaParser
 #Region "IParse Implementations"
 
     Public Function SucheTyp(ByVal Typ As cIndentpunkte.eTyp, ByVal Start As Integer, ByVal Richtung As Integer) As Integer
-        Dim Level As Integer = Indents(Start).Level
+        Return SucheTyp(Typ, Start, Richtung, Indents(Start).Level)
+    End Function
+    Private Function SucheTyp(ByVal Typ As cIndentpunkte.eTyp, ByVal Start As Integer, ByVal Richtung As Integer, ByVal Level As Integer) As Integer
 
         Dim Pos As Integer = Start + Richtung
         While Pos >= 0 And Pos < Indents.Length
@@ -274,9 +276,9 @@ Public Class AlreviaParser
                     letzteZeile = SucheTyp(cIndentpunkte.eTyp.endselect, Zeile, 1)
                     If letzteZeile > -1 Then Return True
                 Case cIndentpunkte.eTyp.case
-                    ersteZeile = SucheTyp(cIndentpunkte.eTyp.selectcase, Zeile, -1)
+                    ersteZeile = SucheTyp(cIndentpunkte.eTyp.selectcase, Zeile, -1, Indents(Zeile).Level - 1)
                     If ersteZeile < 0 Then Return False
-                    letzteZeile = SucheTyp(cIndentpunkte.eTyp.endselect, Zeile, 1)
+                    letzteZeile = SucheTyp(cIndentpunkte.eTyp.endselect, Zeile, 1, Indents(Zeile).Level - 1)
                     If letzteZeile > -1 Then Return True
                 Case cIndentpunkte.eTyp.endselect
                     ersteZeile = SucheTyp(cIndentpunkte.eTyp.selectcase, Zeile, -1)
@@ -326,7 +328,7 @@ Public Class AlreviaParser
             End If
             Dim lenght As Integer = Indents.GetLength(0)
             If index >= lenght OrElse Indents(index) Is Nothing Then
-                For i As Integer = index - 1 To 0 Step -1
+                For i As Integer = Math.Min(index, lenght) - 1 To 0 Step -1
                     If Not Indents(i) Is Nothing Then
                         Return Indents(i).NextLevel
                     End If
@@ -1814,7 +1816,7 @@ Public Class AlreviaParser
                 ' The name ends before a following apostrophe comment, or else at the end of the
                 ' line.
                 If k > currentPos Then
-                    currentPos = k - 1
+                    currentPos = k
                 Else
                     currentPos = source.Length
                 End If
