@@ -347,7 +347,7 @@ Public Class ClassStruktur
             ' "abc." with istLibInfo True. A name with "INFO" earlier as well keeps its suffix and
             ' stays istLibInfo False.
             Dim awc As Integer = value.ToUpper.IndexOf("INFO")
-            If awc = (value.Length - 4) Then
+            If awc >= 0 AndAlso awc = (value.Length - 4) Then
                 _Filename = value.Substring(0, value.Length - 4)
                 istLibInfo = True
             Else
