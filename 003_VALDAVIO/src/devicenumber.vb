@@ -354,12 +354,16 @@ Public Class DeviceNumber
             Else
                 s = " -?-"
                 itemY = e.Bounds.Y + 2
+                targetFont.Dispose()
                 targetFont = New Drawing.Font("Arial", 8)
                 ' Draw each string in the ListBox.
                 e.Graphics.DrawString(s, targetFont, myBrush, itemX, itemY, format)
             End If
         End If
 
+        targetFont.Dispose()
+        myBrush.Dispose()
+        format.Dispose()
 
     End Sub
 
