@@ -58,6 +58,7 @@ Public Class CO4channel
         ' Runs the mode switch once more after wiring, so the right panel is in front and the host
         ' is told the start state.
         SetConfiguration(Me, New EventArgs)
+        MyBase.OnLoad(e)
     End Sub
 
     Friend Sub SetConfiguration(ByVal sender As Object, ByVal e As System.EventArgs)
