@@ -167,7 +167,10 @@ Public Class AoutC2
         If PanelIcon Then
             Dim myStream As Stream
             myStream = Assembly.GetExecutingAssembly().GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
+            Dim oldIcon As System.Drawing.Icon = StatusBarPanel.Icon
             StatusBarPanel.Icon = New System.Drawing.Icon(myStream)
+            myStream.Close()
+            If oldIcon IsNot Nothing Then oldIcon.Dispose()
         End If
         StatusBarPanel.Text = PanelText
 
