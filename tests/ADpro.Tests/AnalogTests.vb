@@ -77,8 +77,11 @@ Public Class AnalogTests
 
     <Fact>
     Public Sub AinKaliStelltPotisUndMachtSieRueckgaengig()
-        Using h = Rack.Von(1)
-            h.Menue(6, "Calibration...", Rack.Ja)
+        Using Kopie As New Systemkopie("melvadex stopped", "melvadex running"), h = Rack.Von(1)
+            ' The warning, then the MelvaDex stop prompt: the MelvaDex does not run beside the calibration.
+            h.Menue(6, "Calibration...", Rack.Ja, Rack.Ja)
+            Dim MelvaDex = Function() h.Scanner.Adwin.Datas(Parameter.Data.MelvaDex).GetAsInteger(Parameter.MelvaDex.Status, 1)(0)
+            Assert.Equal(0, MelvaDex())
             ' basisModul.AinCalibration: code 8 (one multiplexed ADC) has one channel.
             Using w As AinKali = h.OwnedForms.OfType(Of AinKali)().Single()
                 Dim Kanal As AinKalibrierkanal = w.gbxKanaele.Controls.OfType(Of AinKalibrierkanal)().Single()
@@ -94,7 +97,9 @@ Public Class AnalogTests
                 Kanal.cbxRange.SelectedIndex = 1
                 Kanal.cbxPgaGain.SelectedIndex = 1
                 Assert.Equal(String.Format("{0:0.0000} V", 2.5), Kanal.labMesswert.Text)
+                w.Close()
             End Using
+            Assert.Equal(1, MelvaDex())
         End Using
     End Sub
 
@@ -250,6 +255,18 @@ Public Class AnalogTests
                         ' 61440 / (1.48 - 0.5) and 61440 / (-0.5 - -1.5); offset -0.002 V * 15600.
                         Assert.Equal({62694, 61440}, New ADwin.Driver.ADwinSystem(2).Datas(5).GetAsInteger(Basis + 71, 2))
                         Assert.Equal(-31, Rack.D5(2, Basis + 73))
+                        w.Close()
+                    End Sub)
+            ' 61440 / (0.504 - 0.5) = 15360000 does not fit the device's 24 bits and is clamped.
+            h.Menue(11, "Calibration...", Rack.Ja, Rack.Ja,
+                    Sub(d)
+                        Dim w = CType(d, Aout116Kalibrierung)
+                        w.RightButton.PerformClick()
+                        For Each Wert As String In {"0.5", "0.504", "-0.5", "-1.5"}
+                            Assert.True(Rack.Warten(Function() CType(w.BS.Current, Aout116CStep).ValueEnabled))
+                            Eingeben(w.ValueTextBox, Wert)
+                        Next
+                        Assert.Equal(&H7FFFFF, Rack.D5(2, Basis + 71))
                         w.Close()
                     End Sub)
         End Using

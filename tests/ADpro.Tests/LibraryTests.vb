@@ -45,6 +45,9 @@ Public Class LibraryTests
             r.Text = "AB//C/x41"
             Assert.Equal("41-42-2F-43-41", BitConverter.ToString(r.Data.All))
             Assert.True(r.TextValid)
+            ' Backslash and braces are RTF markup, but in the box they stay text.
+            r.Text = "\b{x}"
+            Assert.Equal("\b{x}", r.Text)
         End Using
     End Sub
 

@@ -118,8 +118,8 @@ Friend Class Rack
 End Class
 
 ''' <summary>
-''' A copy of the sample system file that the device stand-in reads while a test runs; Abschalten
-''' takes a device's connection down as a line "down" in the file does.
+''' A copy of the sample system file that the device stand-in reads while a test runs, with Alt
+''' replaced by Neu; Abschalten takes a device's connection down as a line "down" in the file does.
 ''' </summary>
 Friend Class Systemkopie
     Implements IDisposable
@@ -127,8 +127,8 @@ Friend Class Systemkopie
     Private ReadOnly Original As String = ADwin.Driver.ADwinSystem.SystemFile
     Private ReadOnly Datei As String = IO.Path.GetTempFileName()
 
-    Friend Sub New()
-        IO.File.Copy(Original, Datei, True)
+    Friend Sub New(Optional ByVal Alt As String = "", Optional ByVal Neu As String = "")
+        IO.File.WriteAllText(Datei, If(Alt = "", IO.File.ReadAllText(Original), IO.File.ReadAllText(Original).Replace(Alt, Neu)))
         ADwin.Driver.ADwinSystem.SystemFile = Datei
     End Sub
 
