@@ -1,6 +1,6 @@
 ' Stand-in for the CAN part of the device's own process, which is not to be had. It works on a CAN
 ' module's block in Data_5 (slot offset (slot - 1) * 128), laid out as the CAN window describes it
-' (001_ADpro/src/CAN.vb): state words +1/+2, current channel +3, baud rate and identifiers +4..+19,
+' (ADpro/src/CAN.vb): state words +1/+2, current channel +3, baud rate and identifiers +4..+19,
 ' object configuration +22/+23, transmit +27..+30, receive +31..+64 and +66..+99. As on a bus that
 ' joins the module's channels, a sent frame reaches every enabled receive object of an open channel
 ' whose identifier equals that of the sending object.
