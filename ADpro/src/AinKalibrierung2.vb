@@ -348,7 +348,7 @@ Partial Public Class AinKalibrierung2
         ' Each slot owns a block of 128 values; slot 2 starts at 2 * 128 + 67 = 323. Timer1_Tick
         ' reads from the same index.
         StartIndex = mySteckplatz * 128 + 67
-        myAdwin.Datas(5).SetAsInteger(StartIndex, I_Arraytemp_long.Length, I_Arraytemp_long)
+        myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(StartIndex, I_Arraytemp_long.Length, I_Arraytemp_long)
 
       End If
 
@@ -797,12 +797,12 @@ Partial Public Class AinKalibrierung2
         StartIndex = mySteckplatz * 128 + 67
         ' Reads 4 values from the same block that SetStateMachineOnAdwin writes; element 1 is the
         ' controller's state.
-        I_Arraytemp_long = myAdwin.Datas(5).GetAsInteger(StartIndex, I_Arraytemp_long.Length)
+        I_Arraytemp_long = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(StartIndex, I_Arraytemp_long.Length)
 
         ' The channel's present input in volts, read and converted as Ain and AinKanal do: Data_5
         ' at slot * 128 + DataInOffset + channel, ±10 V over the ADC's bits (12 and 14 count as 16).
         If Me.PanelCurrentValue.Visible Then
-          Dim Digits As Integer = myAdwin.Datas(5).GetAsInteger(mySteckplatz * 128 + Parameter.DataInOffset + Convert.ToInt32(Me.ComboBoxChannel.SelectedItem), 1)(0)
+          Dim Digits As Integer = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(mySteckplatz * 128 + Parameter.DataInOffset + Convert.ToInt32(Me.ComboBoxChannel.SelectedItem), 1)(0)
           Me.LabelMesswert.Text = String.Format("{0:0.0000}", 20 * Digits / 2 ^ Math.Max(Ain.AnzahlBits(Me.myModulcode), 16) - 10)
         End If
 
@@ -821,7 +821,7 @@ Partial Public Class AinKalibrierung2
             Dim I_Arraytemp_long2() As Integer
             ReDim I_Arraytemp_long2(0)
             I_Arraytemp_long2(0) = Me.myState
-            myAdwin.Datas(5).SetAsInteger(StartIndex + 1, I_Arraytemp_long2.Length, I_Arraytemp_long2)
+            myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(StartIndex + 1, I_Arraytemp_long2.Length, I_Arraytemp_long2)
             Me.Timer1.Enabled = True
 
           Case Else

@@ -187,7 +187,7 @@ Public Class Aout116
                 ' position 2 gives index 2 * 128 + 2 = 258.
                 index = Me.modul.Modulsteckplatz * 128 + position
 
-                modul.Adwin.Datas(5).SetAsInteger(index, TmpArray.Length, TmpArray)
+                modul.Adwin.Datas(Parameter.Data.ModData).SetAsInteger(index, TmpArray.Length, TmpArray)
             End If
         Catch aex As ADwin.Driver.ADwinSystemException
             ' Only driver errors mark the connection as broken, which stops the timer and raises
@@ -225,7 +225,7 @@ Public Class Aout116
                 Dim TmpArray As Int32()
                 index = Me.modul.Modulsteckplatz * 128 + position
 
-                TmpArray = modul.Adwin.Datas(5).GetAsInteger(index, 1)
+                TmpArray = modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(index, 1)
                 value = TmpArray(0)
 
                 Me.Timer1.Enabled = True

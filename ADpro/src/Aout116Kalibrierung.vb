@@ -322,7 +322,7 @@ Public Class Aout116Kalibrierung
         ' exception switches the ByRef state to Gestoert.
         If verbindungszustand <> Parameter.VerbindungsZustaende.OK Then Return False
         Try
-            adwin.Datas(5).GetAsInteger(index, values.Length, values)
+            adwin.Datas(Parameter.Data.ModData).GetAsInteger(index, values.Length, values)
         Catch ex As ADwin.Driver.ADwinSystemException
             verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
             Return False
@@ -359,7 +359,7 @@ Public Class Aout116Kalibrierung
         ' The same rule applies as for reads.
         If verbindungszustand <> Parameter.VerbindungsZustaende.OK Then Return False
         Try
-            adwin.Datas(5).SetAsInteger(index, values.Length, values)
+            adwin.Datas(Parameter.Data.ModData).SetAsInteger(index, values.Length, values)
         Catch ex As ADwin.Driver.ADwinSystemException
             verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
             Return False

@@ -15,7 +15,7 @@ Friend NotInheritable Class AoutC2Adwin
         End If
 
         Try
-            adwin.Datas(5).SetAsInteger(index, values.Length, values)
+            adwin.Datas(Parameter.Data.ModData).SetAsInteger(index, values.Length, values)
         Catch ex As ADwinSystemException
             verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
             Return False
@@ -34,7 +34,7 @@ Friend NotInheritable Class AoutC2Adwin
         End If
 
         Try
-            adwin.Datas(5).GetAsInteger(index, values.Length, values)
+            adwin.Datas(Parameter.Data.ModData).GetAsInteger(index, values.Length, values)
         Catch ex As ADwinSystemException
             verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
             Return False

@@ -86,7 +86,7 @@ Public Class AoutKalib
                     ' Each slot owns a block of 128 entries in Data 5, starting at index 1 of that
                     ' block; slot 2 writes from index 257 onward.
                     Dim myStartAdr As Integer = mySteckplatz * 128 + 0 + 1
-                    myAdwin.Datas(5).SetAsInteger(myStartAdr, DigitsArray.Length, DigitsArray)
+                    myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(myStartAdr, DigitsArray.Length, DigitsArray)
                 End If
 
                 For i = 0 To kanaele.Count - 1

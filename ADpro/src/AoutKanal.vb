@@ -96,7 +96,7 @@ Public Class AoutKanal
                 ' Each slot owns 128 entries, so slot 2, channel 3 gives index 259.
                 Dim Stelle As Integer = mySlot * 128 + 0 + myKanalnummer
 
-                myAdwin.Datas(5).SetAsInteger(Stelle, myArray.Length, myArray)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Stelle, myArray.Length, myArray)
             End If
         Catch tmpADwinException As ADwin.Driver.ADwinSystemException
             ' Setting the property raises VerbindungGestoert, unless the state was already

@@ -142,7 +142,7 @@ Public Class CO4
 
                 ' Lesen der Werte von der Adwin-Maschine
                 '   4 Int32 pro Kanal
-                myValues = myAdwin.Datas(5).GetAsInteger(myStelleInteger, NOC * 4)
+                myValues = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(myStelleInteger, NOC * 4)
 
                 For CounterChn As Integer = 0 To (NOC - 1)
                     ' Es können Divisionen durch Null auftreten (Signal = 0 - borderline)
@@ -217,7 +217,7 @@ Public Class CO4
                 myStelleInteger = (mySteckplatz * 128) + 32 + 1
 
                 ' Setzen der Daten
-                myAdwin.Datas(5).SetAsInteger(myStelleInteger, mySetValues.Length, mySetValues)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(myStelleInteger, mySetValues.Length, mySetValues)
             End If
         Catch ex As ADwin.Driver.ADwinSystemException
             Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert

@@ -170,7 +170,7 @@ Public Class Cnt1632
                 myStelleInteger = (mySteckplatz * 128) + 80 + 1
 
                 ' Lesen der Werte von der Adwin-Maschine
-                myTickValues = myAdwin.Datas(5).GetAsInteger(myStelleInteger, 2 * Me.myKanaele.Count)
+                myTickValues = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(myStelleInteger, 2 * Me.myKanaele.Count)
 
                 For CounterChn As Integer = 0 To (Me.myKanaele.Count - 1)
                     ' Values are interleaved: even index holds Ticks, odd index holds
@@ -211,7 +211,7 @@ Public Class Cnt1632
                 ' Kanalnummer 1 gives element 49.
                 myStelleInteger = (mySteckplatz * 128) + 32 + 16 + e.Kanalnummer
 
-                myAdwin.Datas(5).SetAsInteger(myStelleInteger, myClearValue.Length, myClearValue)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(myStelleInteger, myClearValue.Length, myClearValue)
             End If
 
         Catch ex As ADwin.Driver.ADwinSystemException

@@ -102,7 +102,7 @@ Public Class DIO8_D12
                 Dim pos As Integer = modul.Modulsteckplatz * 128 + position
                 ' Each module slot owns a block of 128 entries in Data array 5, so slot 2 with
                 ' position 81 reads entry 2 * 128 + 81 = 337. Only one element is read.
-                Dim i() As Integer = modul.Adwin.Datas(5).GetAsInteger(pos, 1, CType(0, ADwin.Driver.FirstArrayIndex))
+                Dim i() As Integer = modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(pos, 1, CType(0, ADwin.Driver.FirstArrayIndex))
                 value = i(0)
 
                 AdwinTimer.Enabled = True
@@ -119,7 +119,7 @@ Public Class DIO8_D12
                 ' Sendet Daten an den Adwin Prozess
                 Dim dValueArray() As Integer = New Integer() {value}
                 Dim pos As Integer = modul.Modulsteckplatz * 128 + position
-                modul.Adwin.Datas(5).SetAsInteger(pos, dValueArray.Length, dValueArray)
+                modul.Adwin.Datas(Parameter.Data.ModData).SetAsInteger(pos, dValueArray.Length, dValueArray)
             End If
 
         Catch oExc As ADwin.Driver.ADwinSystemException

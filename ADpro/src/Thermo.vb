@@ -109,7 +109,7 @@ Public Class Thermo
                 ' Example: slot 3 gives 3 * 128 + 67 = 451.
                 Dim Index As Integer = mySteckplatz * 128 + 67
 
-                myAdwin.Datas(5).SetAsInteger(Index, Data.Length, Data)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
             End If
         Catch Err As ADwin.Driver.ADwinSystemException
             ' This assigns the property, not the field. The setter stops the timer, raises
@@ -133,7 +133,7 @@ Public Class Thermo
 
                     Dim Index As Integer = mySteckplatz * 128 + 34
 
-                    myAdwin.Datas(5).SetAsInteger(Index, Data.Length, Data)
+                    myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
                 End If
             Catch Err As ADwin.Driver.ADwinSystemException
                 Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
@@ -172,7 +172,7 @@ Public Class Thermo
                     Index += 33
                 End If
 
-                myAdwin.Datas(5).SetAsInteger(Index, Data.Length, Data)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
             End If
         Catch Err As ADwin.Driver.ADwinSystemException
             Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
@@ -196,7 +196,7 @@ Public Class Thermo
 
                 Dim Index As Integer = mySteckplatz * 128 + 66
 
-                myAdwin.Datas(5).SetAsInteger(Index, Data.Length, Data)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
 
                 myLinks.Einheit = WertUndBeschreibung.Beschreibung
 
@@ -467,7 +467,7 @@ Public Class Thermo
 
                     Dim Index As Integer = mySteckplatz * 128 + 33
 
-                    myAdwin.Datas(5).SetAsInteger(Index, Data.Length, Data)
+                    myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
                 End If
             Catch Err As ADwin.Driver.ADwinSystemException
                 Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert

@@ -346,7 +346,7 @@ Partial Public Class Thermo2
                 ' slot, 69 the channel and 66 the unit. Example: mySteckplatz 2 gives 2 * 128 + 68
                 ' = 324.
                 Dim ADdressAdwin As Integer = mySteckplatz * 128 + 68 'This is an Thermo_Init_2 adresse not an DDB_ADR
-                myAdwin.Datas(5).SetAsInteger(ADdressAdwin, Slot.Length, Slot)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, Slot.Length, Slot)
             End If
         Catch ex As ADwinSystemException
             Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
@@ -371,7 +371,7 @@ Partial Public Class Thermo2
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 Dim Kanal() As Integer = {Convert.ToInt32(ComboBoxAinKanal.SelectedItem)}
                 Dim ADdressAdwin As Integer = mySteckplatz * 128 + 69 'This is an Thermo_Init_2 adresse not an DDB_ADR
-                myAdwin.Datas(5).SetAsInteger(ADdressAdwin, Kanal.Length, Kanal)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, Kanal.Length, Kanal)
             End If
         Catch ex As ADwinSystemException
             Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
@@ -398,7 +398,7 @@ Partial Public Class Thermo2
                 Dim Einheit As DataEinheit = CType(ComboBoxEinheit.SelectedItem, DataEinheit)
                 Dim Kanal() As Integer = {Einheit.Wert}
                 Dim ADdressAdwin As Integer = mySteckplatz * 128 + 66 'This is an Thermo_Init_2 adresse not an DDB_ADR
-                myAdwin.Datas(5).SetAsInteger(ADdressAdwin, Kanal.Length, Kanal)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, Kanal.Length, Kanal)
 
                 For I As Integer = 0 To myLinksArray.Count - 1
                     ' Both header rows get the unit text, including the hidden second one, so it
