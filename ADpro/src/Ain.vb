@@ -87,7 +87,7 @@ Public Class Ain
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Try
             ' Example: slot 6 (0-based), 8 channels read Data 5 from 6 * 128 + 81 = 849 to 856.
-            Dim Werte() As Integer = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(mySteckplatz * 128 + Parameter.DataInOffset + 1, myKanaele.Count)
+            Dim Werte() As Integer = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(mySteckplatz * Parameter.DSL + Parameter.DataInOffset + 1, myKanaele.Count)
             For i As Integer = 0 To Werte.Length - 1
                 myKanaele(i).Digits = Werte(i)
             Next

@@ -74,7 +74,7 @@ Public Class AinKali
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Try
-            Dim Werte() As Integer = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(mySteckplatz * 128 + DataInOffset + 1, kanaele.Count)
+            Dim Werte() As Integer = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(mySteckplatz * Parameter.DSL + DataInOffset + 1, kanaele.Count)
             For i As Integer = 0 To Werte.Length - 1
                 kanaele(i).Digits = Werte(i)
             Next

@@ -87,7 +87,7 @@ Partial Public Class AinKalibrierkanal
     Private Sub cbxPgaGain_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(mySteckplatz * 128 + Parameter.PgaGainOffset + myKanalnummer, 1, New Integer() {CInt(cbxPgaGain.SelectedValue)})
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(mySteckplatz * Parameter.DSL + Parameter.PgaGainOffset + myKanalnummer, 1, New Integer() {CInt(cbxPgaGain.SelectedValue)})
             End If
             Anzeigen(Nothing, Nothing)
         Catch ex As ADwinSystemException

@@ -347,7 +347,7 @@ Partial Public Class AinKalibrierung2
 
         ' Each slot owns a block of 128 values; slot 2 starts at 2 * 128 + 67 = 323. Timer1_Tick
         ' reads from the same index.
-        StartIndex = mySteckplatz * 128 + 67
+        StartIndex = mySteckplatz * Parameter.DSL + 67
         myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(StartIndex, I_Arraytemp_long.Length, I_Arraytemp_long)
 
       End If
@@ -794,7 +794,7 @@ Partial Public Class AinKalibrierung2
         Dim StartIndex As Integer
         Dim I_Arraytemp_long(3) As Integer
 
-        StartIndex = mySteckplatz * 128 + 67
+        StartIndex = mySteckplatz * Parameter.DSL + 67
         ' Reads 4 values from the same block that SetStateMachineOnAdwin writes; element 1 is the
         ' controller's state.
         I_Arraytemp_long = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(StartIndex, I_Arraytemp_long.Length)
@@ -802,7 +802,7 @@ Partial Public Class AinKalibrierung2
         ' The channel's present input in volts, read and converted as Ain and AinKanal do: Data_5
         ' at slot * 128 + DataInOffset + channel, ±10 V over the ADC's bits (12 and 14 count as 16).
         If Me.PanelCurrentValue.Visible Then
-          Dim Digits As Integer = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(mySteckplatz * 128 + Parameter.DataInOffset + Convert.ToInt32(Me.ComboBoxChannel.SelectedItem), 1)(0)
+          Dim Digits As Integer = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(mySteckplatz * Parameter.DSL + Parameter.DataInOffset + Convert.ToInt32(Me.ComboBoxChannel.SelectedItem), 1)(0)
           Me.LabelMesswert.Text = String.Format("{0:0.0000}", 20 * Digits / 2 ^ Math.Max(Ain.AnzahlBits(Me.myModulcode), 16) - 10)
         End If
 

@@ -63,7 +63,7 @@ Public Class AinKanal
                 ' Hardware address is slot * 128 + 32 + channel number. For example, slot 2,
                 ' channel 3 gives 291. Only the selected item's Wert is written there, not the
                 ' gain factor.
-                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger((mySlot * 128) + 32 + myKanalnummer, WertArray.Length, WertArray)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger((mySlot * Parameter.DSL) + 32 + myKanalnummer, WertArray.Length, WertArray)
                 showOutput()
             End If
         Catch ErrADwinSystem As ADwinSystemException

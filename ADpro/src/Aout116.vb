@@ -185,7 +185,7 @@ Public Class Aout116
 
                 ' Each slot owns a block of 128 entries in data array 5; for example slot 2,
                 ' position 2 gives index 2 * 128 + 2 = 258.
-                index = Me.modul.Modulsteckplatz * 128 + position
+                index = Me.modul.Modulsteckplatz * Parameter.DSL + position
 
                 modul.Adwin.Datas(Parameter.Data.ModData).SetAsInteger(index, TmpArray.Length, TmpArray)
             End If
@@ -223,7 +223,7 @@ Public Class Aout116
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 Dim index As Int32
                 Dim TmpArray As Int32()
-                index = Me.modul.Modulsteckplatz * 128 + position
+                index = Me.modul.Modulsteckplatz * Parameter.DSL + position
 
                 TmpArray = modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(index, 1)
                 value = TmpArray(0)

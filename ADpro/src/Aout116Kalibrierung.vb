@@ -307,7 +307,7 @@ Public Class Aout116Kalibrierung
         With modul
             ' Each slot has a block of 128 entries in Datas(5), and the state sits at offset 66.
             ' For example, slot 2 reads index 322. Reads and writes use the same index.
-            index = .Modulsteckplatz * 128 + 66
+            index = .Modulsteckplatz * Parameter.DSL + 66
         End With
 
         GetDataFromADwin(index, aryState, modul.Adwin, verbindungszustand)
@@ -348,7 +348,7 @@ Public Class Aout116Kalibrierung
         Dim index As Integer
         Dim aryState(0) As Integer
         With modul
-            index = .Modulsteckplatz * 128 + 66
+            index = .Modulsteckplatz * Parameter.DSL + 66
         End With
         aryState(0) = state
         SendDataToADwin(index, aryState, modul.Adwin, verbindungszustand)
@@ -416,7 +416,7 @@ Public Class Aout116Kalibrierung
         gain(1) = Gain_negativ
         ' Both gains go out in one write: the positive gain at offset 71 and the negative gain at
         ' offset 72 of the slot's block.
-        Return SendDataToADwin(modul.Modulsteckplatz * 128 + 71, gain, modul.Adwin, verbindungszustand)
+        Return SendDataToADwin(modul.Modulsteckplatz * Parameter.DSL + 71, gain, modul.Adwin, verbindungszustand)
     End Function
 
     Private Shared Function CalculateGain(ByVal delta As Double, ByRef gain As Integer) As Boolean
@@ -441,7 +441,7 @@ Public Class Aout116Kalibrierung
         offset(0) = Convert.ToInt32(-VoltageMeassured * 15.6 * 1000.0R)
         LimitInt32ToInt24(offset(0))
         ' This writes to offset 73 of the slot's block.
-        Return SendDataToADwin(modul.Modulsteckplatz * 128 + 73, offset, modul.Adwin, verbindungszustand)
+        Return SendDataToADwin(modul.Modulsteckplatz * Parameter.DSL + 73, offset, modul.Adwin, verbindungszustand)
     End Function
 
     ''' <summary>

@@ -104,7 +104,7 @@ Public Class Basisformular
     Protected Sub Schreiben(ByVal Stelle As Integer, ByVal ParamArray Werte() As Integer)
         If Me.Verbindungszustand <> Parameter.VerbindungsZustaende.OK Then Return
         Try
-            Modul.Adwin.Datas(Parameter.Data.ModData).SetAsInteger(Modul.Modulsteckplatz * 128 + Stelle, Werte.Length, Werte)
+            Modul.Adwin.Datas(Parameter.Data.ModData).SetAsInteger(Modul.Modulsteckplatz * Parameter.DSL + Stelle, Werte.Length, Werte)
         Catch ex As ADwin.Driver.ADwinSystemException
             Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
         End Try

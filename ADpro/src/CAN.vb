@@ -169,7 +169,7 @@ Public Class CAN
 
         Try
             If Me.Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-                Block = Modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(Modul.Modulsteckplatz * 128 + 1, _
+                Block = Modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(Modul.Modulsteckplatz * Parameter.DSL + 1, _
                                                           Parameter.CAN.Kanal2Receive + 33)
                 For k As Integer = 1 To Zeilen.Count
                     Zustandsanzeigen(k - 1).Text = ZustandsTexte(Block(k - 1))

@@ -138,7 +138,7 @@ Public Class CO4
                 '+80 = Position der ersten 2 counter (2*32 bit) im ADwin
                 Dim myStelleInteger As Integer
 
-                myStelleInteger = (mySteckplatz * 128) + 80 + 1
+                myStelleInteger = (mySteckplatz * Parameter.DSL) + 80 + 1
 
                 ' Lesen der Werte von der Adwin-Maschine
                 '   4 Int32 pro Kanal
@@ -214,7 +214,7 @@ Public Class CO4
                     End Select
                 Next CounterChn
 
-                myStelleInteger = (mySteckplatz * 128) + 32 + 1
+                myStelleInteger = (mySteckplatz * Parameter.DSL) + 32 + 1
 
                 ' Setzen der Daten
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(myStelleInteger, mySetValues.Length, mySetValues)

@@ -167,7 +167,7 @@ Public Class Cnt1632
                 ' Errechnung der Position, wo die Ticks und Ticksproseconds sind
                 ' Dabei: *128 adressiert die Boards auf der gleichen Verbindung
                 '+80 = Position der ersten  2 Counter (2*32 bit) im ADwin
-                myStelleInteger = (mySteckplatz * 128) + 80 + 1
+                myStelleInteger = (mySteckplatz * Parameter.DSL) + 80 + 1
 
                 ' Lesen der Werte von der Adwin-Maschine
                 myTickValues = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(myStelleInteger, 2 * Me.myKanaele.Count)
@@ -209,7 +209,7 @@ Public Class Cnt1632
 
                 ' Writes the single value 1 at slot*128 + 48 + Kanalnummer. Slot 0 with
                 ' Kanalnummer 1 gives element 49.
-                myStelleInteger = (mySteckplatz * 128) + 32 + 16 + e.Kanalnummer
+                myStelleInteger = (mySteckplatz * Parameter.DSL) + 32 + 16 + e.Kanalnummer
 
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(myStelleInteger, myClearValue.Length, myClearValue)
             End If

@@ -99,7 +99,7 @@ Public Class DIO8_D12
         Try
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 ' Lesen des aktuellen Sollwertes
-                Dim pos As Integer = modul.Modulsteckplatz * 128 + position
+                Dim pos As Integer = modul.Modulsteckplatz * Parameter.DSL + position
                 ' Each module slot owns a block of 128 entries in Data array 5, so slot 2 with
                 ' position 81 reads entry 2 * 128 + 81 = 337. Only one element is read.
                 Dim i() As Integer = modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(pos, 1, CType(0, ADwin.Driver.FirstArrayIndex))
@@ -118,7 +118,7 @@ Public Class DIO8_D12
 
                 ' Sendet Daten an den Adwin Prozess
                 Dim dValueArray() As Integer = New Integer() {value}
-                Dim pos As Integer = modul.Modulsteckplatz * 128 + position
+                Dim pos As Integer = modul.Modulsteckplatz * Parameter.DSL + position
                 modul.Adwin.Datas(Parameter.Data.ModData).SetAsInteger(pos, dValueArray.Length, dValueArray)
             End If
 

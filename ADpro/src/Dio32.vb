@@ -58,7 +58,7 @@ Public Class Dio32
 
     Private Sub AdwinTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdwinTimer.Tick
         Try
-            Dim Eingaenge As Long = Modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(Modul.Modulsteckplatz * 128 + 81, 1)(0) And &HFFFFFFFFL
+            Dim Eingaenge As Long = Modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(Modul.Modulsteckplatz * Parameter.DSL + 81, 1)(0) And &HFFFFFFFFL
             ' Channels set to output keep their switch positions.
             Dil.Wert = (Eingaenge And Not Dil.IoWert) Or (Dil.Wert And Dil.IoWert)
         Catch ex As ADwin.Driver.ADwinSystemException
@@ -82,7 +82,7 @@ Public Class Dio32
     Private Shadows Sub Schreiben(ByVal Offset As Integer, ByVal Bits As Long)
         Try
             ' Bits 0 to 31 as one Int32 word: channel 31 is the sign bit.
-            Modul.Adwin.Datas(Parameter.Data.ModData).SetAsInteger(Modul.Modulsteckplatz * 128 + Offset, 1, New Integer() {CInt((Bits Xor &H80000000L) - &H80000000L)})
+            Modul.Adwin.Datas(Parameter.Data.ModData).SetAsInteger(Modul.Modulsteckplatz * Parameter.DSL + Offset, 1, New Integer() {CInt((Bits Xor &H80000000L) - &H80000000L)})
         Catch ex As ADwin.Driver.ADwinSystemException
             Me.Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
         End Try

@@ -107,7 +107,7 @@ Public Class Thermo
 
                 ' Datas(5) holds 128 integers per slot, and offset 67 is the sample-rate code.
                 ' Example: slot 3 gives 3 * 128 + 67 = 451.
-                Dim Index As Integer = mySteckplatz * 128 + 67
+                Dim Index As Integer = mySteckplatz * Parameter.DSL + 67
 
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
             End If
@@ -131,7 +131,7 @@ Public Class Thermo
                 If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                     Dim Data As Integer() = {DirectCast(ComboBoxSensing.SelectedItem, WertUndBeschreibung).Wert}
 
-                    Dim Index As Integer = mySteckplatz * 128 + 34
+                    Dim Index As Integer = mySteckplatz * Parameter.DSL + 34
 
                     myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
                 End If
@@ -159,7 +159,7 @@ Public Class Thermo
                 ' channel mask instead.
                 Dim Data As Integer() = New Integer(myAnzahlKanaele - 1) {}
 
-                Dim Index As Integer = mySteckplatz * 128
+                Dim Index As Integer = mySteckplatz * Parameter.DSL
 
                 If myModulcode = 6656 Then
                     Data = New Integer(0) {}
@@ -194,7 +194,7 @@ Public Class Thermo
 
                 Dim Data As Integer() = {WertUndBeschreibung.Wert}
 
-                Dim Index As Integer = mySteckplatz * 128 + 66
+                Dim Index As Integer = mySteckplatz * Parameter.DSL + 66
 
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
 
@@ -465,7 +465,7 @@ Public Class Thermo
                 If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                     Dim Data As Integer() = {GetActiveChannelsPattern()}
 
-                    Dim Index As Integer = mySteckplatz * 128 + 33
+                    Dim Index As Integer = mySteckplatz * Parameter.DSL + 33
 
                     myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
                 End If

@@ -345,7 +345,7 @@ Partial Public Class Thermo2
                 ' Each device number owns a block of 128 entries in Datas(5). Offset 68 holds the
                 ' slot, 69 the channel and 66 the unit. Example: mySteckplatz 2 gives 2 * 128 + 68
                 ' = 324.
-                Dim ADdressAdwin As Integer = mySteckplatz * 128 + 68 'This is an Thermo_Init_2 adresse not an DDB_ADR
+                Dim ADdressAdwin As Integer = mySteckplatz * Parameter.DSL + 68 'This is an Thermo_Init_2 adresse not an DDB_ADR
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, Slot.Length, Slot)
             End If
         Catch ex As ADwinSystemException
@@ -370,7 +370,7 @@ Partial Public Class Thermo2
         Try
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 Dim Kanal() As Integer = {Convert.ToInt32(ComboBoxAinKanal.SelectedItem)}
-                Dim ADdressAdwin As Integer = mySteckplatz * 128 + 69 'This is an Thermo_Init_2 adresse not an DDB_ADR
+                Dim ADdressAdwin As Integer = mySteckplatz * Parameter.DSL + 69 'This is an Thermo_Init_2 adresse not an DDB_ADR
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, Kanal.Length, Kanal)
             End If
         Catch ex As ADwinSystemException
@@ -397,7 +397,7 @@ Partial Public Class Thermo2
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 Dim Einheit As DataEinheit = CType(ComboBoxEinheit.SelectedItem, DataEinheit)
                 Dim Kanal() As Integer = {Einheit.Wert}
-                Dim ADdressAdwin As Integer = mySteckplatz * 128 + 66 'This is an Thermo_Init_2 adresse not an DDB_ADR
+                Dim ADdressAdwin As Integer = mySteckplatz * Parameter.DSL + 66 'This is an Thermo_Init_2 adresse not an DDB_ADR
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, Kanal.Length, Kanal)
 
                 For I As Integer = 0 To myLinksArray.Count - 1
