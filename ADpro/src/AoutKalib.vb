@@ -117,21 +117,21 @@ Public Class AoutKalib
         Try
             ' The first element is the slot for module type 11 and the module address otherwise;
             ' the third element is 2 here and 4 in Undo.
-            Dim myPars() As Integer = {-1, myModultyp, 2, 0}
-            If myModultyp = 11 Then
+            Dim myPars() As Integer = {-1, myModultyp, PotiAufgabe.AllePotisLesen, 0}
+            If myModultyp = Modultypen.PRO2 Then
                 myPars(0) = mySteckplatz
             Else
                 myPars(0) = myModuladresse
             End If
 
-            myAdwin.Datas(8).SetAsInteger(myPars)
+            myAdwin.Datas(Data.PotiKonfig).SetAsInteger(myPars)
 
             ' Data 8 is written first, so the request started by setting Par 1 sees the new
             ' parameter block.
-            myAdwin.Pars(1).Value = 5 ' Initaufruf!
+            myAdwin.Pars(Par.Scan).Value = ScanState.Potis ' Initaufruf!
             ' Data 10 is read after a fixed 50 ms pause, not after any handshake from the device.
             System.Threading.Thread.Sleep(50)
-            myAdwin.Datas(10).GetAsInteger(1, 16, myPotisIst)
+            myAdwin.Datas(Data.PotiIst).GetAsInteger(1, 16, myPotisIst)
 
             Text = String.Format("{0} Calibration (Slot: {1}, Address: {2})", myModultext.Replace(vbLf, ""), mySteckplatz + 1, myModuladresse)
             Dim Ydeviation As Integer = 16
@@ -194,19 +194,19 @@ Public Class AoutKalib
             If Verbindungszustand = VerbindungsZustaende.OK Then
                 ' Undo letzter Calibration, Pars schreiben.
 
-                Dim myPars() As Integer = {-1, myModultyp, 4, 0}
-                If myModultyp = 11 Then
+                Dim myPars() As Integer = {-1, myModultyp, PotiAufgabe.AllePotisSchreiben, 0}
+                If myModultyp = Modultypen.PRO2 Then
                     myPars(0) = mySteckplatz
                 Else
                     myPars(0) = myModuladresse
                 End If
 
-                myAdwin.Datas(8).SetAsInteger(myPars)
+                myAdwin.Datas(Data.PotiKonfig).SetAsInteger(myPars)
                 ' myPotisIst is only filled in InitForm, so Undo restores the values read when the
                 ' dialog opened, not the state before the last change.
-                myAdwin.Datas(9).SetAsInteger(myPotisIst)
+                myAdwin.Datas(Data.PotiSoll).SetAsInteger(myPotisIst)
 
-                myAdwin.Pars(1).Value = 5 ' InitAufruf!
+                myAdwin.Pars(Par.Scan).Value = ScanState.Potis ' InitAufruf!
 
                 kanaele.TrimToSize()
 

@@ -96,21 +96,21 @@ Partial Public Class AoutKalibrierkanal
             If StrComp(myNum.Name, "Offset") = 0 Then Kanal += 1
             If Me.Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 'Kanal an ADwin setzen
-                Dim KanalArray() As Integer = {-1, myModultyp, 3, Kanal}
+                Dim KanalArray() As Integer = {-1, myModultyp, Parameter.PotiAufgabe.EinPotiSchreiben, Kanal}
                 ' Module type 11 is addressed by slot, all others by module address.
-                If myModultyp = 11 Then
+                If myModultyp = Parameter.Modultypen.PRO2 Then
                     KanalArray(0) = mySteckplatz
                 Else
                     KanalArray(0) = myModuladresse
                 End If
 
                 ' Keep this order: both data arrays are written before Par 1 is set to 5.
-                Me.myAdwin.Datas.Item(8).SetAsInteger(KanalArray)
+                Me.myAdwin.Datas.Item(Parameter.Data.PotiKonfig).SetAsInteger(KanalArray)
                 'Wert an ADwin setzen
                 Dim iArray() As Integer = {CInt(myNum.Value)}
-                Me.myAdwin.Datas.Item(9).SetAsInteger(iArray)
+                Me.myAdwin.Datas.Item(Parameter.Data.PotiSoll).SetAsInteger(iArray)
 
-                Me.myAdwin.Pars(1).Value = 5
+                Me.myAdwin.Pars(Parameter.Par.Scan).Value = Parameter.ScanState.Potis
                 Select Case myNum.Name
                     Case "Gain"
                         ' oldGain/oldOffset only follow values that were actually sent.

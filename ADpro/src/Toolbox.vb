@@ -8,9 +8,9 @@ Public Class Toolbox
 
         ' Ausschliessen von Adresskonflikten bei Pro2, wenn zwei gleiche Adressen auf gleicher VME-Karte vergeben werden
         For i = 0 To modulTypen.Length - 1
-            If modulTypen(i) = &HB Then
+            If modulTypen(i) = Parameter.Modultypen.PRO2 Then
                 For j = i + 1 To modulTypen.Length - 1
-                    If modulTypen(j) = &HB Then
+                    If modulTypen(j) = Parameter.Modultypen.PRO2 Then
                         If modulAdressen(i) = modulAdressen(j) Then Return True
                     End If
                 Next
