@@ -138,17 +138,17 @@ Public Class RSxxx
 
                 ' Nine values: index 0 is 1, index 1 is the module address (the slot for Pro2),
                 ' and index 8 is the module generation as an integer.
-                Dim Data() As Integer = {1, myModuladresse, 0, 0, 0, 0, 0, 0, CInt(myModulGeneration)}
+                Dim Data() As Integer = {Parameter.RSxxxKonfigAufgabe.Reset, myModuladresse, 0, 0, 0, 0, 0, 0, CInt(myModulGeneration)}
 
                 If myModulGeneration = Parameter.ModulGeneration.Pro2 Then
-                    Data(1) = mySteckplatz
+                    Data(Parameter.RSxxxKonfig.rsKonfigModuladresse) = mySteckplatz
                 End If
 
                 ' Par 2 is set to 0 before Data 12 is written and to 1 only afterwards, so it
                 ' reads 1 only once all nine values are in place. Keep this order.
-                Me.myAdwin.Pars(2).Value = 0
-                Me.myAdwin.Datas(12).SetAsInteger(Data)
-                Me.myAdwin.Pars(2).Value = 1
+                Me.myAdwin.Pars(Parameter.Par.RsState).Value = 0
+                Me.myAdwin.Datas(Parameter.Data.RsKonfig).SetAsInteger(Data)
+                Me.myAdwin.Pars(Parameter.Par.RsState).Value = Parameter.RSxxxState.rsStateInitStartStop
                 Return True
 
             End If

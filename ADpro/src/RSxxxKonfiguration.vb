@@ -304,13 +304,13 @@ Partial Public Class RSxxxKonfiguration
             If myVerbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 'Close interface
                 Dim Konfiguration(8) As Int32
-                Konfiguration(0) = 3
+                Konfiguration(0) = Parameter.RSxxxKonfigAufgabe.Stopp
                 SetKonfigArray(Konfiguration)
 
                 ' The configuration array is written before Par 2 is set to 1; keep that order so
                 ' the new array is already in place when the flag changes.
-                myAdwin.Datas(12).SetAsInteger(Konfiguration)
-                myAdwin.Pars(2).Value = 1
+                myAdwin.Datas(Parameter.Data.RsKonfig).SetAsInteger(Konfiguration)
+                myAdwin.Pars(Parameter.Par.RsState).Value = Parameter.RSxxxState.rsStateInitStartStop
 
                 GroupBoxInterface.Enabled = True
                 GroupBoxAsciiSending.Enabled = True
@@ -338,19 +338,19 @@ Partial Public Class RSxxxKonfiguration
         Try
             If myVerbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 Dim Konfiguration(8) As Int32
-                Konfiguration(0) = 2
+                Konfiguration(0) = Parameter.RSxxxKonfigAufgabe.InitStart
                 SetKonfigArray(Konfiguration)
 
-                myAdwin.Datas(12).SetAsInteger(Konfiguration)
-                myAdwin.Pars(2).Value = 1
+                myAdwin.Datas(Parameter.Data.RsKonfig).SetAsInteger(Konfiguration)
+                myAdwin.Pars(Parameter.Par.RsState).Value = Parameter.RSxxxState.rsStateInitStartStop
 
                 ' The remembered settings are taken only after both writes succeeded, so a failed
                 ' open leaves the previous settings for Activated to restore.
-                myTransferRate = Konfiguration(3)
-                myParity = Konfiguration(4)
-                myDataBits = Konfiguration(5)
-                myStopBits = Konfiguration(6)
-                myHandshake = Konfiguration(7)
+                myTransferRate = Konfiguration(Parameter.RSxxxKonfig.rsKonfigUebertragungsrate)
+                myParity = Konfiguration(Parameter.RSxxxKonfig.rsKonfigParitaet)
+                myDataBits = Konfiguration(Parameter.RSxxxKonfig.rsKonfigDatenbits)
+                myStopBits = Konfiguration(Parameter.RSxxxKonfig.rsKonfigStoppbits)
+                myHandshake = Konfiguration(Parameter.RSxxxKonfig.rsKonfigHandshake)
 
                 GroupBoxInterface.Enabled = False
                 GroupBoxAsciiSending.Enabled = False
@@ -420,18 +420,18 @@ Partial Public Class RSxxxKonfiguration
     ''' </summary>
     Private Sub SetKonfigArray(ByRef KonfigArray As Int32())
         Try
-            KonfigArray(1) = myModuladresse
+            KonfigArray(Parameter.RSxxxKonfig.rsKonfigModuladresse) = myModuladresse
             ' Pro2 modules are addressed by slot, Pro1 modules by module address.
             If myModulGeneration = Parameter.ModulGeneration.Pro2 Then
-                KonfigArray(1) = mySteckplatz
+                KonfigArray(Parameter.RSxxxKonfig.rsKonfigModuladresse) = mySteckplatz
             End If
-            KonfigArray(2) = myKanalnummer
-            KonfigArray(3) = CInt(ComboBoxTransferRate.SelectedValue)
-            KonfigArray(4) = CInt(ComboBoxParity.SelectedValue)
-            KonfigArray(5) = CInt(ComboBoxDataBits.SelectedValue)
-            KonfigArray(6) = CInt(ComboBoxStopBits.SelectedValue)
-            KonfigArray(7) = CInt(ComboBoxHandshake.SelectedValue)
-            KonfigArray(8) = CInt(myModulGeneration)
+            KonfigArray(Parameter.RSxxxKonfig.rsKonfigKanal) = myKanalnummer
+            KonfigArray(Parameter.RSxxxKonfig.rsKonfigUebertragungsrate) = CInt(ComboBoxTransferRate.SelectedValue)
+            KonfigArray(Parameter.RSxxxKonfig.rsKonfigParitaet) = CInt(ComboBoxParity.SelectedValue)
+            KonfigArray(Parameter.RSxxxKonfig.rsKonfigDatenbits) = CInt(ComboBoxDataBits.SelectedValue)
+            KonfigArray(Parameter.RSxxxKonfig.rsKonfigStoppbits) = CInt(ComboBoxStopBits.SelectedValue)
+            KonfigArray(Parameter.RSxxxKonfig.rsKonfigHandshake) = CInt(ComboBoxHandshake.SelectedValue)
+            KonfigArray(Parameter.RSxxxKonfig.rsKonfigModulgeneration) = CInt(myModulGeneration)
         Catch ex As Exception
             Throw ex
         End Try

@@ -126,7 +126,7 @@ Public Class SendReceive
                     If myVerbindungszustand = Parameter.VerbindungsZustaende.OK Then
                         ' Each channel has its own send FIFO, numbered from 13. Channel 1 uses
                         ' FIFO 13 and channel 3 uses FIFO 15.
-                        Dim Fifonumber As Integer = 13 + (myKanal - 1)
+                        Dim Fifonumber As Integer = Parameter.RSxxxIndexSendFifio + (myKanal - 1)
                         ' The whole message, including any CR and LF, must fit into the FIFO's
                         ' free space. If it does not, nothing is sent and no message is shown.
                         If myAdwin.Fifos(Fifonumber).Free >= AnzahlByte Then
@@ -204,7 +204,7 @@ Public Class SendReceive
         Try
             If myVerbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 'Empfangsfifo auslesen
-                Dim FifonummerAsByte As Short = Convert.ToInt16(17 + (myKanal - 1))
+                Dim FifonummerAsByte As Short = Convert.ToInt16(Parameter.RSxxxIndexReceiveFifio + (myKanal - 1))
                 ''Evtl. mehr als 2^16 Byte?
                 Dim Anzahl As Integer = myAdwin.Fifos(FifonummerAsByte).Count
                 If Anzahl > 0 Then
