@@ -107,7 +107,7 @@ Public Class Thermo
 
                 ' Datas(5) holds 128 integers per slot, and offset 67 is the sample-rate code.
                 ' Example: slot 3 gives 3 * 128 + 67 = 451.
-                Dim Index As Integer = mySteckplatz * Parameter.DSL + 67
+                Dim Index As Integer = mySteckplatz * Parameter.DSL + Parameter.Thermokarten.Abtastrate
 
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
             End If
@@ -131,7 +131,7 @@ Public Class Thermo
                 If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                     Dim Data As Integer() = {DirectCast(ComboBoxSensing.SelectedItem, WertUndBeschreibung).Wert}
 
-                    Dim Index As Integer = mySteckplatz * Parameter.DSL + 34
+                    Dim Index As Integer = mySteckplatz * Parameter.DSL + Parameter.Thermokarten.Messmethode
 
                     myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
                 End If
@@ -164,12 +164,12 @@ Public Class Thermo
                 If myModulcode = 6656 Then
                     Data = New Integer(0) {}
                     Data(0) = WertUndBeschreibung.Wert
-                    Index += 35
+                    Index += Parameter.Thermokarten.ThermofuehlerTypen
                 Else
                     For Counter As Integer = 0 To Data.Length - 1
                         Data(Counter) = WertUndBeschreibung.Wert
                     Next
-                    Index += 33
+                    Index += Parameter.Thermokarten.Thermoelementtypen
                 End If
 
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
@@ -194,7 +194,7 @@ Public Class Thermo
 
                 Dim Data As Integer() = {WertUndBeschreibung.Wert}
 
-                Dim Index As Integer = mySteckplatz * Parameter.DSL + 66
+                Dim Index As Integer = mySteckplatz * Parameter.DSL + Parameter.Thermokarten.Einheit
 
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
 
@@ -224,7 +224,7 @@ Public Class Thermo
                 ' index 33.
                 Dim Index As Integer = mySteckplatz * 16 + 1
 
-                Dim Data() As Single = myAdwin.Datas(11).GetAsSingle(Index, DimToIndex)
+                Dim Data() As Single = myAdwin.Datas(Parameter.Data.ThermoWerte).GetAsSingle(Index, DimToIndex)
 
                 For Counter As Integer = 0 To Data.Length - 1
                     ' myEnabled is filled only for module code 6656, so the module-code check must
@@ -393,9 +393,9 @@ Public Class Thermo
             ComboBoxSensing.Visible = True
             ComboBoxSensing.Items.Clear()
             ' The list shows 4-wire first, so index 0 sends 2.
-            ComboBoxSensing.Items.Add(New WertUndBeschreibung(2, "4-wire"))
-            ComboBoxSensing.Items.Add(New WertUndBeschreibung(1, "3-wire"))
-            ComboBoxSensing.Items.Add(New WertUndBeschreibung(0, "2-wire"))
+            ComboBoxSensing.Items.Add(New WertUndBeschreibung(Parameter.Messmethode.VierLeiter, "4-wire"))
+            ComboBoxSensing.Items.Add(New WertUndBeschreibung(Parameter.Messmethode.DreiLeiter, "3-wire"))
+            ComboBoxSensing.Items.Add(New WertUndBeschreibung(Parameter.Messmethode.ZweiLeiter, "2-wire"))
             ComboBoxSensing.SelectedIndex = 0
 
             ' Sends the mask of channels marked active. Module 6656 has no sample-rate write in
@@ -465,7 +465,7 @@ Public Class Thermo
                 If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                     Dim Data As Integer() = {GetActiveChannelsPattern()}
 
-                    Dim Index As Integer = mySteckplatz * Parameter.DSL + 33
+                    Dim Index As Integer = mySteckplatz * Parameter.DSL + Parameter.Thermokarten.EnabledPattern
 
                     myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Index, Data.Length, Data)
                 End If

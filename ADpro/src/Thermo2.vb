@@ -237,8 +237,8 @@ Partial Public Class Thermo2
             myKanaeleArray.Capacity = myKanaeleArray.Count
 
             myEinheiten.Clear()
-            myEinheiten.Add(New DataEinheit("°C", 1))
-            myEinheiten.Add(New DataEinheit("°F", 2))
+            myEinheiten.Add(New DataEinheit("°C", Parameter.ThermoelementEinheiten.GradCelsius))
+            myEinheiten.Add(New DataEinheit("°F", Parameter.ThermoelementEinheiten.GradFahrenheit))
             myEinheiten.Capacity = myEinheiten.Count
             ' Binding the data source and setting SelectedIndex raise SelectedIndexChanged. The
             ' unit is written only if the connection is already OK.
@@ -345,7 +345,7 @@ Partial Public Class Thermo2
                 ' Each device number owns a block of 128 entries in Datas(5). Offset 68 holds the
                 ' slot, 69 the channel and 66 the unit. Example: mySteckplatz 2 gives 2 * 128 + 68
                 ' = 324.
-                Dim ADdressAdwin As Integer = mySteckplatz * Parameter.DSL + 68 'This is an Thermo_Init_2 adresse not an DDB_ADR
+                Dim ADdressAdwin As Integer = mySteckplatz * Parameter.DSL + Parameter.Thermokarten.AinSlot 'This is an Thermo_Init_2 adresse not an DDB_ADR
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, Slot.Length, Slot)
             End If
         Catch ex As ADwinSystemException
@@ -370,7 +370,7 @@ Partial Public Class Thermo2
         Try
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 Dim Kanal() As Integer = {Convert.ToInt32(ComboBoxAinKanal.SelectedItem)}
-                Dim ADdressAdwin As Integer = mySteckplatz * Parameter.DSL + 69 'This is an Thermo_Init_2 adresse not an DDB_ADR
+                Dim ADdressAdwin As Integer = mySteckplatz * Parameter.DSL + Parameter.Thermokarten.AinKanal 'This is an Thermo_Init_2 adresse not an DDB_ADR
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, Kanal.Length, Kanal)
             End If
         Catch ex As ADwinSystemException
@@ -397,7 +397,7 @@ Partial Public Class Thermo2
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 Dim Einheit As DataEinheit = CType(ComboBoxEinheit.SelectedItem, DataEinheit)
                 Dim Kanal() As Integer = {Einheit.Wert}
-                Dim ADdressAdwin As Integer = mySteckplatz * Parameter.DSL + 66 'This is an Thermo_Init_2 adresse not an DDB_ADR
+                Dim ADdressAdwin As Integer = mySteckplatz * Parameter.DSL + Parameter.Thermokarten.Einheit 'This is an Thermo_Init_2 adresse not an DDB_ADR
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, Kanal.Length, Kanal)
 
                 For I As Integer = 0 To myLinksArray.Count - 1
@@ -439,7 +439,7 @@ Partial Public Class Thermo2
                 ' mySteckplatz 2 reads from 33 onward, myAnzahlKanaele values.
                 Dim Addresse As Integer = mySteckplatz * 16 + 1
                 Dim Werte() As Single
-                Werte = myAdwin.Datas(11).GetAsSingle(Addresse, myAnzahlKanaele)
+                Werte = myAdwin.Datas(Parameter.Data.ThermoWerte).GetAsSingle(Addresse, myAnzahlKanaele)
                 For I As Integer = 0 To Werte.Length - 1
                     myKanaeleArray(I).Wert = Werte(I)
                 Next
