@@ -63,7 +63,7 @@ Public Class AinKanal
                 ' Hardware address is slot * 128 + 32 + channel number. For example, slot 2,
                 ' channel 3 gives 291. Only the selected item's Wert is written there, not the
                 ' gain factor.
-                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger((mySlot * Parameter.DSL) + 32 + myKanalnummer, WertArray.Length, WertArray)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger((mySlot * Parameter.DSL) + Parameter.PgaGainOffset + myKanalnummer, WertArray.Length, WertArray)
                 showOutput()
             End If
         Catch ErrADwinSystem As ADwinSystemException
@@ -122,14 +122,14 @@ Public Class AinKanal
             ' For any other range number, myValue and the scale labels keep their previous
             ' contents.
             Select Case myInputRange
-                Case 1
+                Case Parameter.InOutputRange.Unipolar_10V
                     Faktor = 10.0 / myPgaGain
                     ' Unipolar range from 0 to +Faktor. For example, with 16 bits, gain 1 and
                     ' 32768 digits, the value is 10 * 32768 / 65536 = 5 V.
                     myValue = Faktor * (Digits / 2 ^ myAnzahlBits)
                     labOg.Text = String.Format("+{0:0.##}V", Faktor)   'Vergleich Plus schnell und einfach
                     labUg.Text = "0V"
-                Case 2
+                Case Parameter.InOutputRange.Bipolar_5V
                     Faktor = 5.0 / myPgaGain
                     ' Bipolar range: 0 digits gives -Faktor and full scale gives +Faktor. For
                     ' example, with range 4, gain 2 (Faktor 10 mA) and 49152 of 65536 digits, the
@@ -137,17 +137,17 @@ Public Class AinKanal
                     myValue = 2 * Faktor * (Digits / 2 ^ myAnzahlBits) - Faktor
                     labOg.Text = String.Format("+{0:0.##V}", Faktor)
                     labUg.Text = String.Format("-{0:0.##V}", Faktor)
-                Case 4
+                Case Parameter.InOutputRange.Bipolar_20mA
                     Faktor = 20.0 / myPgaGain
                     myValue = 2 * Faktor * (Digits / 2 ^ myAnzahlBits) - Faktor
                     labOg.Text = String.Format("+{0:0.##mA}", Faktor)   'Vergleich Plus schnell und einfach
                     labUg.Text = String.Format("-{0:0.##mA}", Faktor)
-                Case 0
+                Case Parameter.InOutputRange.Bipolar_10V
                     Faktor = 10.0 / myPgaGain
                     myValue = 2 * Faktor * (Digits / 2 ^ myAnzahlBits) - Faktor
                     labOg.Text = String.Format("+{0:0.##V}", Faktor)
                     labUg.Text = String.Format("-{0:0.##V}", Faktor)
-                Case 5
+                Case Parameter.InOutputRange.Bipolar_Custom
                     ' Uses the value from CustomValue. If it is 0, Faktor and the displayed value
                     ' are 0.
                     Faktor = myCustomValue / myPgaGain

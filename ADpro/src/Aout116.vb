@@ -204,11 +204,11 @@ Public Class Aout116
     Private Sub DigitalOutputs_WertHatSichGeaendert(ByVal sender As Object, ByVal Wert As Long) Handles DigitalOutputs.WertHatSichGeaendert
         ' The 16 output bits go into the upper half of the word at position 1; for example Wert 3
         ' is sent as &H30000.
-        SendDataToADwin(CType(Wert, Int32) << 16, 1)
+        SendDataToADwin(CType(Wert, Int32) << 16, Parameter.AOUT116.DigOut16)
     End Sub
 
     Private Sub AoutKanal1_DigitsChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AoutKanal1.DigitsChanged
-        SendDataToADwin(AoutKanal1.Digits, 2)
+        SendDataToADwin(AoutKanal1.Digits, Parameter.AOUT116.AoutKanal1)
     End Sub
 
 #End Region
@@ -243,7 +243,7 @@ Public Class Aout116
         ' Preset with the current inputs so a skipped or failed read leaves the display unchanged,
         ' because value is only assigned on success.
         val = Convert.ToInt32(DigitalInputs.Wert)
-        GetDataFromADwin(val, 81)
+        GetDataFromADwin(val, Parameter.AOUT116.DigIn16)
         DigitalInputs.Wert = val
     End Sub
 

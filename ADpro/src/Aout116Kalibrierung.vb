@@ -303,11 +303,11 @@ Public Class Aout116Kalibrierung
 
     Private Shared Function GetStateFromAdwin(ByVal modul As IBasismodulDaten, ByRef verbindungszustand As Parameter.VerbindungsZustaende) As Aout116CStep.States
         Dim index As Integer
-        Dim aryState() As Integer = {13}
+        Dim aryState() As Integer = {Aout116CStep.States.S13_U_Verbindungsfehler}
         With modul
             ' Each slot has a block of 128 entries in Datas(5), and the state sits at offset 66.
             ' For example, slot 2 reads index 322. Reads and writes use the same index.
-            index = .Modulsteckplatz * Parameter.DSL + 66
+            index = .Modulsteckplatz * Parameter.DSL + Parameter.AOUT116.Zustand
         End With
 
         GetDataFromADwin(index, aryState, modul.Adwin, verbindungszustand)
@@ -348,7 +348,7 @@ Public Class Aout116Kalibrierung
         Dim index As Integer
         Dim aryState(0) As Integer
         With modul
-            index = .Modulsteckplatz * Parameter.DSL + 66
+            index = .Modulsteckplatz * Parameter.DSL + Parameter.AOUT116.Zustand
         End With
         aryState(0) = state
         SendDataToADwin(index, aryState, modul.Adwin, verbindungszustand)
@@ -399,10 +399,10 @@ Public Class Aout116Kalibrierung
         ' These indices are the positions at which InitSteps adds the steps: 2 is the value
         ' entered at S2, 4 at S4, 6 at S6 and 8 at S8. Adding or reordering steps there shifts
         ' these reads.
-        Dim VPH As Double = CType(bs.List(2), Aout116CStep).Value
-        Dim VNH As Double = CType(bs.List(4), Aout116CStep).Value
-        Dim VPL As Double = CType(bs.List(6), Aout116CStep).Value
-        Dim VNL As Double = CType(bs.List(8), Aout116CStep).Value
+        Dim VPH As Double = CType(bs.List(Aout116CStep.States.S2_U_VPL_messen), Aout116CStep).Value
+        Dim VNH As Double = CType(bs.List(Aout116CStep.States.S4_U_VPH_messen), Aout116CStep).Value
+        Dim VPL As Double = CType(bs.List(Aout116CStep.States.S6_U_VNL_messen), Aout116CStep).Value
+        Dim VNL As Double = CType(bs.List(Aout116CStep.States.S8_U_VNH_messen_Gain_berechnen), Aout116CStep).Value
         Dim Gain_positiv As Integer
         Dim Gain_negativ As Integer
 
@@ -416,7 +416,7 @@ Public Class Aout116Kalibrierung
         gain(1) = Gain_negativ
         ' Both gains go out in one write: the positive gain at offset 71 and the negative gain at
         ' offset 72 of the slot's block.
-        Return SendDataToADwin(modul.Modulsteckplatz * Parameter.DSL + 71, gain, modul.Adwin, verbindungszustand)
+        Return SendDataToADwin(modul.Modulsteckplatz * Parameter.DSL + Parameter.AOUT116.SollGainPlus, gain, modul.Adwin, verbindungszustand)
     End Function
 
     Private Shared Function CalculateGain(ByVal delta As Double, ByRef gain As Integer) As Boolean
@@ -433,7 +433,7 @@ Public Class Aout116Kalibrierung
 
     Private Shared Function CalculateOffsetAndSendItToADwin(ByVal bs As System.Windows.Forms.BindingSource, _
             ByVal modul As IBasismodulDaten, ByRef verbindungszustand As Parameter.VerbindungsZustaende) As Boolean
-        Dim VoltageMeassured As Double = CType(bs.List(10), Aout116CStep).Value
+        Dim VoltageMeassured As Double = CType(bs.List(Aout116CStep.States.S10_U_Offset_messen_und_berechnen), Aout116CStep).Value
         'Vorzeichenwechsel, weil wir den ADwin auf Offset kalibrieren wollen. Wir kalibrieren also auf "0" hin.
         Dim offset(0) As Integer
         ' Example: a measured 0.002 V gives -31.2, which is rounded to -31. A measured -0.01 V
@@ -441,7 +441,7 @@ Public Class Aout116Kalibrierung
         offset(0) = Convert.ToInt32(-VoltageMeassured * 15.6 * 1000.0R)
         LimitInt32ToInt24(offset(0))
         ' This writes to offset 73 of the slot's block.
-        Return SendDataToADwin(modul.Modulsteckplatz * Parameter.DSL + 73, offset, modul.Adwin, verbindungszustand)
+        Return SendDataToADwin(modul.Modulsteckplatz * Parameter.DSL + Parameter.AOUT116.SollOffset, offset, modul.Adwin, verbindungszustand)
     End Function
 
     ''' <summary>

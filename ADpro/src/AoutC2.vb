@@ -299,7 +299,7 @@ Public Class AoutC2
     Private Function GetStateFromAdwin() As Integer
         ' The state word for this module sits at slot * 128 + 80; for example, slot 2 gives 2 *
         ' 128 + 80 = 336. The read and write use the same address.
-        Dim Adresse As Integer = modul.Modulsteckplatz * Parameter.DSL + 80
+        Dim Adresse As Integer = modul.Modulsteckplatz * Parameter.DSL + Parameter.AOUTC2.State
         ' The array is pre-filled with the disturbed-connection state, so if it comes back
         ' unchanged the GUI is pushed to that state rather than to a stale one.
         Dim state() As Integer = {guiVerbindungGestoertState}
@@ -310,7 +310,7 @@ Public Class AoutC2
 
     Private Sub SetStateOnAdwin(ByVal state As Integer)
         Dim data() As Integer = {state}
-        Dim Adresse As Integer = modul.Modulsteckplatz * Parameter.DSL + 80
+        Dim Adresse As Integer = modul.Modulsteckplatz * Parameter.DSL + Parameter.AOUTC2.State
         AoutC2Adwin.SendDataToADwin(Adresse, data, modul.Adwin, Verbindungszustand)
     End Sub
 #End Region

@@ -181,7 +181,7 @@ Friend NotInheritable Class AoutC2Modul116
         ' Each module slot owns a block of 128 Data_5 entries, and the gain block starts at offset
         ' 71. Example: slot 2 gives 2 * 128 + 71 = 327.
         Return AoutC2Adwin.SendDataToADwin(modul.Modulsteckplatz * _
-             Parameter.DSL + 71, tempValues, modul.Adwin, verbindungszustand)
+             Parameter.DSL + Parameter.AOUT116.SollGainPlus, tempValues, modul.Adwin, verbindungszustand)
     End Function
 
     ''' <summary>
@@ -224,7 +224,7 @@ Friend NotInheritable Class AoutC2Modul116
         AoutC2Modulbase.LimitInt32ToInt24(tempValues(0))
 
         Return AoutC2Adwin.SendDataToADwin(modul.Modulsteckplatz * _
-                Parameter.DSL + 73, tempValues, modul.Adwin, verbindungszustand)
+                Parameter.DSL + Parameter.AOUT116.SollOffset, tempValues, modul.Adwin, verbindungszustand)
     End Function
 
     ''' <summary>

@@ -160,7 +160,7 @@ Friend NotInheritable Class AoutC2Modul816
                                                AoutC2Step).Channel)}
 
         Return AoutC2Adwin.SendDataToADwin(modul.Modulsteckplatz * _
-            Parameter.DSL + 78, values, modul.Adwin, verbindungszustand)
+            Parameter.DSL + Parameter.AOUTC2.Channel, values, modul.Adwin, verbindungszustand)
     End Function
 
     ''' <summary>
@@ -188,7 +188,7 @@ Friend NotInheritable Class AoutC2Modul816
         End If
 
         Return AoutC2Adwin.SendDataToADwin(modul.Modulsteckplatz * _
-                   Parameter.DSL + 68, tempValues, modul.Adwin, verbindungszustand)
+                   Parameter.DSL + Parameter.AOUT816.C2SollGain, tempValues, modul.Adwin, verbindungszustand)
     End Function
 
     ''' <summary>
@@ -222,7 +222,7 @@ Friend NotInheritable Class AoutC2Modul816
         End If
 
         Return AoutC2Adwin.SendDataToADwin(modul.Modulsteckplatz * _
-                Parameter.DSL + 69, tempValues, modul.Adwin, verbindungszustand)
+                Parameter.DSL + Parameter.AOUT816.C2SollOffset, tempValues, modul.Adwin, verbindungszustand)
     End Function
 
     ''' <summary>

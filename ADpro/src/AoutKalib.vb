@@ -85,7 +85,7 @@ Public Class AoutKalib
                 If Verbindungszustand = VerbindungsZustaende.OK Then
                     ' Each slot owns a block of 128 entries in Data 5, starting at index 1 of that
                     ' block; slot 2 writes from index 257 onward.
-                    Dim myStartAdr As Integer = mySteckplatz * Parameter.DSL + 0 + 1
+                    Dim myStartAdr As Integer = mySteckplatz * Parameter.DSL + Parameter.DataOutOffset + 1
                     myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(myStartAdr, DigitsArray.Length, DigitsArray)
                 End If
 

@@ -94,7 +94,7 @@ Public Class AoutKanal
                 Dim myArray(0) As Integer
                 myArray(0) = myDigits
                 ' Each slot owns 128 entries, so slot 2, channel 3 gives index 259.
-                Dim Stelle As Integer = mySlot * Parameter.DSL + 0 + myKanalnummer
+                Dim Stelle As Integer = mySlot * Parameter.DSL + Parameter.DataOutOffset + myKanalnummer
 
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(Stelle, myArray.Length, myArray)
             End If

@@ -53,7 +53,7 @@ Public Class CNT
 
     Private Sub AdwinTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdwinTimer.Tick
         Try
-            Dim Werte() As Integer = Modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(Modul.Modulsteckplatz * Parameter.DSL + 81, Kanalanzahl * 4)
+            Dim Werte() As Integer = Modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(Modul.Modulsteckplatz * Parameter.DSL + Parameter.PRO2_CNT.ZaehlerWerte, Kanalanzahl * 4)
             For i As Integer = 0 To Kanalanzahl - 1
                 Dim Periode As Integer = Werte(4 * i + 1)
                 Kanaele(i).Counter = Werte(4 * i)

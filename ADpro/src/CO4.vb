@@ -138,7 +138,7 @@ Public Class CO4
                 '+80 = Position der ersten 2 counter (2*32 bit) im ADwin
                 Dim myStelleInteger As Integer
 
-                myStelleInteger = (mySteckplatz * Parameter.DSL) + 80 + 1
+                myStelleInteger = (mySteckplatz * Parameter.DSL) + Parameter.DataInOffset + 1
 
                 ' Lesen der Werte von der Adwin-Maschine
                 '   4 Int32 pro Kanal
@@ -204,17 +204,17 @@ Public Class CO4
                     '   Clear Latch on über Indexinput hinzufügen
                     mySumInteger = CInt(channels(CounterChn).myCO4counter.ComboBoxClrLatch.SelectedValue)
                     Select Case mySumInteger
-                        Case 0
+                        Case CO4counter.ClrLatchModes.None
                         ' ClrLatch 0 sets no bit. 1 sets the channel's bit in word 2, and 2 sets
                         ' it in word 3.
-                        Case 1
+                        Case CO4counter.ClrLatchModes.Clear
                             mySetValues(2) += Convert.ToInt32(2 ^ CounterChn)
-                        Case 2
+                        Case CO4counter.ClrLatchModes.Latch
                             mySetValues(3) += Convert.ToInt32(2 ^ CounterChn)
                     End Select
                 Next CounterChn
 
-                myStelleInteger = (mySteckplatz * Parameter.DSL) + 32 + 1
+                myStelleInteger = (mySteckplatz * Parameter.DSL) + Parameter.CO4.Counter1Konfiguration
 
                 ' Setzen der Daten
                 myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(myStelleInteger, mySetValues.Length, mySetValues)

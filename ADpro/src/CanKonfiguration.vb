@@ -87,10 +87,10 @@ Public Class CANKonfiguration
             Dim anzahl As Integer = 0
             _messageObjects = New List(Of CanConfigChannel)
             _messageObjects.Clear()
-            _messageObjects.Capacity = 15
+            _messageObjects.Capacity = CanConfigChannel.MessageObjectsPerChannel
             ' Object numbers 1 to 15 are split into pages of MessageObjectsProSeite. anzahl counts
             ' the position within the current page, from 1 up to that size.
-            For isx As Integer = 1 To 15
+            For isx As Integer = 1 To CanConfigChannel.MessageObjectsPerChannel
                 anzahl += 1
                 If anzahl = 1 Then
                     tabPage = New TabPage
@@ -116,7 +116,7 @@ Public Class CANKonfiguration
                 tableLayoutPanel.Controls.Add(ucm, 0, anzahl)
 
                 ' Checking isx = 15 also closes a last page that holds fewer than five objects.
-                If anzahl = MessageObjectsProSeite OrElse isx = 15 Then
+                If anzahl = MessageObjectsProSeite OrElse isx = CanConfigChannel.MessageObjectsPerChannel Then
                     ' TabCount is read before this page is added. For example, the second page
                     ' gets 1 * 5 + 1 = 6, giving the title "6..10".
                     tabPage.Text = String.Format("{0:D}..{1:D}", TabControlMessageObjects.TabCount * MessageObjectsProSeite + 1, isx)

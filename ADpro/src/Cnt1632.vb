@@ -167,7 +167,7 @@ Public Class Cnt1632
                 ' Errechnung der Position, wo die Ticks und Ticksproseconds sind
                 ' Dabei: *128 adressiert die Boards auf der gleichen Verbindung
                 '+80 = Position der ersten  2 Counter (2*32 bit) im ADwin
-                myStelleInteger = (mySteckplatz * Parameter.DSL) + 80 + 1
+                myStelleInteger = (mySteckplatz * Parameter.DSL) + Parameter.DataInOffset + 1
 
                 ' Lesen der Werte von der Adwin-Maschine
                 myTickValues = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(myStelleInteger, 2 * Me.myKanaele.Count)

@@ -67,7 +67,7 @@ Public Class CntChannel
 	End Sub
 
 	Private Sub ButtonClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClear.Click
-		Dim progpartnum As Integer = 38
+		Dim progpartnum As Integer = Parameter.PRO2_CNT.ZaehlerClear
 		' The mask has one bit per channel: channel 1 gives 1, channel 4 gives 8. Kanalnummer is
 		' always 1 to 4 here.
 		Dim kanalmatrix As Integer = Convert.ToInt32(2 ^ (Kanalnummer - 1))

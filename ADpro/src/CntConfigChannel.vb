@@ -145,7 +145,7 @@ Public Class CntConfigChannel
 
     Private Sub SetConfiguration(ByVal Sender As Object, ByVal e As EventArgs)
         ' Register index per channel: channel 1 gives &H21, channel 4 gives &H24.
-        Dim Index As Integer = &H21 + (Me.Kanalnummer - 1)
+        Dim Index As Integer = Parameter.PRO2_CNT.ZaehlerKonfiguration + (Me.Kanalnummer - 1)
         Dim Kanalkonfiguration As Integer
 
         ' Each field uses its own bits, so adding equals OR: mode bit 0, clear mode bit 1,

@@ -102,7 +102,7 @@ Public Class DIO8_D12
                 Dim pos As Integer = modul.Modulsteckplatz * Parameter.DSL + position
                 ' Each module slot owns a block of 128 entries in Data array 5, so slot 2 with
                 ' position 81 reads entry 2 * 128 + 81 = 337. Only one element is read.
-                Dim i() As Integer = modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(pos, 1, CType(0, ADwin.Driver.FirstArrayIndex))
+                Dim i() As Integer = modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(pos, 1, ADwin.Driver.FirstArrayIndex.Zero)
                 value = i(0)
 
                 AdwinTimer.Enabled = True
@@ -137,7 +137,7 @@ Public Class DIO8_D12
 #Region "Daten aktualisieren"
     Private Sub AdwinTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AdwinTimer.Tick
         Dim werte As Integer
-        GetDataFromADwin(werte, 81)
+        GetDataFromADwin(werte, Parameter.DIO8D12.Input)
 
         ' The one read word is split up: bits 16-19 go to Ttl16Dil, bits 24-27 to Ttl24Dil and
         ' bits 0-11 to DiffDil. For example, &H0A030FFF gives Ttl24 = &HA, Ttl16 = 3 and Diff =
@@ -155,14 +155,14 @@ Public Class DIO8_D12
         zusammengesetzterWert = zusammengesetzterWert Or ((Ttl16Dil.Wert And &HFL) << 16) ' bit 16-19
         zusammengesetzterWert = zusammengesetzterWert Or ((Ttl24Dil.Wert And &HFL) << 24) ' bit 24-27
 
-        SendDataToADwin(Convert.ToInt32(zusammengesetzterWert), 1)
+        SendDataToADwin(Convert.ToInt32(zusammengesetzterWert), Parameter.DIO8D12.Output)
     End Sub
 
 #End Region
 
 #Region "Konfiguration ändern"
     Private Sub DiffDil_IoHatSichGeaendert(ByVal sender As Object, ByVal io As Long) Handles DiffDil.IoHatSichGeaendert
-        SendDataToADwin(Convert.ToInt32(io), 34)
+        SendDataToADwin(Convert.ToInt32(io), Parameter.DIO8D12.IoSetUpDiff)
     End Sub
 
     Private Sub Ttl1624Dil_IoHatSichGeaendert(ByVal sender As Object, ByVal io As Long) Handles Ttl24Dil.IoHatSichGeaendert, Ttl16Dil.IoHatSichGeaendert
@@ -170,7 +170,7 @@ Public Class DIO8_D12
         ' both set gives 12.
         Dim zusammengesetzterWert As Long = (Ttl16Dil.IoWert And &H1L) << 2
         zusammengesetzterWert = zusammengesetzterWert Or ((Ttl24Dil.IoWert And &H1L) << 3)
-        SendDataToADwin(Convert.ToInt32(zusammengesetzterWert), 33)
+        SendDataToADwin(Convert.ToInt32(zusammengesetzterWert), Parameter.DIO8D12.IoSetUpTtl)
     End Sub
 
 #End Region

@@ -137,7 +137,7 @@ Public Class SSI
             If Verbindungszustand = ADpro.Parameter.VerbindungsZustaende.OK Then
                 ' The address depends on the slot: slot 1 gives 165. The write is skipped unless
                 ' the connection is OK, and the setter repeats it when the state returns to OK.
-                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(mySteckplatz * Parameter.DSL + 37, SsiConfig.Length, SsiConfig)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(mySteckplatz * Parameter.DSL + Parameter.CO4.SsiKonfiguration, SsiConfig.Length, SsiConfig)
             End If
 
             ' The base clock is 10000 kHz, so divider 200 shows 50 kHz and divider 255 shows 39
@@ -228,7 +228,7 @@ Public Class SSI
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 Dim SSIPosition(1) As Integer
                 ' Two consecutive values are read, one per channel. Slot 1 reads from 241.
-                SSIPosition = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(mySteckplatz * Parameter.DSL + 113, SSIPosition.Length)
+                SSIPosition = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(mySteckplatz * Parameter.DSL + Parameter.CO4.SsiWertKanal1und2, SSIPosition.Length)
 
                 LabelSsiValue1.Tag = SSIPosition(0)
                 LabelSsiValue1.Text = String.Format("{0}", LabelSsiValue1.Tag)

@@ -117,7 +117,7 @@ Public Class ScanForm
         Me.Enabled = False
         Try
             scanner.Scan(DeviceNoBox1.DeviceNo, _
-                CType(cbxProzessor.SelectedItem, ProcessorFiles), tbxBtlFilePath.Text, 5000L)
+                CType(cbxProzessor.SelectedItem, ProcessorFiles), tbxBtlFilePath.Text, Parameter.ScanTimeoutInMs)
             Select Case scanner.ScanErgebnis
                 Case Parameter.ScanErgebnis.Success
                 Case Parameter.ScanErgebnis.Timeout
