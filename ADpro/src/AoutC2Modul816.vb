@@ -156,8 +156,8 @@ Friend NotInheritable Class AoutC2Modul816
                                      ByVal modul As IBasismodulDaten, _
                                      ByRef verbindungszustand As Parameter.VerbindungsZustaende) As Boolean
 
-        Dim values() As Integer = New Integer() {Convert.ToInt32(CType(bs.List(State.S1_U_Select_Channel), _
-                                               AoutC2Step).Channel)}
+        Dim values() As Integer = New Integer() {CType(bs.List(State.S1_U_Select_Channel), _
+                                               AoutC2Step).Channel}
 
         Return AoutC2Adwin.SendDataToADwin(modul.Modulsteckplatz * _
             Parameter.DSL + Parameter.AOUTC2.Channel, values, modul.Adwin, verbindungszustand)

@@ -76,7 +76,7 @@ Public Class AoutKanal
                 End If
                 ' A range change keeps the raw value and reads it in the new range: 32768 is 0 V
                 ' at ±10 V but 5 V at +10 V.
-                SliderValue = Convert.ToInt32(myDigits)
+                SliderValue = myDigits
             End If
             ' Kept so that a failed parse or write can fall back to the last value.
             myOldDigits = myDigits

@@ -45,14 +45,14 @@ Public Class IOLevelModel
         ' level 132 gives (3 << 8) Or 132 = 900.
         Dim signal = New Integer() {((blockNr + 1) << 8) Or levelDigits}
         ' Each slot owns 128 addresses; e.g. slot 2 writes to address 291.
-        Dim address = CInt(_modul.Modulsteckplatz * Parameter.DSL + Parameter.DIO32V2.IOLevelWrite) ' TRIGGER_ANALOG_OUT_MUL
+        Dim address = _modul.Modulsteckplatz * Parameter.DSL + Parameter.DIO32V2.IOLevelWrite ' TRIGGER_ANALOG_OUT_MUL
         ' Adwin datas of the module
         Dim data = _modul.Adwin.Datas(Parameter.Data.ModData)
         data.SetAsInteger(address, signal.Length, signal)
     End Sub
 
     Friend Function GetIOLevels() As Integer()
-        Dim address = CInt(_modul.Modulsteckplatz * Parameter.DSL + Parameter.DIO32V2.IOLevelRead) ' TRIGGER_READ_LEVELS
+        Dim address = _modul.Modulsteckplatz * Parameter.DSL + Parameter.DIO32V2.IOLevelRead ' TRIGGER_READ_LEVELS
         ' Adwin datas of the module
         Dim data = _modul.Adwin.Datas(Parameter.Data.ModData)
         Dim buffer = data.GetAsInteger(address, 1, ADwin.Driver.FirstArrayIndex.Zero)

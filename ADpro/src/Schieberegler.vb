@@ -280,7 +280,7 @@ Imports System.Drawing
             Else
                 unterteilungswert = ((pMax - pMin) / (Linien.Hauptlinien.Schritte) * anz) + pMin
             End If
-            Unterteilungen(wert_pos) = New cUnterteilung(CInt(platz_pos), unterteilungswert, True)
+            Unterteilungen(wert_pos) = New cUnterteilung(platz_pos, unterteilungswert, True)
             wert_pos += 1
             anz += 1
             If i < Linien.Hauptlinien.Schritte Then

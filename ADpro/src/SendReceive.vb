@@ -140,13 +140,13 @@ Public Class SendReceive
                             Next
 
                             If mySendLineFeeds Then
-                                Send(Send.Length - 1) = Convert.ToInt32(10)
+                                Send(Send.Length - 1) = 10
                                 If mySendCarriageReturn Then
-                                    Send(Send.Length - 2) = Convert.ToInt32(13)
+                                    Send(Send.Length - 2) = 13
                                 End If
                             Else
                                 If mySendCarriageReturn Then
-                                    Send(Send.Length - 1) = Convert.ToInt32(13)
+                                    Send(Send.Length - 1) = 13
                                 End If
                             End If
                             myAdwin.Fifos(Fifonumber).SetAsInteger(Send)

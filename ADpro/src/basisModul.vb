@@ -193,16 +193,16 @@ Partial Public Class basisModul
         Me.Size = myBaseSize
         'Labels
         With labBezeichner
-            .Location = New Point(System.Convert.ToInt32(1), System.Convert.ToInt32(1))
-            .Width = Me.Width - System.Convert.ToInt32(2)
+            .Location = New Point(1, 1)
+            .Width = Me.Width - 2
             .Text = myModulBezeichner
         End With
         With labRevision
             .Visible = Not (myModultyp = Parameter.Modultypen.CPU)
             ' Puts the revision label's bottom edge one pixel above y = 160, where OnPaint starts
             ' the address band. With the designer height of 15, the top is 160 - 15 - 1 = 144.
-            .Location = New Point(System.Convert.ToInt32(1), System.Convert.ToInt32(160 - .Height - 1))
-            .Width = Me.Width - System.Convert.ToInt32(2)
+            .Location = New Point(1, 160 - .Height - 1)
+            .Width = Me.Width - 2
             .Text = "REV." & myModulRevision
         End With
         'LEDs

@@ -27,7 +27,7 @@ Public Class cSchiebereglerEinstellungen
         Edit_Schieberegler = S
         ' Indexes 0 to 2 rely on the three panels that the designer adds to SB1.
         SB1.Panels(0).Text = "Schieberegler"
-        SB1.Panels(1).Text = "Version : " & Edit_Schieberegler.VersionsInfo.ToString
+        SB1.Panels(1).Text = "Version : " & Edit_Schieberegler.VersionsInfo
         SB1.Panels(2).Text = ""
         ' Setting the controls below raises their change handlers, which write the same values
         ' back into Edit_Schieberegler. Geaendert is therefore reset only after all controls are
