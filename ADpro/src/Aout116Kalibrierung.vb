@@ -296,9 +296,7 @@ Public Class Aout116Kalibrierung
 
     Private Shared Function GetState(ByVal bs As System.Windows.Forms.BindingSource) As Aout116CStep.States
         'Wenn im Datenbingingsource Aout116CStep-Datensätze abgelegt sind, dann
-        Dim currentWizardStep As Aout116CStep
-        currentWizardStep = CType(bs.Current, Aout116CStep)
-        Return currentWizardStep.Aout116CStateMe
+        Return CType(bs.Current, Aout116CStep).Aout116CStateMe
     End Function
 
     Private Shared Function GetStateFromAdwin(ByVal modul As IBasismodulDaten, ByRef verbindungszustand As Parameter.VerbindungsZustaende) As Aout116CStep.States

@@ -202,9 +202,7 @@ Friend NotInheritable Class AoutC2Modul816
             Return 0
         End If
 
-        Dim gain = CDbl(referenceVoltage / measuredVoltage * 32768)
-
-        Return gain
+        Return referenceVoltage / measuredVoltage * 32768
     End Function
 
     Private Shared Function CalculateOffsetAndSendItToADwin(ByVal bs As System.Windows.Forms.BindingSource, _

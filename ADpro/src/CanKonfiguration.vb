@@ -54,8 +54,7 @@ Public Class CANKonfiguration
             ' Owner must be set before the form is shown, or this line throws.
             Me.TopMost = Owner.TopMost
 
-            Dim titleStr As String = String.Format("CAN Configuration - Channel {0:D}", Me.Kanalnummer)
-            Me.Text = titleStr
+            Me.Text = String.Format("CAN Configuration - Channel {0:D}", Me.Kanalnummer)
 
             Dim lst As New List(Of BeschreibungWert)
             lst.Clear()

@@ -47,21 +47,18 @@ Public Class IOLevelModel
         ' Each slot owns 128 addresses; e.g. slot 2 writes to address 291.
         Dim address = _modul.Modulsteckplatz * Parameter.DSL + Parameter.DIO32V2.IOLevelWrite ' TRIGGER_ANALOG_OUT_MUL
         ' Adwin datas of the module
-        Dim data = _modul.Adwin.Datas(Parameter.Data.ModData)
-        data.SetAsInteger(address, signal.Length, signal)
+        _modul.Adwin.Datas(Parameter.Data.ModData).SetAsInteger(address, signal.Length, signal)
     End Sub
 
     Friend Function GetIOLevels() As Integer()
         Dim address = _modul.Modulsteckplatz * Parameter.DSL + Parameter.DIO32V2.IOLevelRead ' TRIGGER_READ_LEVELS
         ' Adwin datas of the module
-        Dim data = _modul.Adwin.Datas(Parameter.Data.ModData)
-        Dim buffer = data.GetAsInteger(address, 1, ADwin.Driver.FirstArrayIndex.Zero)
+        Dim buffer = _modul.Adwin.Datas(Parameter.Data.ModData).GetAsInteger(address, 1, ADwin.Driver.FirstArrayIndex.Zero)
         ' Callers receive Nothing when the driver returns no buffer.
         If IsNothing(buffer) Then Return Nothing
         ' The single 32-bit word is split into four bytes, one level per block, in the machine's
         ' byte order; on little-endian systems index 0 is the lowest byte.
-        Dim result = Array.ConvertAll(BitConverter.GetBytes(buffer(0)), Function(value As Byte) Convert.ToInt32(value))
-        Return result
+        Return Array.ConvertAll(BitConverter.GetBytes(buffer(0)), Function(value As Byte) Convert.ToInt32(value))
     End Function
 
     Friend Function GetIOLevelsAsString() As String()

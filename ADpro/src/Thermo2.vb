@@ -555,7 +555,6 @@ Partial Public Class Thermo2
         Dim Abstand As Integer = 10
 
 
-        Dim Width As Integer
         Dim myKanal As ThermoKanal
         ' The width ends at the last channel of the first row: index 3 for 4 channels, index 7
         ' otherwise, because 16 channels wrap after 8. Abstand adds a 10-pixel right margin.
@@ -565,8 +564,7 @@ Partial Public Class Thermo2
             myKanal = myKanaeleArray(7)
         End If
 
-        Width = myKanal.Location.X + myKanal.Width + Abstand
-        Return Width
+        Return myKanal.Location.X + myKanal.Width + Abstand
 
     End Function
 

@@ -1824,8 +1824,7 @@ ByVal e As EventArgs)
     End Sub
 
     Private Sub ShowSSI(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim Ergebnis As DialogResult = Windows.Forms.DialogResult.Yes
-        If AskForMelvaDexStop() = True AndAlso Ergebnis = Windows.Forms.DialogResult.Yes Then
+        If AskForMelvaDexStop() = True Then
 
             If IsNothing(mySSI3) OrElse mySSI3.IsDisposed Then
                 ' Same rule as the counter window: a channel count of 0 opens nothing.

@@ -110,9 +110,7 @@ Public Class RichTextBoxAscii
     Private Function ByteToHexString(ByVal Value As Byte, ByVal Digits As Integer) As String
         ' The width is at least 2, so Hex(10) = "A" becomes "0A".
         If (Digits < 2) Then Digits = 2
-        Dim tmpString As String = Hex(Value)
-        tmpString = tmpString.PadLeft(Digits, "0"c)
-        Return tmpString
+        Return Hex(Value).PadLeft(Digits, "0"c)
     End Function
 
     Private Function EscapeRtf(ByVal Value As String) As String
@@ -498,8 +496,7 @@ Public Class RichTextBoxAscii
             ' Each Add copies the whole array to grow it by one element.
             ReDim Preserve Me.myData(size)
             Me.myData(size) = Value
-            Dim tmp As Byte() = New Byte() {Value}
-            RaiseEvent NewDataAdded(Me, New NewDataAddedEventArgs(tmp))
+            RaiseEvent NewDataAdded(Me, New NewDataAddedEventArgs(New Byte() {Value}))
         End Sub
 
         '***********************************************************************
