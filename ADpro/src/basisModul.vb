@@ -240,7 +240,7 @@ ByVal e As EventArgs)
         myModulkanalanzahl = e.Kanalanzahl
         RaiseEvent KanalanzahlGeaendert(sender, e)
     End Sub
-#Region "Aktualisierungsapietats messen"
+#Region "AIN-Module an Thermo2 weitergeben"
     ''' <summary>
     ''' Only EXT codes 101 to 108 use the AIN list. It is passed on only when a Thermo2 window has
     ''' already been created.
@@ -253,7 +253,7 @@ ByVal e As EventArgs)
             End Select
         End If
     End Sub
-#End Region ' Aktualisierungsapietats messen
+#End Region ' AIN-Module an Thermo2 weitergeben
 #Region "Double Click Einrichten"
     ''' <summary>
     ''' Lets other code trigger the tile's double-click action, with this tile as the sender.
@@ -1436,7 +1436,7 @@ ByVal e As EventArgs)
                     Case 4096 To 4105
                         AddMenuItem(myMenu, "S&how Inputs...", Parameter.Modultypen.DIO, 0, AddressOf ShowAnalogInputs)
                         AddHandler DoubleClick, AddressOf ShowAnalogInputs
-                        AddMenuItem(myMenu, "&Calibration...", Parameter.Modultypen.DIO, 0, AddressOf AinCalibration2a)
+                        AddMenuItem(myMenu, "&Calibration...", Parameter.Modultypen.DIO, 0, AddressOf AinCalibration2)
                         myMenu.MenuItems.Add("-")
 
                         'Thermometer
@@ -1700,17 +1700,17 @@ ByVal e As EventArgs)
     Private Sub ShowThermo(ByVal sender As Object, ByVal e As System.EventArgs)
         If IsNothing(myThermo) OrElse myThermo.IsDisposed Then
 
-            Dim Verstaerkung As Int32 = 0
+            Dim Kanalanzahl As Int32 = 0
             Select Case myModulcode
                 Case 22, 6656, 6660
-                    Verstaerkung = 8
+                    Kanalanzahl = 8
                 Case Else
-                    Verstaerkung = 0
+                    Kanalanzahl = 0
             End Select
             ' Only codes 22, 6656 and 6660 create this window, which are the codes InitContexMenu
             ' routes here. For any other code nothing is created, and the show step below is
             ' skipped.
-            If Not Verstaerkung = 0 Then
+            If Not Kanalanzahl = 0 Then
                 myThermo = New Thermo(myModuladresse, Slot, myModulBezeichner, myModulcode, myModultyp, myAdwinSystem, myVerbindungszustand)
                 myThermo.Owner = Me.ParentForm
                 myFormList.Add(myThermo)
@@ -2073,7 +2073,7 @@ ByVal e As EventArgs)
 
         End If
     End Sub
-    Private Sub test(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RemoveFromFormList(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim Index As Int32 = myFormList.IndexOf(sender)
             If Index >= 0 Then
@@ -2257,7 +2257,7 @@ ByVal e As EventArgs)
         End If
     End Sub
 
-    Private Sub AinCalibration2a(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AinCalibration2(ByVal sender As Object, ByVal e As System.EventArgs)
         If IsNothing(myAinCalibration2) OrElse myAinCalibration2.IsDisposed Then
             If MessageBox.Show("The ADwin-Pro modules are accurately calibrated by the manufacturer." + vbLf + _
             "Improper calibration will cause incorrect input values." + vbLf + _
@@ -2697,17 +2697,17 @@ ByVal e As EventArgs)
             End If
 
             If Ergebnis Then
-                Dim StoppMelvaDex As New System.Diagnostics.Stopwatch
+                Dim StoppMelvaDexWatch As New System.Diagnostics.Stopwatch
                 RaiseEvent StoppMelvaDexEvent(Me, New System.EventArgs)
-                StoppMelvaDex.Start()
+                StoppMelvaDexWatch.Start()
                 ' StoppMelvaDexEvent only sends the request; this loop waits until a handler clears
                 ' MelvaDexStarted. DoEvents keeps messages flowing so that can happen, but it also
                 ' processes user input. Clicks on this or other tiles can therefore run inside
                 ' this wait, and code reached from here must tolerate being re-entered.
                 Do
                     System.Windows.Forms.Application.DoEvents()
-                Loop Until StoppMelvaDex.ElapsedMilliseconds >= MelvaDexTimeoutMs OrElse Not MelvaDexStarted
-                StoppMelvaDex.Stop()
+                Loop Until StoppMelvaDexWatch.ElapsedMilliseconds >= MelvaDexTimeoutMs OrElse Not MelvaDexStarted
+                StoppMelvaDexWatch.Stop()
                 ' Re-reads the flag after the loop instead of trusting the prompt answer. A
                 ' timeout after 2000 ms leaves MelvaDexStarted True, so the caller gets False.
                 Ergebnis = Not MelvaDexStarted
