@@ -367,7 +367,7 @@ Public Class Aout116Kalibrierung
 
     Private Shared Function ValueValid(ByVal tb As TextBox, ByVal ep As ErrorProvider, ByVal bs As BindingSource) As Boolean
         Dim i As Double
-        Dim Step06 As Aout116CStep = CType(bs.Current, Aout116CStep)
+        Dim Schritt As Aout116CStep = CType(bs.Current, Aout116CStep)
 
         ' Parsing uses the current culture, so the decimal separator follows the Windows settings.
         If Not Double.TryParse(tb.Text, i) Then
@@ -375,14 +375,14 @@ Public Class Aout116Kalibrierung
             Return False
         End If
 
-        If i < (Step06.ValueMin) OrElse i > (Step06.ValueMax) Then
-            ep.SetError(tb, String.Format("Value is out of bounds. Must be beetween {0} and {1}.", Step06.ValueMin, Step06.ValueMax))
+        If i < (Schritt.ValueMin) OrElse i > (Schritt.ValueMax) Then
+            ep.SetError(tb, String.Format("Value is out of bounds. Must be beetween {0} and {1}.", Schritt.ValueMin, Schritt.ValueMax))
             Return False
         End If
 
         ' The Value binding never writes back, so this is the only place where the entered number
         ' reaches the step.
-        Step06.Value = i
+        Schritt.Value = i
         ep.SetError(tb, "")
         Return True
     End Function
@@ -397,18 +397,18 @@ Public Class Aout116Kalibrierung
         ' These indices are the positions at which InitSteps adds the steps: 2 is the value
         ' entered at S2, 4 at S4, 6 at S6 and 8 at S8. Adding or reordering steps there shifts
         ' these reads.
-        Dim VPH As Double = CType(bs.List(Aout116CStep.States.S2_U_VPL_messen), Aout116CStep).Value
-        Dim VNH As Double = CType(bs.List(Aout116CStep.States.S4_U_VPH_messen), Aout116CStep).Value
-        Dim VPL As Double = CType(bs.List(Aout116CStep.States.S6_U_VNL_messen), Aout116CStep).Value
-        Dim VNL As Double = CType(bs.List(Aout116CStep.States.S8_U_VNH_messen_Gain_berechnen), Aout116CStep).Value
+        Dim VPL As Double = CType(bs.List(Aout116CStep.States.S2_U_VPL_messen), Aout116CStep).Value
+        Dim VPH As Double = CType(bs.List(Aout116CStep.States.S4_U_VPH_messen), Aout116CStep).Value
+        Dim VNL As Double = CType(bs.List(Aout116CStep.States.S6_U_VNL_messen), Aout116CStep).Value
+        Dim VNH As Double = CType(bs.List(Aout116CStep.States.S8_U_VNH_messen_Gain_berechnen), Aout116CStep).Value
         Dim Gain_positiv As Integer
         Dim Gain_negativ As Integer
 
         ' Example: entries of 0.5 at S2 and 1.5 at S4 give a delta of 1.0 and a gain of 61440. A
         ' delta of 0.98 gives 62693.88, which is rounded to 62694. Returning False keeps the
         ' wizard on the current step.
-        If Not CalculateGain(VNH - VPH, Gain_positiv) Then Return False
-        If Not CalculateGain(VPL - VNL, Gain_negativ) Then Return False
+        If Not CalculateGain(VPH - VPL, Gain_positiv) Then Return False
+        If Not CalculateGain(VNL - VNH, Gain_negativ) Then Return False
         Dim gain(1) As Integer
         gain(0) = Gain_positiv
         gain(1) = Gain_negativ

@@ -153,24 +153,24 @@ Friend NotInheritable Class AoutC2Modul116
     Private Shared Function CalculateGainAndSendItToADwin(ByVal bs As System.Windows.Forms.BindingSource, _
                                     ByVal modul As IBasismodulDaten, _
                                      ByRef verbindungszustand As Parameter.VerbindungsZustaende) As Boolean
-        Dim voltagePos As Double = CType(bs.List(State.S2_U_VPL_messen), AoutC2Step).Value
-        Dim voltageNeg As Double = CType(bs.List(State.S4_U_VPH_messen), AoutC2Step).Value
+        Dim voltageVPL As Double = CType(bs.List(State.S2_U_VPL_messen), AoutC2Step).Value
+        Dim voltageVPH As Double = CType(bs.List(State.S4_U_VPH_messen), AoutC2Step).Value
 
-        Dim voltagevpl As Double = CType(bs.List(State.S6_U_VNL_messen), AoutC2Step).Value
-        Dim voltagevnl As Double = CType(bs.List(State.S8_U_VNH_messen_Gain_berechnen), AoutC2Step).Value
+        Dim voltageVNL As Double = CType(bs.List(State.S6_U_VNL_messen), AoutC2Step).Value
+        Dim voltageVNH As Double = CType(bs.List(State.S8_U_VNH_messen_Gain_berechnen), AoutC2Step).Value
 
 
         Dim gainp As Integer, gainn As Integer
 
         ' This span is the S4 value minus the S2 value, the high point minus the low point.
         ' Example: 1.5 V - 0.5 V = 1.0 gives a gain of 61440.
-        If CalculateGain(voltageNeg - voltagePos, gainp) = False Then
+        If CalculateGain(voltageVPH - voltageVPL, gainp) = False Then
             Return False
         End If
 
         ' This span is the S6 value minus the S8 value, for example -0.5 - (-1.5) = 1.0. For a
         ' correctly wired output both spans are positive, so both gains have the same sign.
-        If CalculateGain(voltagevpl - voltagevnl, gainn) = False Then
+        If CalculateGain(voltageVNL - voltageVNH, gainn) = False Then
             Return False
         End If
 
@@ -215,11 +215,11 @@ Friend NotInheritable Class AoutC2Modul116
     Private Shared Function CalculateOffsetAndSendItToADwin(ByVal bs As System.Windows.Forms.BindingSource, _
                                 ByVal modul As IBasismodulDaten, _
                                 ByRef verbindungszustand As Parameter.VerbindungsZustaende) As Boolean
-        Dim voltagePos As Double = CType(bs.List(State.S10_U_Offset_messen_und_berechnen), AoutC2Step).Value
+        Dim measuredOffset As Double = CType(bs.List(State.S10_U_Offset_messen_und_berechnen), AoutC2Step).Value
 
         ' The sign is inverted to cancel the measured error, at 15.6 digits per mV. Example:
         ' +0.010 V gives -156. The input bounds of ±1 V limit the result to ±15600.
-        Dim tempValues() As Integer = New Integer() {Convert.ToInt32(-voltagePos * 15.6 * 1000)}
+        Dim tempValues() As Integer = New Integer() {Convert.ToInt32(-measuredOffset * 15.6 * 1000)}
 
         AoutC2Modulbase.LimitInt32ToInt24(tempValues(0))
 

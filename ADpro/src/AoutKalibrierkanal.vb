@@ -91,24 +91,24 @@ Partial Public Class AoutKalibrierkanal
             End If
             ' Gain and offset of a channel are odd/even neighbours. Channel 1 gives 1 (gain) and 2
             ' (offset); channel 3 gives 5 and 6.
-            Dim Kanal As Integer = (Me.myKanalnummer - 1) * 2 + 1
+            Dim Poti As Integer = (Me.myKanalnummer - 1) * 2 + 1
             ' This depends on the control's Name staying "Offset".
-            If StrComp(myNum.Name, "Offset") = 0 Then Kanal += 1
+            If StrComp(myNum.Name, "Offset") = 0 Then Poti += 1
             If Me.Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-                'Kanal an ADwin setzen
-                Dim KanalArray() As Integer = {-1, myModultyp, Parameter.PotiAufgabe.EinPotiSchreiben, Kanal}
+                'Poti an ADwin setzen
+                Dim PotiKonfig() As Integer = {-1, myModultyp, Parameter.PotiAufgabe.EinPotiSchreiben, Poti}
                 ' Module type 11 is addressed by slot, all others by module address.
                 If myModultyp = Parameter.Modultypen.PRO2 Then
-                    KanalArray(0) = mySteckplatz
+                    PotiKonfig(0) = mySteckplatz
                 Else
-                    KanalArray(0) = myModuladresse
+                    PotiKonfig(0) = myModuladresse
                 End If
 
                 ' Keep this order: both data arrays are written before Par 1 is set to 5.
-                Me.myAdwin.Datas.Item(Parameter.Data.PotiKonfig).SetAsInteger(KanalArray)
+                Me.myAdwin.Datas.Item(Parameter.Data.PotiKonfig).SetAsInteger(PotiKonfig)
                 'Wert an ADwin setzen
-                Dim iArray() As Integer = {CInt(myNum.Value)}
-                Me.myAdwin.Datas.Item(Parameter.Data.PotiSoll).SetAsInteger(iArray)
+                Dim PotiWert() As Integer = {CInt(myNum.Value)}
+                Me.myAdwin.Datas.Item(Parameter.Data.PotiSoll).SetAsInteger(PotiWert)
 
                 Me.myAdwin.Pars(Parameter.Par.Scan).Value = Parameter.ScanState.Potis
                 Select Case myNum.Name
