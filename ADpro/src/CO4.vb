@@ -122,8 +122,8 @@ Public Class CO4
                             ByVal e As System.EventArgs) _
                             Handles Timer1.Tick
         Dim myValues() As Integer
-        Dim myTicks As Double
-        Dim myTicksProSecond As Double
+        Dim Tastverhaeltnis As Double
+        Dim Frequenz As Double
 
         ' Any exception leaves the timer off. An ADwin error also sets Gestoert, and other errors
         ' wait for the next activation.
@@ -147,15 +147,15 @@ Public Class CO4
                 For CounterChn As Integer = 0 To (NOC - 1)
                     ' Es können Divisionen durch Null auftreten (Signal = 0 - borderline)
                     If (myValues(CounterChn * 4 + 1) = 0) Then
-                        myTicksProSecond = 0
-                        myTicks = 0
+                        Frequenz = 0
+                        Tastverhaeltnis = 0
                     Else
                         ' With a second value of 40000, TicksProSekunde is 1000. With a third
                         ' value of 10000, Ticks is 100*10000/40000 = 25.
-                        myTicksProSecond = 40000000 / myValues((CounterChn * 4 + 1))
-                        myTicks = (100 * CType(myValues((CounterChn * 4 + 2)), Double)) / CType(myValues((CounterChn * 4 + 1)), Double)
+                        Frequenz = 40000000 / myValues((CounterChn * 4 + 1))
+                        Tastverhaeltnis = (100 * CType(myValues((CounterChn * 4 + 2)), Double)) / CType(myValues((CounterChn * 4 + 1)), Double)
                     End If
-                    Me.channels(CounterChn).SetValues(myValues(CounterChn * 4), myTicksProSecond, myTicks)
+                    Me.channels(CounterChn).SetValues(myValues(CounterChn * 4), Frequenz, Tastverhaeltnis)
                 Next CounterChn
 
                 ' Wiederanschalten des Timers
@@ -175,7 +175,7 @@ Public Class CO4
     ''' </summary>
     Private Sub SetConfiguration(ByVal sender As Object, _
                                  ByVal e As System.EventArgs)
-        Dim mySumInteger As Integer
+        Dim ClrLatchModus As Integer
 
         Try
             ' Verbindungszustand OK?
@@ -202,8 +202,8 @@ Public Class CO4
                     End If
 
                     '   Clear Latch on über Indexinput hinzufügen
-                    mySumInteger = CInt(channels(CounterChn).myCO4counter.ComboBoxClrLatch.SelectedValue)
-                    Select Case mySumInteger
+                    ClrLatchModus = CInt(channels(CounterChn).myCO4counter.ComboBoxClrLatch.SelectedValue)
+                    Select Case ClrLatchModus
                         Case CO4counter.ClrLatchModes.None
                         ' ClrLatch 0 sets no bit. 1 sets the channel's bit in word 2, and 2 sets
                         ' it in word 3.

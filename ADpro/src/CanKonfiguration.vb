@@ -89,7 +89,7 @@ Public Class CANKonfiguration
             _messageObjects.Capacity = CanConfigChannel.MessageObjectsPerChannel
             ' Object numbers 1 to 15 are split into pages of MessageObjectsProSeite. anzahl counts
             ' the position within the current page, from 1 up to that size.
-            For isx As Integer = 1 To CanConfigChannel.MessageObjectsPerChannel
+            For Objektnummer As Integer = 1 To CanConfigChannel.MessageObjectsPerChannel
                 anzahl += 1
                 If anzahl = 1 Then
                     tabPage = New TabPage
@@ -110,15 +110,15 @@ Public Class CANKonfiguration
                     tableLayoutPanel.Controls.Add(New CanConfigHeader, 0, 0)
                 End If
 
-                Dim ucm As New CanConfigChannel(isx)
-                _messageObjects.Add(ucm)
-                tableLayoutPanel.Controls.Add(ucm, 0, anzahl)
+                Dim Zeile As New CanConfigChannel(Objektnummer)
+                _messageObjects.Add(Zeile)
+                tableLayoutPanel.Controls.Add(Zeile, 0, anzahl)
 
-                ' Checking isx = 15 also closes a last page that holds fewer than five objects.
-                If anzahl = MessageObjectsProSeite OrElse isx = CanConfigChannel.MessageObjectsPerChannel Then
+                ' Checking Objektnummer = 15 also closes a last page that holds fewer than five objects.
+                If anzahl = MessageObjectsProSeite OrElse Objektnummer = CanConfigChannel.MessageObjectsPerChannel Then
                     ' TabCount is read before this page is added. For example, the second page
                     ' gets 1 * 5 + 1 = 6, giving the title "6..10".
-                    tabPage.Text = String.Format("{0:D}..{1:D}", TabControlMessageObjects.TabCount * MessageObjectsProSeite + 1, isx)
+                    tabPage.Text = String.Format("{0:D}..{1:D}", TabControlMessageObjects.TabCount * MessageObjectsProSeite + 1, Objektnummer)
                     TabControlMessageObjects.TabPages.Add(tabPage)
                     anzahl = 0
                 End If

@@ -185,9 +185,9 @@ Public Class Hauptform
 #Region "Ereignisse der Module"
     Private Sub ModulcodeGeaendertHandler(ByVal Sender As Object, ByVal e As ModulCodeChangedEventArgs)
         ' Type texts and menu are made in OnLoad, so the tile is made anew with the new code.
-        Dim Alt As leerModul = myModule(e.MenueIndex)
-        Dim Neu As leerModul = ModulErzeugen(e.MenueIndex, Alt.Left)
-        myModule(e.MenueIndex) = Neu
+        Dim Alt As leerModul = myModule(e.Slot)
+        Dim Neu As leerModul = ModulErzeugen(e.Slot, Alt.Left)
+        myModule(e.Slot) = Neu
         Controls.Remove(Alt)
         Alt.Dispose()
         Controls.Add(Neu)

@@ -2,19 +2,19 @@ Option Strict On
 Option Explicit On 
 Public Class ModulCodeChangedEventArgs
     Inherits EventArgs
-    ' MenueIndex zeigt die Adresse des Slots, der ein neues Modul bekommen hat.
-    Private myMenueIndex As Integer
+    ' Slot zeigt die Adresse des Slots, der ein neues Modul bekommen hat.
+    Private mySlot As Integer
 
     ''' <summary>
     ''' The index is stored as given; no check against SlotMax is made here.
     ''' </summary>
-    Public Sub New(ByVal menueIndex As Integer)
-        myMenueIndex = menueIndex
+    Public Sub New(ByVal slot As Integer)
+        mySlot = slot
     End Sub
 
-    Public ReadOnly Property MenueIndex() As Integer
+    Public ReadOnly Property Slot() As Integer
         Get
-            Return myMenueIndex
+            Return mySlot
         End Get
     End Property
 End Class

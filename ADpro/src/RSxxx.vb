@@ -42,17 +42,17 @@ Public Class RSxxx
         ' The base load handling runs here, before the tabs and channels exist.
         MyBase.OnLoad(e)
 
-        Dim i As Integer
+        Dim Kanalanzahl As Integer
         Dim tp As TabPage
 
         ' The module code sets the channel count. Unknown codes give no tabs and no channels.
         Select Case myModulcode
             Case 8, 14, 20, 3586, 3588
-                i = 2
+                Kanalanzahl = 2
             Case 9, 15, 21, 3587, 3589
-                i = 4
+                Kanalanzahl = 4
             Case Else
-                i = 0
+                Kanalanzahl = 0
         End Select
 
         ' For unknown codes the generation keeps its default, so ResetRS sends the address instead
@@ -66,7 +66,7 @@ Public Class RSxxx
 
         Dim PunktOrigin As New Point(0, 0)
 
-        For z As Integer = 0 To i - 1
+        For z As Integer = 0 To Kanalanzahl - 1
             tp = New TabPage("Channel " & (z + 1).ToString)
             myTabPages.Add(tp)
             TabControlChannels.TabPages.Add(tp)

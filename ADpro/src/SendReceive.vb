@@ -204,15 +204,15 @@ Public Class SendReceive
         Try
             If myVerbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 'Empfangsfifo auslesen
-                Dim FifonummerAsByte As Short = Convert.ToInt16(Parameter.RSxxxIndexReceiveFifio + (myKanal - 1))
+                Dim EmpfangsFifo As Short = Convert.ToInt16(Parameter.RSxxxIndexReceiveFifio + (myKanal - 1))
                 ''Evtl. mehr als 2^16 Byte?
-                Dim Anzahl As Integer = myAdwin.Fifos(FifonummerAsByte).Count
+                Dim Anzahl As Integer = myAdwin.Fifos(EmpfangsFifo).Count
                 If Anzahl > 0 Then
                     Dim Empfang(Anzahl - 1) As Integer
                     Dim EmpfangAsByte(Anzahl - 1) As Byte
                     ' Each value is converted with Convert.ToByte. A value outside 0 to 255
                     ' throws, lands in the general handler, and leaves polling stopped.
-                    Empfang = myAdwin.Fifos(FifonummerAsByte).GetAsInteger(Empfang.Length)
+                    Empfang = myAdwin.Fifos(EmpfangsFifo).GetAsInteger(Empfang.Length)
                     For i As Integer = 0 To Empfang.Length - 1
                         EmpfangAsByte(i) = Convert.ToByte(Empfang(i))
                     Next

@@ -16,7 +16,7 @@ Partial Public Class Thermo2
     ''' <summary>
     ''' Class to store the slot and the number of channels of an analog input module.
     ''' </summary>
-    Private Class Data
+    Private Class AinModulEintrag
         Implements IComparable
         Private mySlot As Integer
         Private myKanalanzahl As Integer
@@ -319,7 +319,7 @@ Partial Public Class Thermo2
         Try
 
             Dim kanal As Object = ComboBoxAinKanal.SelectedItem
-            Dim Kanalanzahl As Integer = CType(ComboBoxAinModul.SelectedItem, Data).Kanalanzahl
+            Dim Kanalanzahl As Integer = CType(ComboBoxAinModul.SelectedItem, AinModulEintrag).Kanalanzahl
 
             ComboBoxAinKanal.BeginUpdate()
             ComboBoxAinKanal.Items.Clear()
@@ -341,7 +341,7 @@ Partial Public Class Thermo2
             ' Writes happen only while connected. The Verbindungszustand setter resends all three
             ' settings when the connection returns to OK.
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-                Dim Slot() As Integer = {CType(ComboBoxAinModul.SelectedItem, Data).Slot}
+                Dim Slot() As Integer = {CType(ComboBoxAinModul.SelectedItem, AinModulEintrag).Slot}
                 ' Each device number owns a block of 128 entries in Datas(5). Offset 68 holds the
                 ' slot, 69 the channel and 66 the unit. Example: mySteckplatz 2 gives 2 * 128 + 68
                 ' = 324.
@@ -396,9 +396,9 @@ Partial Public Class Thermo2
         Try
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 Dim Einheit As DataEinheit = CType(ComboBoxEinheit.SelectedItem, DataEinheit)
-                Dim Kanal() As Integer = {Einheit.Wert}
+                Dim EinheitWert() As Integer = {Einheit.Wert}
                 Dim ADdressAdwin As Integer = mySteckplatz * Parameter.DSL + Parameter.Thermokarten.Einheit 'This is an Thermo_Init_2 adresse not an DDB_ADR
-                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, Kanal.Length, Kanal)
+                myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(ADdressAdwin, EinheitWert.Length, EinheitWert)
 
                 For I As Integer = 0 To myLinksArray.Count - 1
                     ' Both header rows get the unit text, including the hidden second one, so it
@@ -467,7 +467,7 @@ Partial Public Class Thermo2
             If IsNothing(ComboBoxAinModul.SelectedItem) Then
                 ActualSlot = -1
             Else
-                ActualSlot = CType(ComboBoxAinModul.SelectedItem, Data).Slot
+                ActualSlot = CType(ComboBoxAinModul.SelectedItem, AinModulEintrag).Slot
             End If
 
             Dim UpDateManagerAinSlot As BindingManagerBase
@@ -487,7 +487,7 @@ Partial Public Class Thermo2
                     ' An array position maps to slot I + 1, and its value is that module's channel
                     ' count. Zero means no module there. Example: {0, 8, 16} gives slot 2 with 8
                     ' channels and slot 3 with 16.
-                    If AinModule(I) <> 0 Then myAinSlot.Add(New Data(I + 1, AinModule(I)))
+                    If AinModule(I) <> 0 Then myAinSlot.Add(New AinModulEintrag(I + 1, AinModule(I)))
                 Next
             End If
             UpDateManagerAinSlot.ResumeBinding()
