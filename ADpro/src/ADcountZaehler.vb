@@ -74,8 +74,8 @@ Public Class Countkanal
    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
       MyBase.OnPaint(e)
 
-      Dim myPen As Color = Color.Black
-      Using linePen As New System.Drawing.Pen(myPen)
+      Dim LinienFarbe As Color = Color.Black
+      Using linePen As New System.Drawing.Pen(LinienFarbe)
          With e.Graphics
             ' These x positions fall in the gaps between the labels and the button, so they move when
             ' the layout does.
@@ -140,8 +140,8 @@ Public Class Countkopf
    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
       MyBase.OnPaint(e)
 
-      Dim myPen As Color = Color.Black
-      Using linePen As New System.Drawing.Pen(myPen)
+      Dim LinienFarbe As Color = Color.Black
+      Using linePen As New System.Drawing.Pen(LinienFarbe)
          With e.Graphics
             .DrawLine(linePen, 27, 0, 27, Height - 1)
             .DrawLine(linePen, 131, 0, 131, Height - 1)

@@ -19,7 +19,7 @@ Public Class AinLinks
         myModulCode = ModulCode
     End Sub
 
-    Private Sub Ain3Links_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AinLinks_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Location = myLocation
         ' Load always turns the bar back on, replacing any ShowBalken value set before Load.

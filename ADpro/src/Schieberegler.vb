@@ -376,7 +376,7 @@ Imports System.Drawing
         Else    ' horizontal
             ' Here the full text height is used, so top labels end Abstand above Mitte. Horizontal
             ' labels carry no unit.
-            Dim halbeHoehe As Integer = CInt(pe.Graphics.MeasureString("0", Me.Font).Height)
+            Dim Texthoehe As Integer = CInt(pe.Graphics.MeasureString("0", Me.Font).Height)
             For Each Unterteilung As cUnterteilung In Unterteilungen
                 If pLinien.Seiten = eSeiten.links_oben Or pLinien.Seiten = eSeiten.beide Then
                     If Unterteilung.Hauptunterteilung Then
@@ -396,7 +396,7 @@ Imports System.Drawing
 
                     If pBeschriftung.Seiten = eSeiten.links_oben Or pBeschriftung.Seiten = eSeiten.beide Then
                         text = Unterteilung.Wert.ToString(pBeschriftung.Format)
-                        y_pos = Mitte - pBeschriftung.Abstand - halbeHoehe
+                        y_pos = Mitte - pBeschriftung.Abstand - Texthoehe
                         width_text = CInt(pe.Graphics.MeasureString(text, Me.Font).Width / 2)
                         ' Labels are centred horizontally on their tick.
                         pe.Graphics.DrawString(text, Me.Font, New SolidBrush(pBeschriftung.Farbe), CSng(Unterteilung.Position - width_text + pRandBreite), CSng(y_pos))
@@ -491,9 +491,9 @@ Imports System.Drawing
         If Me.IsHandleCreated Then Me.Invalidate(r)
     End Sub
     Private Sub PosNachWert()
-        For Each renzo As cUnterteilung In Unterteilungen
-            If renzo.Position = pos Then
-                pWert = renzo.Wert
+        For Each Unterteilung As cUnterteilung In Unterteilungen
+            If Unterteilung.Position = pos Then
+                pWert = Unterteilung.Wert
                 Exit Sub
             End If
         Next
@@ -527,17 +527,17 @@ Imports System.Drawing
             halbeOrtsdifferenz = Math.Abs((Unterteilungen(1).Wert - Unterteilungen(0).Wert) / 2)
             If pWert < pMin Then pWert = pMin
             If pWert > pMax Then pWert = pMax
-            For Each renzo As cUnterteilung In Unterteilungen
-                If Math.Abs(pWert - renzo.Wert) < halbeOrtsdifferenz Then
-                    pWert = renzo.Wert
-                    pos = renzo.Position
+            For Each Unterteilung As cUnterteilung In Unterteilungen
+                If Math.Abs(pWert - Unterteilung.Wert) < halbeOrtsdifferenz Then
+                    pWert = Unterteilung.Wert
+                    pos = Unterteilung.Position
                     Exit Sub
                 End If
             Next
-            For Each renzo As cUnterteilung In Unterteilungen
-                If Math.Abs(pWert - renzo.Wert) <= halbeOrtsdifferenz Then
-                    pWert = renzo.Wert
-                    pos = renzo.Position
+            For Each Unterteilung As cUnterteilung In Unterteilungen
+                If Math.Abs(pWert - Unterteilung.Wert) <= halbeOrtsdifferenz Then
+                    pWert = Unterteilung.Wert
+                    pos = Unterteilung.Position
                     Exit Sub
                 End If
             Next
@@ -550,10 +550,10 @@ Imports System.Drawing
         ' rounding of tick offsets. Example: ticks at 396 and 376 give 10.5, so every pixel
         ' between two ticks matches one of them.
         halbeOrtsdifferenz = Math.Abs((Unterteilungen(0).Position - Unterteilungen(1).Position) / 2 + 0.5)
-        For Each renzo As cUnterteilung In Unterteilungen
-            If Math.Abs(pos - renzo.Position) <= halbeOrtsdifferenz Then
-                pWert = renzo.Wert
-                pos = renzo.Position
+        For Each Unterteilung As cUnterteilung In Unterteilungen
+            If Math.Abs(pos - Unterteilung.Position) <= halbeOrtsdifferenz Then
+                pWert = Unterteilung.Wert
+                pos = Unterteilung.Position
                 If pos <> altpos Then
                     Me.inavlidatepos(pos)
                     Me.inavlidatepos(altpos)
@@ -564,10 +564,10 @@ Imports System.Drawing
         ' Offsets beyond the bottom or right end clamp to entry 0; offsets before offset 0 clamp
         ' to the last entry.
         If pos > Unterteilungen(0).Position Then
-            Dim renzo As cUnterteilung
-            renzo = Unterteilungen(0)
-            pWert = renzo.Wert
-            pos = renzo.Position
+            Dim Unterteilung As cUnterteilung
+            Unterteilung = Unterteilungen(0)
+            pWert = Unterteilung.Wert
+            pos = Unterteilung.Position
             If pos <> altpos Then
                 Me.inavlidatepos(pos)
                 Me.inavlidatepos(altpos)
@@ -575,10 +575,10 @@ Imports System.Drawing
             End If
         End If
         If pos < Unterteilungen(Unterteilungen.GetLength(0) - 1).Position Then
-            Dim renzo As cUnterteilung
-            renzo = Unterteilungen(Unterteilungen.GetLength(0) - 1)
-            pWert = renzo.Wert
-            pos = renzo.Position
+            Dim Unterteilung As cUnterteilung
+            Unterteilung = Unterteilungen(Unterteilungen.GetLength(0) - 1)
+            pWert = Unterteilung.Wert
+            pos = Unterteilung.Position
             If pos <> altpos Then
                 Me.inavlidatepos(pos)
                 Me.inavlidatepos(altpos)
@@ -607,8 +607,8 @@ Imports System.Drawing
         ' Snap mode moves one entry toward offset platz (down or right). Nothing happens unless
         ' pos lies exactly on a tick, or when it is already on entry 0.
         Dim i As Integer = 0
-        For Each renzo As cUnterteilung In Unterteilungen
-            If pos = renzo.Position Then
+        For Each Unterteilung As cUnterteilung In Unterteilungen
+            If pos = Unterteilung.Position Then
                 If i > 0 Then
                     Dim altpos As Integer = pos
                     pos = Unterteilungen(i - 1).Position
@@ -635,8 +635,8 @@ Imports System.Drawing
         ' Schrittweite = 0
         Dim i As Integer = 0
         ' Moves one entry toward offset 0 (up or left) and stops at the last entry.
-        For Each renzo As cUnterteilung In Unterteilungen
-            If pos = renzo.Position Then
+        For Each Unterteilung As cUnterteilung In Unterteilungen
+            If pos = Unterteilung.Position Then
                 If i < Unterteilungen.GetLength(0) - 1 Then
                     Dim altpos As Integer = pos
                     pos = Unterteilungen(i + 1).Position

@@ -26,21 +26,21 @@ Public Class Seitenteil
     End Enum
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        Dim MyRectangle As Drawing2D.GraphicsPath = New Drawing2D.GraphicsPath()
+        Dim Umriss As Drawing2D.GraphicsPath = New Drawing2D.GraphicsPath()
 
         ' Links rounds the left corners; every other value draws the mirror image with the right
         ' corners rounded.
         Select Case mySeite
 
             Case Seiten.Links
-                MyRectangle.AddLine(10, 0, 20, 0)
-                MyRectangle.AddLine(20, 1, 20, 199)
-                MyRectangle.AddLine(19, 199, 10, 199)
-                MyRectangle.AddArc(New Rectangle(0, 179, 20, 20), 90, 90)
-                MyRectangle.AddLine(0, 178, 0, 10)
-                MyRectangle.AddArc(New Rectangle(0, 0, 20, 20), 180, 90)
-                e.Graphics.FillPath(Brushes.DarkTurquoise, MyRectangle)
-                e.Graphics.DrawPath(Pens.CadetBlue, MyRectangle)
+                Umriss.AddLine(10, 0, 20, 0)
+                Umriss.AddLine(20, 1, 20, 199)
+                Umriss.AddLine(19, 199, 10, 199)
+                Umriss.AddArc(New Rectangle(0, 179, 20, 20), 90, 90)
+                Umriss.AddLine(0, 178, 0, 10)
+                Umriss.AddArc(New Rectangle(0, 0, 20, 20), 180, 90)
+                e.Graphics.FillPath(Brushes.DarkTurquoise, Umriss)
+                e.Graphics.DrawPath(Pens.CadetBlue, Umriss)
                 'die "Löcher"
                 e.Graphics.FillEllipse(Brushes.Gray, 4, 20, 13, 13)
                 ' Inset 3 px in the 13 px circle above, so both centre on x = 10.5 and y = 26.5;
@@ -50,14 +50,14 @@ Public Class Seitenteil
                 e.Graphics.FillEllipse(Brushes.DarkGray, 7, 170, 7, 7)
 
             Case Else 'Rechts
-                MyRectangle.AddLine(10, 0, 0, 0)
-                MyRectangle.AddLine(0, 1, 0, 199)
-                MyRectangle.AddLine(1, 199, 10, 199)
-                MyRectangle.AddArc(New Rectangle(0, 179, 20, 20), 90, -90)
-                MyRectangle.AddLine(20, 178, 20, 10)
-                MyRectangle.AddArc(New Rectangle(0, 0, 20, 20), 0, -90)
-                e.Graphics.FillPath(Brushes.DarkTurquoise, MyRectangle)
-                e.Graphics.DrawPath(Pens.CadetBlue, MyRectangle)
+                Umriss.AddLine(10, 0, 0, 0)
+                Umriss.AddLine(0, 1, 0, 199)
+                Umriss.AddLine(1, 199, 10, 199)
+                Umriss.AddArc(New Rectangle(0, 179, 20, 20), 90, -90)
+                Umriss.AddLine(20, 178, 20, 10)
+                Umriss.AddArc(New Rectangle(0, 0, 20, 20), 0, -90)
+                e.Graphics.FillPath(Brushes.DarkTurquoise, Umriss)
+                e.Graphics.DrawPath(Pens.CadetBlue, Umriss)
                 'die "Löcher"
                 e.Graphics.FillEllipse(Brushes.Gray, 3, 20, 13, 13)
                 e.Graphics.FillEllipse(Brushes.DarkGray, 6, 23, 7, 7)
@@ -65,7 +65,7 @@ Public Class Seitenteil
                 e.Graphics.FillEllipse(Brushes.DarkGray, 6, 170, 7, 7)
 
         End Select
-        MyRectangle.Dispose()
+        Umriss.Dispose()
 
 
     End Sub

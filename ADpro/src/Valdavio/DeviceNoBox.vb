@@ -103,7 +103,7 @@ Partial Public Class DeviceNoBox
       ' leaves the left side free for the icon at X+3.
       Dim NoLocX As Single = (e.Bounds.Width - 5)
       Dim NoLocY As Single = e.Bounds.Y + 3
-      Dim LeftAlign As New StringFormat(StringFormatFlags.DirectionRightToLeft)
+      Dim RechtsBuendig As New StringFormat(StringFormatFlags.DirectionRightToLeft)
       Dim DeviceNo As String = Nothing
 
       Dim curDeviceNumer As DeviceNumber = CType(MyBase.Items(e.Index), DeviceNumber)
@@ -121,13 +121,13 @@ Partial Public Class DeviceNoBox
       End If
 
       'DeviceNo in die DeviceNoBox zeichnen
-      e.Graphics.DrawString(DeviceNo, DeviceNoFont, DeviceNoBrush, NoLocX, NoLocY, LeftAlign)
+      e.Graphics.DrawString(DeviceNo, DeviceNoFont, DeviceNoBrush, NoLocX, NoLocY, RechtsBuendig)
 
       'nur bei akzeptablen Images das passende anzeigen
       If curDeviceNumer.DeviceNo >= 0 And ShowIcons Then
         Dim IconLocX As Single = e.Bounds.X + 3
         Dim IconLocY As Single = e.Bounds.Y + 1
-        LeftAlign.FormatFlags = CType(0, StringFormatFlags)
+        RechtsBuendig.FormatFlags = CType(0, StringFormatFlags)
 
         'dyn. ConStr aus ImageList beziehen
         Dim Index As Integer = GetIndexForImagelist(curDeviceNumer.ConnectionType)
@@ -136,7 +136,7 @@ Partial Public Class DeviceNoBox
           e.Graphics.DrawImage(ImageListIcons.Images(Index), IconLocX, IconLocY)
         End If
       End If
-      LeftAlign.Dispose() : DeviceNoBrush.Dispose() : DeviceNoFont.Dispose()
+      RechtsBuendig.Dispose() : DeviceNoBrush.Dispose() : DeviceNoFont.Dispose()
     End If
   End Sub
 

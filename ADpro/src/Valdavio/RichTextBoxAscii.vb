@@ -131,17 +131,17 @@ Public Class RichTextBoxAscii
     '***********************************************************************
     Public Sub ParseText()
         ' State 0 is plain text, 1 follows a '/', 2 follows "/x", and 3 is on the second hex
-        ' digit. anzahl picks the output: 0 valid character, 1 out-of-range character, 2 "//", 3
+        ' digit. TokenArt picks the output: 0 valid character, 1 out-of-range character, 2 "//", 3
         ' broken escape, 4 valid "/xHH".
         Dim i As Integer
-        Dim cmpFM As Boolean
+        Dim TokenFertig As Boolean
         Dim newState As Integer
         Dim start As Integer
-        Dim anzahl As Integer
+        Dim TokenArt As Integer
         Dim zeichenAnzahl As Integer
         Dim tmpString As String = Nothing
         ' The caret is saved here because assigning Rtf moves it.
-        Dim myTextall As Integer = Me.SelectionStart
+        Dim CaretPosition As Integer = Me.SelectionStart
         ' The colour table order (cf1 black, cf2 green, cf3 red) must match the codes in GetColor.
         Dim myRtfHeader As String = "{\rtf1\ansi\ansicpg1252\deff0\deflang1031{\fonttbl{\f0\fnil\fcharset0 Microsoft Sans Serif;}}"
         myRtfHeader &= "{\colortbl ;\red0\green0\blue0;\red0\green128\blue0;\red255\green0\blue0;}"
@@ -166,20 +166,20 @@ Public Class RichTextBoxAscii
                             ' A '/' as the last character cannot start an escape and is marked
                             ' invalid at once.
                             If (i >= MyBase.Text.Length - 1) Then
-                                cmpFM = True
-                                anzahl = 3
+                                TokenFertig = True
+                                TokenArt = 3
                                 newState = 0
                             Else
                                 newState = 1
                             End If
                             start = i
                         ElseIf Asc(MyBase.Text.Chars(i)) < (2 ^ Me.Databits) Then
-                            anzahl = 0
-                            cmpFM = True
+                            TokenArt = 0
+                            TokenFertig = True
                             newState = 0
                         Else
-                            anzahl = 1
-                            cmpFM = True
+                            TokenArt = 1
+                            TokenFertig = True
                             newState = 0
                         End If
                     Case 1
@@ -187,34 +187,34 @@ Public Class RichTextBoxAscii
                             Case "/"c
                                 ' '/' is 47, so "//" is red once Databits is 5.
                                 If Asc(MyBase.Text.Chars(i)) < (2 ^ Me.Databits) Then
-                                    anzahl = 2
-                                    cmpFM = True
+                                    TokenArt = 2
+                                    TokenFertig = True
                                     newState = 0
                                 Else
-                                    anzahl = 3
-                                    cmpFM = True
+                                    TokenArt = 3
+                                    TokenFertig = True
                                     newState = 0
                                 End If
                             Case "x"c, "X"c
                                 ' "/x" at the end of the text is an incomplete escape and is
                                 ' marked red.
                                 If (i >= MyBase.Text.Length - 1) Then
-                                    anzahl = 3
-                                    cmpFM = True
+                                    TokenArt = 3
+                                    TokenFertig = True
                                     newState = 0
                                 Else
                                     newState = 2
                                 End If
                             Case Else
-                                anzahl = 3
-                                cmpFM = True
+                                TokenArt = 3
+                                TokenFertig = True
                                 newState = 0
                         End Select
                     Case 2
                         ' Only one hex digit remains, so the escape cannot complete.
                         If (i >= MyBase.Text.Length - 1) Then
-                            anzahl = 3
-                            cmpFM = True
+                            TokenArt = 3
+                            TokenFertig = True
                             newState = 0
                         Else
                             newState = 3
@@ -225,19 +225,19 @@ Public Class RichTextBoxAscii
                             ' at or above the limit turns all four characters red. Example: "/xFF"
                             ' with Databits 7 gives 255 >= 128.
                             If (Integer.Parse(MyBase.Text.Substring(i - 1, 2), System.Globalization.NumberStyles.AllowHexSpecifier) < (2 ^ Me.Databits)) Then
-                                anzahl = 4
+                                TokenArt = 4
                             Else
-                                anzahl = 3
+                                TokenArt = 3
                             End If
                         Catch ex As System.Exception
-                            anzahl = 3
+                            TokenArt = 3
                         End Try
                         newState = 0
-                        cmpFM = True
+                        TokenFertig = True
                 End Select
 
-                If (cmpFM) Then
-                    Select Case anzahl
+                If (TokenFertig) Then
+                    Select Case TokenArt
                         Case 0
                             tmpString &= Me.GetColor(Color.Black)
                             tmpString &= Me.GetBold(False)
@@ -270,7 +270,7 @@ Public Class RichTextBoxAscii
                             Me.myData.Add(Byte.Parse(tmpString.Substring(tmpString.Length - 2, 2), System.Globalization.NumberStyles.AllowHexSpecifier))
                             zeichenAnzahl = zeichenAnzahl + 1
                     End Select
-                    cmpFM = False
+                    TokenFertig = False
                     ' The limit counts decoded bytes, not typed characters. Text after the limit
                     ' is left out of the new RTF. Example: limit 2 with "AB/x41" leaves "AB".
                     If (Me.myMaxZeichen > 0) Then
@@ -299,7 +299,7 @@ Public Class RichTextBoxAscii
             Me.SelectionStart = MyBase.Text.Length
             Me.ScrollToCaret()
         Else
-            Me.SelectionStart = myTextall
+            Me.SelectionStart = CaretPosition
         End If
     End Sub
 
