@@ -20,7 +20,7 @@ Partial Public Class AinKalibrierung2
   ''' <param name="Modultyp"></param>
   ''' <param name="Modulcode"></param>
   ''' <param name="Adwin">reference to ADwin object variable</param>
-  ''' <param name="Verbindungszustand">AdproControl connection state</param>
+  ''' <param name="Verbindungszustand">connection state</param>
   Public Sub New(ByVal AnzahlKanaele As Integer, ByVal Moduladresse As Integer, ByVal Steckplatz As Integer, ByVal Modultext As String, ByVal Modulcode As Integer, ByVal Modultyp As Parameter.Modultypen, ByRef Adwin As ADwin.Driver.ADwinSystem, ByRef Verbindungszustand As Parameter.VerbindungsZustaende)
     MyBase.New(Moduladresse, Steckplatz, Modultext, Modulcode, Modultyp, Adwin)
 
@@ -183,9 +183,9 @@ Partial Public Class AinKalibrierung2
       Dim _Adresse As Integer()
       Dim i As Integer
       Dim AnzahlKanaele As Integer
-      Dim GaloKanalnummerDM As Integer
+      Dim EepromBasisDM As Integer
       Dim K As Integer
-      Dim GaloKanalnummerFM As Integer
+      Dim EepromBasisFM As Integer
       Dim L As Integer
       Dim A As Integer
       Dim Aktuelle_ADrrese_Kanal As Integer
@@ -212,10 +212,10 @@ Partial Public Class AinKalibrierung2
         For K = 0 To 4
           ' The stride of 30 (5 groups x 6) keeps channels back to back. For channel i = 1 and K =
           ' 2 the base is 4096 + 30 + 12 = 4138, which lists 4138, 4139, 4141, 4142 and 4143.
-          GaloKanalnummerDM = 4096 + i * 30 + K * 6
+          EepromBasisDM = 4096 + i * 30 + K * 6
 
           For L = 0 To 1
-            Aktuelle_ADrrese_Kanal = GaloKanalnummerDM + L
+            Aktuelle_ADrrese_Kanal = EepromBasisDM + L
             _Adresse(A) = Aktuelle_ADrrese_Kanal
             A = A + 1
             _Adresse(A) = 0
@@ -223,7 +223,7 @@ Partial Public Class AinKalibrierung2
           Next L
 
           For L = 3 To 5
-            Aktuelle_ADrrese_Kanal = GaloKanalnummerDM + L
+            Aktuelle_ADrrese_Kanal = EepromBasisDM + L
             _Adresse(A) = Aktuelle_ADrrese_Kanal
             A = A + 1
             _Adresse(A) = 0
@@ -241,10 +241,10 @@ Partial Public Class AinKalibrierung2
             For K = 0 To 4
               ' Code 4099 lists every channel a second time from base 11776, using the same layout
               ' of 30 per channel.
-              GaloKanalnummerFM = 11776 + B * 30 + K * 6
+              EepromBasisFM = 11776 + B * 30 + K * 6
 
               For L = 0 To 1
-                Aktuelle_ADrrese_Kanal = GaloKanalnummerFM + L
+                Aktuelle_ADrrese_Kanal = EepromBasisFM + L
                 _Adresse(A) = Aktuelle_ADrrese_Kanal
                 A = A + 1
                 _Adresse(A) = 0
@@ -252,7 +252,7 @@ Partial Public Class AinKalibrierung2
               Next L
 
               For L = 3 To 5
-                Aktuelle_ADrrese_Kanal = GaloKanalnummerFM + L
+                Aktuelle_ADrrese_Kanal = EepromBasisFM + L
                 _Adresse(A) = Aktuelle_ADrrese_Kanal
                 A = A + 1
                 _Adresse(A) = 0
@@ -331,24 +331,24 @@ Partial Public Class AinKalibrierung2
     Try
       If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
         Dim StartIndex As Integer
-        Dim I_Arraytemp_long(9) As Integer
+        Dim Zustandsblock(9) As Integer
 
         ' The channel number is 1-based, as listed in ComboBoxChannel.
-        I_Arraytemp_long(0) = Convert.ToInt32(Me.ComboBoxChannel.SelectedItem)
-        I_Arraytemp_long(1) = myState
-        I_Arraytemp_long(2) = 0
-        I_Arraytemp_long(3) = 0
-        I_Arraytemp_long(4) = 0
-        I_Arraytemp_long(5) = 0
-        I_Arraytemp_long(6) = 0
-        I_Arraytemp_long(7) = 0
-        I_Arraytemp_long(8) = GetHighCalibrationOutputInDigits()
-        I_Arraytemp_long(9) = GetLowCalibrationOutputInDigits()
+        Zustandsblock(0) = Convert.ToInt32(Me.ComboBoxChannel.SelectedItem)
+        Zustandsblock(1) = myState
+        Zustandsblock(2) = 0
+        Zustandsblock(3) = 0
+        Zustandsblock(4) = 0
+        Zustandsblock(5) = 0
+        Zustandsblock(6) = 0
+        Zustandsblock(7) = 0
+        Zustandsblock(8) = GetHighCalibrationOutputInDigits()
+        Zustandsblock(9) = GetLowCalibrationOutputInDigits()
 
         ' Each slot owns a block of 128 values; slot 2 starts at 2 * 128 + 67 = 323. Timer1_Tick
         ' reads from the same index.
         StartIndex = mySteckplatz * Parameter.DSL + 67
-        myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(StartIndex, I_Arraytemp_long.Length, I_Arraytemp_long)
+        myAdwin.Datas(Parameter.Data.ModData).SetAsInteger(StartIndex, Zustandsblock.Length, Zustandsblock)
 
       End If
 
@@ -792,12 +792,12 @@ Partial Public Class AinKalibrierung2
       If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
 
         Dim StartIndex As Integer
-        Dim I_Arraytemp_long(3) As Integer
+        Dim Zustandsblock(3) As Integer
 
         StartIndex = mySteckplatz * Parameter.DSL + 67
         ' Reads 4 values from the same block that SetStateMachineOnAdwin writes; element 1 is the
         ' controller's state.
-        I_Arraytemp_long = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(StartIndex, I_Arraytemp_long.Length)
+        Zustandsblock = myAdwin.Datas(Parameter.Data.ModData).GetAsInteger(StartIndex, Zustandsblock.Length)
 
         ' The channel's present input in volts, read and converted as Ain and AinKanal do: Data_5
         ' at slot * 128 + DataInOffset + channel, ±10 V over the ADC's bits (12 and 14 count as 16).
@@ -806,12 +806,12 @@ Partial Public Class AinKalibrierung2
           Me.LabelMesswert.Text = String.Format("{0:0.0000}", 20 * Digits / 2 ^ Math.Max(Ain.AnzahlBits(Me.myModulcode), 16) - 10)
         End If
 
-        Select Case I_Arraytemp_long(1)
+        Select Case Zustandsblock(1)
           ' A higher controller state is the only way past the waiting states 3, 6, 9, 81, 84 and
           ' 86. Because sender is Timer1, StateMachine leaves the timer alone and its return value
           ' decides here.
           Case Is > Me.myState  '   ADwin-Pro-Zustand = Zielzustand
-            Me.myState = I_Arraytemp_long(1)
+            Me.myState = Zustandsblock(1)
             Me.Timer1.Enabled = Me.StateMachine(sender) AndAlso Not Me.IsDisposed
                 '   Wechsel in den Zielzustand erfolgreich
 

@@ -417,18 +417,18 @@ Public Class VALDAVIOControlDesignerSchieberegler
 
     Public Overrides ReadOnly Property Verbs() As System.ComponentModel.Design.DesignerVerbCollection
         Get
-            Dim i As New DesignerVerbCollection
-            ' This verb appears as a designer command for the control and calls Meldung.
-            i.Add(New DesignerVerb("VALDAVIO Einstellungen", AddressOf Meldung))
-            Return i
+            Dim Verben As New DesignerVerbCollection
+            ' This verb appears as a designer command for the control and calls EinstellungenOeffnen.
+            Verben.Add(New DesignerVerb("VALDAVIO Einstellungen", AddressOf EinstellungenOeffnen))
+            Return Verben
         End Get
     End Property
 
-    Sub Meldung(ByVal sender As Object, ByVal e As EventArgs)
-        Dim k As cSchiebereglerEinstellungen = New cSchiebereglerEinstellungen
+    Sub EinstellungenOeffnen(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Dialog As cSchiebereglerEinstellungen = New cSchiebereglerEinstellungen
         ' CType throws if the designed control is not a Schieberegler.
-        Dim i As Schieberegler = CType(Me.Control, Schieberegler)
-        If k.Execute(i) Then
+        Dim Regler As Schieberegler = CType(Me.Control, Schieberegler)
+        If Dialog.Execute(Regler) Then
             ' Only when Execute reports True is the designer told of a change; otherwise the edits
             ' are not marked for saving.
             Dim evs As IComponentChangeService = CType(Me.GetService(GetType(IComponentChangeService)), IComponentChangeService)
