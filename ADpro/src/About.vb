@@ -20,12 +20,9 @@ Public Class About
     End Sub
 
     Public Function GetFrameworkVersion() As String
-        Dim fvi As FileVersionInfo
         ' Object's assembly is the core framework library, so its file version shows the installed
         ' framework build.
-        fvi = FileVersionInfo.GetVersionInfo(GetType(Object).Assembly.Location)
-
-        Return fvi.ProductVersion
+        Return FileVersionInfo.GetVersionInfo(GetType(Object).Assembly.Location).ProductVersion
     End Function
 
     Private Sub About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

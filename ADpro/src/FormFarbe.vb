@@ -10,11 +10,11 @@ Public Class FormFarbe
 
     Private Sub FormFarbe_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LB.Items.Clear()
-        Dim AE() As KnownColor = CType(System.Enum.GetValues(GetType(KnownColor)), KnownColor())
+        Dim BekannteFarben() As KnownColor = CType(System.Enum.GetValues(GetType(KnownColor)), KnownColor())
         Dim i As Integer
         Dim AColor As Color
-        For i = 0 To AE.GetLength(0) - 1
-            AColor = color.FromKnownColor(AE(i))
+        For i = 0 To BekannteFarben.GetLength(0) - 1
+            AColor = color.FromKnownColor(BekannteFarben(i))
             If AColor.IsSystemColor Then LB.Items.Add(AColor.Name)
         Next
 

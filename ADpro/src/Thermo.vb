@@ -219,12 +219,11 @@ Public Class Thermo
 
         Try
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
-                Dim DimToIndex As Integer = myAnzahlKanaele
                 ' Datas(11) holds 16 values per slot, starting at 1. Example: slot 2 reads from
                 ' index 33.
                 Dim Index As Integer = mySteckplatz * 16 + 1
 
-                Dim Data() As Single = myAdwin.Datas(Parameter.Data.ThermoWerte).GetAsSingle(Index, DimToIndex)
+                Dim Data() As Single = myAdwin.Datas(Parameter.Data.ThermoWerte).GetAsSingle(Index, myAnzahlKanaele)
 
                 For Counter As Integer = 0 To Data.Length - 1
                     ' myEnabled is filled only for module code 6656, so the module-code check must
@@ -284,20 +283,20 @@ Public Class Thermo
 
             Dim Point As New Point(myLinksEnabled.Location.X, myLinksEnabled.Location.Y)
             For Counter As Integer = 1 To myAnzahlKanaele
-                Dim Enabled As New ThermoEnabled(Counter)
+                Dim Aktivierung As New ThermoEnabled(Counter)
                 ' myEnabled is a List, so WithEvents cannot hook its items. Each item gets its
                 ' handler here.
-                AddHandler Enabled.Aktiv_Changed, AddressOf Aktiv_Changed
+                AddHandler Aktivierung.Aktiv_Changed, AddressOf Aktiv_Changed
 
-                Enabled.Parent = PanelMiddle
+                Aktivierung.Parent = PanelMiddle
 
                 ' The offset is applied before placing, so channel 1 starts one control width to
                 ' the right of the start point. The start point stays with myLinksEnabled.
-                Point.Offset(Enabled.Width, 0)
+                Point.Offset(Aktivierung.Width, 0)
 
-                Enabled.Location = Point
+                Aktivierung.Location = Point
 
-                myEnabled.Add(Enabled)
+                myEnabled.Add(Aktivierung)
 
             Next Counter
         End If
