@@ -141,12 +141,7 @@ Public Class Aout116
 
     Private Sub SetPanelInfo(ByVal PanelText As String, ByVal PanelIcon As Boolean)
         If PanelIcon Then
-            ' The icon is loaded from the resources on every call.
-            Dim oldIcon As Icon = Me.StatusBarPanel.Icon
-            Using mystream As Stream = [Assembly].GetExecutingAssembly().GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
-                Me.StatusBarPanel.Icon = New Icon(mystream)
-            End Using
-            If oldIcon IsNot Nothing Then oldIcon.Dispose()
+            Me.StatusBarPanel.Icon = Parameter.Warnsymbol
         End If
         Me.StatusBarPanel.Text = PanelText
         Me.StatusBar.Show()

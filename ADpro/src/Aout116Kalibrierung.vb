@@ -139,13 +139,7 @@ Public Class Aout116Kalibrierung
     Private Sub SetPanelInfo(ByVal PanelText As String, ByVal PanelIcon As Boolean)
         'Bei Bedarf ein Warnssymbol anzeigen
         If PanelIcon Then
-            Dim str As System.IO.Stream
-            str = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
-
-            Dim oldIcon As Icon = Me.StatusBarPanel.Icon
-            Me.StatusBarPanel.Icon = New Icon(str)
-            str.Close()
-            If oldIcon IsNot Nothing Then oldIcon.Dispose()
+            Me.StatusBarPanel.Icon = Parameter.Warnsymbol
         End If
         Me.StatusBarPanel.Text = PanelText
         Me.StatusBar.Show()

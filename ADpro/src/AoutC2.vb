@@ -165,12 +165,7 @@ Public Class AoutC2
     Private Sub SetPanelInfo(ByVal PanelText As String, ByVal PanelIcon As Boolean)
 
         If PanelIcon Then
-            Dim myStream As Stream
-            myStream = Assembly.GetExecutingAssembly().GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
-            Dim oldIcon As System.Drawing.Icon = StatusBarPanel.Icon
-            StatusBarPanel.Icon = New System.Drawing.Icon(myStream)
-            myStream.Close()
-            If oldIcon IsNot Nothing Then oldIcon.Dispose()
+            StatusBarPanel.Icon = Parameter.Warnsymbol
         End If
         StatusBarPanel.Text = PanelText
 

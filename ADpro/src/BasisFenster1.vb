@@ -42,12 +42,7 @@ Public Class BasisFenster1
         StatusBarVisible = True
         ' A False flag leaves any earlier icon in place.
         If PanelIcon Then
-            Dim s As IO.Stream
-            s = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
-            Dim oldIcon As System.Drawing.Icon = StatusBarPanel.Icon
-            StatusBarPanel.Icon = New System.Drawing.Icon(s)
-            s.Close()
-            If Not oldIcon Is Nothing Then oldIcon.Dispose()
+            StatusBarPanel.Icon = Parameter.Warnsymbol
         End If
         StatusBarPanel.Text = PanelText
     End Sub

@@ -185,11 +185,7 @@ Public Class DIO8_D12
         Me.StatusBarPanel.Text = PanelText
         Me.StatusBar.Show()
         If PanelIcon = True Then
-            Using stream As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
-                Dim altesIcon As System.Drawing.Icon = StatusBarPanel.Icon
-                StatusBarPanel.Icon = New System.Drawing.Icon(stream)
-                If altesIcon IsNot Nothing Then altesIcon.Dispose()
-            End Using
+            StatusBarPanel.Icon = Parameter.Warnsymbol
         End If
     End Sub
 

@@ -37,6 +37,12 @@ Public Class Parameter
     ''' after them: 13 + 4 = 17.
     ''' </summary>
     Public Const RSxxxIndexReceiveFifio As Integer = 17 'Base-Index für EmpfangsFifio
+
+    ''' <summary>
+    ''' The warning icon of the windows' status bars, read once from the embedded resource and
+    ''' shared, so showing it again creates and leaks nothing.
+    ''' </summary>
+    Friend Shared ReadOnly Warnsymbol As New System.Drawing.Icon(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO"))
     'Enumerationen
 
     Public Enum ConnectionType

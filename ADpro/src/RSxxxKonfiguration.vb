@@ -390,11 +390,7 @@ Partial Public Class RSxxxKonfiguration
     Protected Sub SetPanelInfo(ByVal PanelText As String, ByVal PanelIcon As Boolean)
         StatusBar.Visible = True
         If PanelIcon Then
-            ' The icon is read from the embedded resource on every call that asks for it.
-            Using IconResource As IO.Stream = _
-                System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("ADpro.AUSRUFEZEICHEN.ICO")
-                StatusBarPanel.Icon = New Icon(IconResource)
-            End Using
+            StatusBarPanel.Icon = Parameter.Warnsymbol
         End If
         StatusBarPanel.Text = PanelText
         Me.Size = SetFormSize()
