@@ -112,14 +112,14 @@ Public Class Aout116Kalibrierung
     Private Sub ADwinTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ADwinTimer.Tick
         Try
             ' The timer is stopped before the sync and restarted only if the connection was OK at
-            ' the start of the tick.
+            ' the start of the tick and the sync did not reach S17, which closes the form.
             Me.ADwinTimer.Enabled = False
             If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
                 ' The connection state is passed ByRef from a property, so a failure inside
                 ' SyncState reaches the setter only after the call returns. The setter then stops
                 ' the timer, shows the status bar and jumps to S13.
                 SyncState(Me.BS, Me.modul, MyClass.Verbindungszustand)
-                Me.ADwinTimer.Enabled = True
+                Me.ADwinTimer.Enabled = CType(Me.BS.Current(), Aout116CStep).Aout116CStateMe <> Aout116CStep.States.S17_U_Exit
             End If
         Catch ex As ADwinSystemException
             Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert

@@ -145,9 +145,10 @@ Public Class AoutC2
         If Verbindungszustand = Parameter.VerbindungsZustaende.OK Then
             Try
                 SyncState()
-                ' The timer is restarted only after a successful sync. After an
-                ' ADwinSystemException it stays off, and the Gestoert setter also keeps it off.
-                ADwinTimer.Enabled = True
+                ' The timer is restarted only after a successful sync that did not reach the exit
+                ' step, which closes the form. After an ADwinSystemException it stays off, and the
+                ' Gestoert setter also keeps it off.
+                If GetState() <> guiExitState Then ADwinTimer.Enabled = True
             Catch ex As ADwin.Driver.ADwinSystemException
                 Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
             End Try

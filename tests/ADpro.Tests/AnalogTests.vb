@@ -205,7 +205,10 @@ Public Class AnalogTests
                         Assert.Equal("Finish", w.HeaderLabel.Text)
                         Assert.Equal(-33, Rack.D5(2, Basis + 69))
                         Assert.Equal(CInt(9.375 / 9.3 * 32768), Rack.D5(2, Basis + 68))
-                        w.Close()
+                        ' The device reports the exit step: the window closes, and its timer stays off.
+                        Call New ADwin.Driver.ADwinSystem(2).Datas(5).SetAsInteger(Basis + 80, 1, {AoutC2Modul816.State.S14_U_Exit})
+                        Assert.True(Rack.Warten(Function() Not w.Visible))
+                        Assert.False(w.ADwinTimer.Enabled)
                     End Sub)
         End Using
     End Sub
@@ -255,7 +258,10 @@ Public Class AnalogTests
                         ' 61440 / (1.48 - 0.5) and 61440 / (-0.5 - -1.5); offset -0.002 V * 15600.
                         Assert.Equal({62694, 61440}, New ADwin.Driver.ADwinSystem(2).Datas(5).GetAsInteger(Basis + 71, 2))
                         Assert.Equal(-31, Rack.D5(2, Basis + 73))
-                        w.Close()
+                        ' The device reports the exit step: the window closes, and its timer stays off.
+                        Call New ADwin.Driver.ADwinSystem(2).Datas(5).SetAsInteger(Basis + 66, 1, {Aout116CStep.States.S17_U_Exit})
+                        Assert.True(Rack.Warten(Function() Not w.Visible))
+                        Assert.False(w.ADwinTimer.Enabled)
                     End Sub)
             ' 61440 / (0.504 - 0.5) = 15360000 does not fit the device's 24 bits and is clamped.
             h.Menue(11, "Calibration...", Rack.Ja, Rack.Ja,
