@@ -78,10 +78,14 @@ Public Class LibraryTests
 
     <Fact>
     Public Sub ExternerBefehlLiefertAusgabenUndExitCode()
-        Dim Aus As String = Nothing, Fehler As String = Nothing
-        Assert.Equal(3, New ExternalCommandRunner().RunCommand("/bin/sh", "-c ""echo aus; echo fehler >&2; exit 3""", Aus, Fehler))
+        Dim Aus As String = Nothing, Fehler As String = Nothing, Befehl As New ExternalCommandRunner()
+        Assert.Equal(3, Befehl.RunCommand("/bin/sh", "-c ""echo aus; echo fehler >&2; exit 3""", Aus, Fehler))
         Assert.Equal("aus" & Environment.NewLine, Aus)
         Assert.Equal("fehler" & Environment.NewLine, Fehler)
+        ' A second run of the same runner returns only its own output.
+        Assert.Equal(0, Befehl.RunCommand("/bin/sh", "-c ""echo zwei""", Aus, Fehler))
+        Assert.Equal("zwei" & Environment.NewLine, Aus)
+        Assert.Equal("", Fehler)
     End Sub
 
     <Fact>

@@ -31,6 +31,9 @@ Public Class ExternalCommandRunner
     ''' </summary>
     Friend Function RunCommand(ByVal Filename As String, ByVal Arguments As String, ByRef Stdout As String, ByRef StdErr As String, Optional WorkingDirectory As String = "", Optional ByVal Timeout As Integer = 10000) As Integer
         Dim CommandProcess As New System.Diagnostics.Process
+        ' Each run returns only its own output.
+        stdOutBuilder.Clear()
+        stdErrBuilder.Clear()
 
         'Set working Directory, If Specified
         If (WorkingDirectory <> "") Then
