@@ -167,9 +167,9 @@ Imports System.Drawing
         End Get
         Set(ByVal Value As Integer)
             If Value <> pRandBreite And Value >= 0 Then
-                ' The check uses Height in both orientations and requires more than 10 px of track
-                ' to remain.
-                If Me.Height - Value * 2 > 10 Then
+                ' The check uses the length along the track and requires more than 10 px of it to
+                ' remain.
+                If If(pAusrichtung = eAusrichtung.Vertikal, Me.Height, Me.Width) - Value * 2 > 10 Then
                     pRandBreite = Value
                     Unterteilungen_anlegen()
                     Me.Invalidate()

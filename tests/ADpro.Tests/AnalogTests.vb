@@ -340,10 +340,14 @@ Public Class AnalogTests
             Dim Geaendert As Boolean = False
             AddHandler CType(Host.GetService(GetType(IComponentChangeService)), IComponentChangeService).ComponentChanged, Sub(s, e) Geaendert = True
             Dim Umgekehrt As Boolean = Regler.Umgekehrt
+            Regler.Size = New Size(200, 30)
             Rack.Dialoge(Sub() Host.GetDesigner(Regler).Verbs(0).Invoke(),
                          Sub(d)
                              Dim Einstellungen = CType(d, cSchiebereglerEinstellungen)
                              Einstellungen.CBUmgekehrt.Checked = Not Regler.Umgekehrt
+                             ' A wide, low slider turned horizontal takes a border that its width allows.
+                             Einstellungen.RBHorizontal.Checked = True
+                             Einstellungen.NRandbreite.Value = 20
                              Rack.Dialoge(Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Einstellungen.PSFarbe, {EventArgs.Empty}),
                                           Sub(f)
                                               CType(f, FormFarbe).LB.SelectedItem = "Highlight"
@@ -352,6 +356,7 @@ Public Class AnalogTests
                              Einstellungen.Close()
                          End Sub)
             Assert.NotEqual(Umgekehrt, Regler.Umgekehrt)
+            Assert.Equal(20, Regler.Randbreite)
             Assert.Equal(SystemColors.Highlight, Regler.Schieber.Farbe)
             Assert.True(Geaendert)
         End Using
