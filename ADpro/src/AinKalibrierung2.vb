@@ -361,13 +361,13 @@ Partial Public Class AinKalibrierung2
   End Sub
 
   ''' <summary>
-  ''' Codes 4096 and 4097 give 62 * 4096 = 253952, and codes 4100 and 4101 give 15.5 * 4096 = 63488.
-  ''' Any other code throws; SetStateMachineOnAdwin passes that to ErrorHandler, which closes the
+  ''' Codes 4096, 4097 and 4099 (18 bit) give 62 * 4096 = 253952, and codes 4100 and 4101 give
+  ''' 15.5 * 4096 = 63488. Any other code throws; SetStateMachineOnAdwin passes that to ErrorHandler, which closes the
   ''' window.
   ''' </summary>
   Private Function GetHighCalibrationOutputInDigits() As Integer
     Select Case Me.myModulcode
-      Case 4096, 4097
+      Case 4096, 4097, 4099
         Return 62 * 2 ^ 12
       Case 4100, 4101
         Return 15.5 * 2 ^ 12
@@ -378,12 +378,12 @@ Partial Public Class AinKalibrierung2
   End Function
 
   ''' <summary>
-  ''' Codes 4096 and 4097 give 2 * 4096 = 8192, and codes 4100 and 4101 give 0.5 * 4096 = 2048.
+  ''' Codes 4096, 4097 and 4099 give 2 * 4096 = 8192, and codes 4100 and 4101 give 0.5 * 4096 = 2048.
   ''' Other codes throw as in GetHighCalibrationOutputInDigits.
   ''' </summary>
   Private Function GetLowCalibrationOutputInDigits() As Integer
     Select Case Me.myModulcode
-      Case 4096, 4097
+      Case 4096, 4097, 4099
         Return 2 * 2 ^ 12
       Case 4100, 4101
         Return 0.5 * 2 ^ 12

@@ -363,6 +363,18 @@ Public Class AnalogTests
     End Sub
 
     <Fact>
+    Public Sub AinKalibrierung2KalibriertAuchAin32()
+        Using Kopie As New Systemkopie("PRO2 4096 7  20108", "PRO2 4099 7  20108"), h = Rack.Von(2)
+            h.Menue(7, "Calibration...", Rack.Ja, Rack.Ja)
+            Dim w As AinKalibrierung2 = h.OwnedForms.OfType(Of AinKalibrierung2)().Single()
+            ' The 18-bit calibration outputs go to the device with the start state (+75, +76).
+            Assert.Equal({253952, 8192}, New ADwin.Driver.ADwinSystem(2).Datas(5).GetAsInteger(7 * 128 + 75, 2))
+            Assert.True(w.Visible)
+            w.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AinKalibrierung2ZeigtDenEingangUndBrichtAb()
         Using h = Rack.Von(2)
             h.Menue(7, "Calibration...", Rack.Ja, Rack.Ja)
