@@ -31,26 +31,28 @@ Public Class Format
             End If
 
             ' Einheit ermitteln
-            If Math.Abs(Value) < 10 ^ -6 Then
+            ' Each bound is lowered by half a unit of the whole number formatted below, so a value
+            ' that rounds up to the next power of 1000 (999.7 to 1,000) takes the next prefix.
+            If Math.Abs(Value) < 0.9995 * 10 ^ -6 Then
                 ' Each branch puts a prefix in front of the unit the caller passed in, so "V"
                 ' becomes "kV"; a magnitude of 10^15 or more gets "?".
                 ReturnUnit = "n" & ReturnUnit
                 Value *= 10 ^ 9
-            ElseIf Math.Abs(Value) < 10 ^ -3 Then
+            ElseIf Math.Abs(Value) < 0.9995 * 10 ^ -3 Then
                 ReturnUnit = "µ" & ReturnUnit
                 Value *= 10 ^ 6
-            ElseIf Math.Abs(Value) < 10 ^ 0 Then
+            ElseIf Math.Abs(Value) < 0.9995 * 10 ^ 0 Then
                 ReturnUnit = "m" & ReturnUnit
                 Value *= 10 ^ 3
-            ElseIf Math.Abs(Value) < 10 ^ 3 Then
+            ElseIf Math.Abs(Value) < 10 ^ 3 - 0.5 Then
                 ' Nominale Zahl
-            ElseIf Math.Abs(Value) < 10 ^ 6 Then
+            ElseIf Math.Abs(Value) < 10 ^ 6 - 0.5 Then
                 ReturnUnit = "k" & ReturnUnit
-            ElseIf Math.Abs(Value) < 10 ^ 9 Then
+            ElseIf Math.Abs(Value) < 10 ^ 9 - 0.5 Then
                 ReturnUnit = "M" & ReturnUnit
-            ElseIf Math.Abs(Value) < 10 ^ 12 Then
+            ElseIf Math.Abs(Value) < 10 ^ 12 - 0.5 Then
                 ReturnUnit = "G" & ReturnUnit
-            ElseIf Math.Abs(Value) < 10 ^ 15 Then
+            ElseIf Math.Abs(Value) < 10 ^ 15 - 0.5 Then
                 ReturnUnit = "T" & ReturnUnit
             Else
                 ReturnUnit = "?" & ReturnUnit

@@ -22,6 +22,8 @@ Public Class RegelnTests
         Assert.Equal("1.234 MHz", Multimeter(1234567))
         Assert.Equal("50.00 kHz", Multimeter(50000))
         Assert.Equal("12 Hz", Multimeter(12.345))
+        ' 999.7 rounds to 1,000 and takes the next prefix.
+        Assert.Equal("1.000 kHz", Multimeter(999.7))
     End Sub
 
     <Fact>
