@@ -119,7 +119,7 @@ Public Class Aout116Kalibrierung
                 ' SyncState reaches the setter only after the call returns. The setter then stops
                 ' the timer, shows the status bar and jumps to S13.
                 SyncState(Me.BS, Me.modul, MyClass.Verbindungszustand)
-                Me.ADwinTimer.Enabled = CType(Me.BS.Current(), Aout116CStep).Aout116CStateMe <> Aout116CStep.States.S17_U_Exit
+                Me.ADwinTimer.Enabled = GetState(Me.BS) <> Aout116CStep.States.S17_U_Exit
             End If
         Catch ex As ADwinSystemException
             Verbindungszustand = Parameter.VerbindungsZustaende.Gestoert
