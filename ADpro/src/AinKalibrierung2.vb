@@ -362,8 +362,8 @@ Partial Public Class AinKalibrierung2
 
   ''' <summary>
   ''' Codes 4096, 4097 and 4099 (18 bit) give 62 * 4096 = 253952, and codes 4100 and 4101 give
-  ''' 15.5 * 4096 = 63488. Any other code throws; SetStateMachineOnAdwin passes that to ErrorHandler, which closes the
-  ''' window.
+  ''' 15.5 * 4096 = 63488. Any other code throws; SetStateMachineOnAdwin passes that to
+  ''' ErrorHandler, which closes the window.
   ''' </summary>
   Private Function GetHighCalibrationOutputInDigits() As Integer
     Select Case Me.myModulcode
